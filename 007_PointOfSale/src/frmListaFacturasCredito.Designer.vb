@@ -1,0 +1,272 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmListaFacturasCredito
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmListaFacturasCredito))
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Panel2 = New System.Windows.Forms.Panel()
+        Me.cmdActualizar = New System.Windows.Forms.Button()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.cmdAbonos = New System.Windows.Forms.Button()
+        Me.cmdImprimir = New System.Windows.Forms.Button()
+        Me.cmdBuscar = New System.Windows.Forms.Button()
+        Me.Label14 = New System.Windows.Forms.Label()
+        Me.lblCodigoCliente = New System.Windows.Forms.Label()
+        Me.txtNombreCliente = New System.Windows.Forms.TextBox()
+        Me.ListView1 = New System.Windows.Forms.ListView()
+        Me.ColumnHeader1 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader2 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader3 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader4 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader5 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader6 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.cmdSalir = New System.Windows.Forms.Button()
+        Me.prinTicket = New System.Drawing.Printing.PrintDocument()
+        Me.Panel1.SuspendLayout()
+        Me.Panel2.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Panel1
+        '
+        Me.Panel1.BackColor = System.Drawing.Color.Wheat
+        Me.Panel1.Controls.Add(Me.Label2)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(984, 87)
+        Me.Panel1.TabIndex = 7
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Location = New System.Drawing.Point(23, 29)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(222, 26)
+        Me.Label2.TabIndex = 20
+        Me.Label2.Text = "Facturas por cliente"
+        '
+        'Panel2
+        '
+        Me.Panel2.BackColor = System.Drawing.SystemColors.Control
+        Me.Panel2.Controls.Add(Me.cmdActualizar)
+        Me.Panel2.Controls.Add(Me.Label1)
+        Me.Panel2.Controls.Add(Me.cmdAbonos)
+        Me.Panel2.Controls.Add(Me.cmdImprimir)
+        Me.Panel2.Controls.Add(Me.cmdBuscar)
+        Me.Panel2.Controls.Add(Me.Label14)
+        Me.Panel2.Controls.Add(Me.lblCodigoCliente)
+        Me.Panel2.Controls.Add(Me.txtNombreCliente)
+        Me.Panel2.Controls.Add(Me.ListView1)
+        Me.Panel2.Controls.Add(Me.cmdSalir)
+        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Panel2.Location = New System.Drawing.Point(0, 87)
+        Me.Panel2.Name = "Panel2"
+        Me.Panel2.Size = New System.Drawing.Size(984, 574)
+        Me.Panel2.TabIndex = 8
+        '
+        'cmdActualizar
+        '
+        Me.cmdActualizar.Image = CType(resources.GetObject("cmdActualizar.Image"), System.Drawing.Image)
+        Me.cmdActualizar.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.cmdActualizar.Location = New System.Drawing.Point(309, 508)
+        Me.cmdActualizar.Name = "cmdActualizar"
+        Me.cmdActualizar.Size = New System.Drawing.Size(142, 54)
+        Me.cmdActualizar.TabIndex = 54
+        Me.cmdActualizar.Text = "ACTUALIZAR"
+        Me.cmdActualizar.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.cmdActualizar.UseVisualStyleBackColor = True
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(10, 471)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(469, 21)
+        Me.Label1.TabIndex = 53
+        Me.Label1.Text = "PARA ABONAR A UNA FACTURA DOBLE CLICK SOBRE LA FACTURA"
+        '
+        'cmdAbonos
+        '
+        Me.cmdAbonos.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdAbonos.Image = CType(resources.GetObject("cmdAbonos.Image"), System.Drawing.Image)
+        Me.cmdAbonos.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.cmdAbonos.Location = New System.Drawing.Point(13, 509)
+        Me.cmdAbonos.Name = "cmdAbonos"
+        Me.cmdAbonos.Size = New System.Drawing.Size(142, 54)
+        Me.cmdAbonos.TabIndex = 52
+        Me.cmdAbonos.Text = "ABONOS FACT..."
+        Me.cmdAbonos.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.cmdAbonos.UseVisualStyleBackColor = True
+        '
+        'cmdImprimir
+        '
+        Me.cmdImprimir.Image = CType(resources.GetObject("cmdImprimir.Image"), System.Drawing.Image)
+        Me.cmdImprimir.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.cmdImprimir.Location = New System.Drawing.Point(161, 509)
+        Me.cmdImprimir.Name = "cmdImprimir"
+        Me.cmdImprimir.Size = New System.Drawing.Size(142, 54)
+        Me.cmdImprimir.TabIndex = 51
+        Me.cmdImprimir.Text = "IMPRIMIR"
+        Me.cmdImprimir.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.cmdImprimir.UseVisualStyleBackColor = True
+        '
+        'cmdBuscar
+        '
+        Me.cmdBuscar.Location = New System.Drawing.Point(817, 24)
+        Me.cmdBuscar.Name = "cmdBuscar"
+        Me.cmdBuscar.Size = New System.Drawing.Size(147, 25)
+        Me.cmdBuscar.TabIndex = 49
+        Me.cmdBuscar.Text = "BUSCAR CLIENTE"
+        Me.cmdBuscar.UseVisualStyleBackColor = True
+        '
+        'Label14
+        '
+        Me.Label14.AutoSize = True
+        Me.Label14.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label14.Location = New System.Drawing.Point(9, 11)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(59, 18)
+        Me.Label14.TabIndex = 48
+        Me.Label14.Text = "Cliente"
+        '
+        'lblCodigoCliente
+        '
+        Me.lblCodigoCliente.BackColor = System.Drawing.Color.White
+        Me.lblCodigoCliente.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.lblCodigoCliente.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblCodigoCliente.Location = New System.Drawing.Point(12, 29)
+        Me.lblCodigoCliente.Name = "lblCodigoCliente"
+        Me.lblCodigoCliente.Size = New System.Drawing.Size(118, 20)
+        Me.lblCodigoCliente.TabIndex = 47
+        '
+        'txtNombreCliente
+        '
+        Me.txtNombreCliente.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtNombreCliente.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtNombreCliente.Location = New System.Drawing.Point(148, 29)
+        Me.txtNombreCliente.Name = "txtNombreCliente"
+        Me.txtNombreCliente.Size = New System.Drawing.Size(471, 22)
+        Me.txtNombreCliente.TabIndex = 46
+        '
+        'ListView1
+        '
+        Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader4, Me.ColumnHeader5, Me.ColumnHeader6})
+        Me.ListView1.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ListView1.HideSelection = False
+        Me.ListView1.Location = New System.Drawing.Point(12, 61)
+        Me.ListView1.Name = "ListView1"
+        Me.ListView1.Size = New System.Drawing.Size(960, 372)
+        Me.ListView1.TabIndex = 6
+        Me.ListView1.UseCompatibleStateImageBehavior = False
+        Me.ListView1.View = System.Windows.Forms.View.Details
+        '
+        'ColumnHeader1
+        '
+        Me.ColumnHeader1.Text = "Numero"
+        Me.ColumnHeader1.Width = 100
+        '
+        'ColumnHeader2
+        '
+        Me.ColumnHeader2.Text = "Cliente"
+        Me.ColumnHeader2.Width = 380
+        '
+        'ColumnHeader3
+        '
+        Me.ColumnHeader3.Text = "Tipo"
+        Me.ColumnHeader3.Width = 100
+        '
+        'ColumnHeader4
+        '
+        Me.ColumnHeader4.Text = "Fecha"
+        Me.ColumnHeader4.Width = 100
+        '
+        'ColumnHeader5
+        '
+        Me.ColumnHeader5.Text = "Estado"
+        Me.ColumnHeader5.Width = 100
+        '
+        'ColumnHeader6
+        '
+        Me.ColumnHeader6.Text = "Total"
+        Me.ColumnHeader6.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.ColumnHeader6.Width = 150
+        '
+        'cmdSalir
+        '
+        Me.cmdSalir.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdSalir.Image = CType(resources.GetObject("cmdSalir.Image"), System.Drawing.Image)
+        Me.cmdSalir.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.cmdSalir.Location = New System.Drawing.Point(822, 508)
+        Me.cmdSalir.Name = "cmdSalir"
+        Me.cmdSalir.Size = New System.Drawing.Size(142, 54)
+        Me.cmdSalir.TabIndex = 4
+        Me.cmdSalir.Text = "SALIR"
+        Me.cmdSalir.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.cmdSalir.UseVisualStyleBackColor = True
+        '
+        'prinTicket
+        '
+        '
+        'frmListaFacturasCredito
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(984, 661)
+        Me.Controls.Add(Me.Panel2)
+        Me.Controls.Add(Me.Panel1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "frmListaFacturasCredito"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Lista Facturas Credito"
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        Me.Panel2.ResumeLayout(False)
+        Me.Panel2.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents cmdActualizar As Button
+    Friend WithEvents Label1 As Label
+    Friend WithEvents cmdAbonos As Button
+    Friend WithEvents cmdImprimir As Button
+    Friend WithEvents cmdBuscar As Button
+    Friend WithEvents Label14 As Label
+    Friend WithEvents lblCodigoCliente As Label
+    Friend WithEvents txtNombreCliente As TextBox
+    Friend WithEvents ListView1 As ListView
+    Friend WithEvents cmdSalir As Button
+    Friend WithEvents ColumnHeader1 As ColumnHeader
+    Friend WithEvents ColumnHeader2 As ColumnHeader
+    Friend WithEvents ColumnHeader3 As ColumnHeader
+    Friend WithEvents ColumnHeader4 As ColumnHeader
+    Friend WithEvents ColumnHeader5 As ColumnHeader
+    Friend WithEvents ColumnHeader6 As ColumnHeader
+    Friend WithEvents prinTicket As Printing.PrintDocument
+End Class
