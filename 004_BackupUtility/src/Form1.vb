@@ -240,7 +240,7 @@ Public Class Form1
             txtMensaje.Text = mensajeCompleto
         Catch ex As Exception
             ' 4. Manejar errores críticos
-            mensajeCompleto = "Ocurrió un error durante el respaldo: {ex.Message}"
+            mensajeCompleto = $"Ocurrió un error durante el respaldo: {ex.Message}"
             txtMensaje.Text = mensajeCompleto
         Finally
             ' 5. Rehabilitar el botón y restablecer el cursor
