@@ -5,8 +5,6 @@ Imports System.Drawing.Printing
 Partial Public Class frmFactura
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function GetSystemMenu Lib "USER32" (ByVal hwnd As Integer, ByVal bRevert As Integer) As Integer
-    Private Declare Function RemoveMenu Lib "USER32" (ByVal hMenu As Integer, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
 
     Private Sub frmFactura_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Removes the second entry of the window's system menu by position; 1024 is MF_BYPOSITION,
