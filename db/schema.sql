@@ -1,0 +1,908 @@
+-- Database schema shared by 001_FacturaCR, 002_DownloadGmail, 005_Backup (restore), 006_RevisorConsecutivos
+-- and 007_PointOfSale. Tables and columns are the ones the programs' SQL reads and writes; names are spelled
+-- as the code spells them. The programs write table names in mixed case (FacturaElectronica, facturaelectronica),
+-- so the server runs with lower_case_table_names=1 and the tables here are created in lower case.
+-- Load: mysql pos < db/schema.sql  (db/setup.sh does it).
+SET NAMES utf8mb4;
+
+CREATE TABLE `abonocompra` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdCompra` INT DEFAULT 0,
+  `Fecha` DATETIME NULL,
+  `TipoDocumento` VARCHAR(255) DEFAULT NULL,
+  `IdProveedor` INT DEFAULT 0,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `Abono` DOUBLE DEFAULT 0,
+  `Saldo` DOUBLE DEFAULT 0,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `abonoventa` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdFactura` INT DEFAULT 0,
+  `Fecha` DATETIME NULL,
+  `TipoDocumento` VARCHAR(255) DEFAULT NULL,
+  `IdCliente` INT DEFAULT 0,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `Abono` DOUBLE DEFAULT 0,
+  `Saldo` DOUBLE DEFAULT 0,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `abrircajon` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Fecha` DATETIME NULL,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `Motivo` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `actividadesemisor` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Codigo` VARCHAR(255) DEFAULT NULL,
+  `Descripcion` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `actividadesreceptor` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdCliente` INT DEFAULT 0,
+  `Codigo` VARCHAR(255) DEFAULT NULL,
+  `Descripcion` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `arqueocajas` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `EstadoCaja` VARCHAR(255) DEFAULT NULL,
+  `IdCaja` INT DEFAULT 0,
+  `FechaInicio` DATETIME NULL,
+  `IdCajero` INT DEFAULT 0,
+  `HoraInicio` VARCHAR(20) DEFAULT NULL,
+  `EfectivoInicio` DOUBLE DEFAULT 0,
+  `FechaCierre` DATETIME NULL,
+  `HoraCierre` VARCHAR(20) DEFAULT NULL,
+  `EfectivoCierre` DOUBLE DEFAULT 0,
+  `EfectivoVenta` DOUBLE DEFAULT 0,
+  `VentaTarjeta` DOUBLE DEFAULT 0,
+  `PagosRecibidos` DOUBLE DEFAULT 0,
+  `VentaContado` DOUBLE DEFAULT 0,
+  `VentaCredito` DOUBLE DEFAULT 0,
+  `NotaCredito` DOUBLE DEFAULT 0,
+  `Cheque` DOUBLE DEFAULT 0,
+  `Transferencia` DOUBLE DEFAULT 0,
+  `RecaudadoTerceros` DOUBLE DEFAULT 0,
+  `SinpeMovil` DOUBLE DEFAULT 0,
+  `PlataformaDigital` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `bodegas` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `cabys` (
+  `Codigo` VARCHAR(50) NOT NULL,
+  `Detalle` VARCHAR(255) DEFAULT NULL,
+  `Impuesto` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Codigo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `cajeros` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Cedula` VARCHAR(255) DEFAULT NULL,
+  `Telefono` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `categorias` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Foto` TEXT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `cierrecajas` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdCaja` INT DEFAULT 0,
+  `EstadoCaja` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `clientes` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `NombreComercial` VARCHAR(255) DEFAULT NULL,
+  `Representante` VARCHAR(255) DEFAULT NULL,
+  `Cedula` VARCHAR(255) DEFAULT NULL,
+  `TipoCedula` VARCHAR(255) DEFAULT NULL,
+  `Telefono` VARCHAR(255) DEFAULT NULL,
+  `CorreoElectronico` VARCHAR(255) DEFAULT NULL,
+  `Direccion` TEXT NULL,
+  `Exoneracion` TINYINT(1) DEFAULT 0,
+  `TipoDocumentoEX` VARCHAR(255) DEFAULT NULL,
+  `NumeroDocumentoEX` VARCHAR(255) DEFAULT NULL,
+  `Articulo` VARCHAR(255) DEFAULT NULL,
+  `Inciso` VARCHAR(255) DEFAULT NULL,
+  `CodigoInstitucion` VARCHAR(255) DEFAULT NULL,
+  `FechaEmisionEX` DATETIME NULL,
+  `TarifaExonerada` DOUBLE DEFAULT 0,
+  `CodigoActividad` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `Condicion` VARCHAR(255) DEFAULT NULL,
+  `Precio` VARCHAR(50) DEFAULT NULL,
+  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `CreditoMaximo` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `codigomoneda` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `TipoCambio` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `codigoplus` (
+  `Codigo` VARCHAR(50) NOT NULL,
+  `Detalle` VARCHAR(255) DEFAULT NULL,
+  `Foto` TEXT NULL,
+  PRIMARY KEY (`Codigo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `codigoproveedor` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdProveedor` INT DEFAULT 0,
+  `CodigoProveedor` VARCHAR(255) DEFAULT NULL,
+  `CodigoAlmacen` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `codigosreferencia` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `compra` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Estado` VARCHAR(255) DEFAULT NULL,
+  `IdProveedor` INT DEFAULT 0,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `Fecha` DATETIME NULL,
+  `Hora` VARCHAR(20) DEFAULT NULL,
+  `Condicion` VARCHAR(255) DEFAULT NULL,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `SubTotal` DOUBLE DEFAULT 0,
+  `DescTotal` DOUBLE DEFAULT 0,
+  `Exento` DOUBLE DEFAULT 0,
+  `Gravado` DOUBLE DEFAULT 0,
+  `ImpVenta` DOUBLE DEFAULT 0,
+  `Total` DOUBLE DEFAULT 0,
+  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
+  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
+  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
+  `CodigoPago` VARCHAR(255) DEFAULT NULL,
+  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `Nota` TEXT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `compradetalle` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdCompra` INT DEFAULT 0,
+  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `Cantidad` DOUBLE DEFAULT 0,
+  `Precio` DOUBLE DEFAULT 0,
+  `Impuesto` DOUBLE DEFAULT 0,
+  `Descuento` DOUBLE DEFAULT 0,
+  `MontoDescuento` DOUBLE DEFAULT 0,
+  `TotalLinea` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `compraxml` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdCompra` INT DEFAULT 0,
+  `Fecha` DATETIME NULL,
+  `ClaveCompra` VARCHAR(255) DEFAULT NULL,
+  `NombreArchivo` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `condicionesventa` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `configuracion` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `HttpURL` VARCHAR(255) DEFAULT NULL,
+  `ModoUso` INT DEFAULT 1,
+  `ImpresoraCocina` VARCHAR(255) DEFAULT NULL,
+  `Medida` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `cotizacion` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdProveedor` INT DEFAULT 0,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `Fecha` DATETIME NULL,
+  `Hora` VARCHAR(20) DEFAULT NULL,
+  `Condicion` VARCHAR(255) DEFAULT NULL,
+  `Estado` VARCHAR(255) DEFAULT NULL,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `SubTotal` DOUBLE DEFAULT 0,
+  `DescTotal` DOUBLE DEFAULT 0,
+  `Exento` DOUBLE DEFAULT 0,
+  `Gravado` DOUBLE DEFAULT 0,
+  `ImpVenta` DOUBLE DEFAULT 0,
+  `Total` DOUBLE DEFAULT 0,
+  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
+  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
+  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
+  `CodigoPago` VARCHAR(255) DEFAULT NULL,
+  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `Nota` TEXT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `cotizaciondetalle` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `Cantidad` DOUBLE DEFAULT 0,
+  `Precio` DOUBLE DEFAULT 0,
+  `Impuesto` DOUBLE DEFAULT 0,
+  `Descuento` DOUBLE DEFAULT 0,
+  `MontoDescuento` DOUBLE DEFAULT 0,
+  `TotalLinea` DOUBLE DEFAULT 0,
+  `IdCotizacion` INT DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `empresa` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `CodigoBarrio` VARCHAR(255) DEFAULT NULL,
+  `Barrio` VARCHAR(255) DEFAULT NULL,
+  `CodigoDistrito` VARCHAR(255) DEFAULT NULL,
+  `Distrito` VARCHAR(255) DEFAULT NULL,
+  `CodigoCanton` VARCHAR(255) DEFAULT NULL,
+  `Canton` VARCHAR(255) DEFAULT NULL,
+  `CodigoProvincia` VARCHAR(255) DEFAULT NULL,
+  `Provincia` VARCHAR(255) DEFAULT NULL,
+  `CodigoPais` VARCHAR(255) DEFAULT NULL,
+  `CasaMatriz` VARCHAR(255) DEFAULT NULL,
+  `Terminal` VARCHAR(255) DEFAULT NULL,
+  `CodigoActividad` VARCHAR(255) DEFAULT NULL,
+  `ProveedorSistemas` VARCHAR(255) DEFAULT NULL,
+  `NombreComercial` VARCHAR(255) DEFAULT NULL,
+  `Representante` VARCHAR(255) DEFAULT NULL,
+  `Cedula` VARCHAR(255) DEFAULT NULL,
+  `TipoCedula` VARCHAR(255) DEFAULT NULL,
+  `Direccion1` TEXT NULL,
+  `Direccion2` TEXT NULL,
+  `Telefono` VARCHAR(255) DEFAULT NULL,
+  `Celular` VARCHAR(255) DEFAULT NULL,
+  `Fax` VARCHAR(255) DEFAULT NULL,
+  `CorreoElectronico` VARCHAR(255) DEFAULT NULL,
+  `Web` VARCHAR(255) DEFAULT NULL,
+  `RegistroTributario` VARCHAR(255) DEFAULT NULL,
+  `Pais` VARCHAR(255) DEFAULT NULL,
+  `CodigoPostal` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `encabezados` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Encabezado1` VARCHAR(255) DEFAULT NULL,
+  `Encabezado2` VARCHAR(255) DEFAULT NULL,
+  `Encabezado3` VARCHAR(255) DEFAULT NULL,
+  `Encabezado4` VARCHAR(255) DEFAULT NULL,
+  `Encabezado5` VARCHAR(255) DEFAULT NULL,
+  `Encabezado6` VARCHAR(255) DEFAULT NULL,
+  `Encabezado7` VARCHAR(255) DEFAULT NULL,
+  `Pie1` VARCHAR(255) DEFAULT NULL,
+  `Pie2` VARCHAR(255) DEFAULT NULL,
+  `Pie3` VARCHAR(255) DEFAULT NULL,
+  `Pie4` VARCHAR(255) DEFAULT NULL,
+  `Pie5` VARCHAR(255) DEFAULT NULL,
+  `Medida` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `estimado` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdCliente` INT DEFAULT 0,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `Fecha` DATETIME NULL,
+  `Hora` VARCHAR(20) DEFAULT NULL,
+  `Condicion` VARCHAR(255) DEFAULT NULL,
+  `Estado` VARCHAR(255) DEFAULT NULL,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `SubTotal` DOUBLE DEFAULT 0,
+  `DescTotal` DOUBLE DEFAULT 0,
+  `Exento` DOUBLE DEFAULT 0,
+  `Gravado` DOUBLE DEFAULT 0,
+  `ImpVenta` DOUBLE DEFAULT 0,
+  `Total` DOUBLE DEFAULT 0,
+  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
+  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
+  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
+  `CodigoPago` VARCHAR(255) DEFAULT NULL,
+  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `ImpServ` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `estimadodetalle` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `IdEstimado` INT DEFAULT 0,
+  `Cantidad` DOUBLE DEFAULT 0,
+  `Precio` DOUBLE DEFAULT 0,
+  `Impuesto` DOUBLE DEFAULT 0,
+  `Descuento` DOUBLE DEFAULT 0,
+  `MontoDescuento` DOUBLE DEFAULT 0,
+  `TotalLinea` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `exoneracion` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `factura` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdCliente` INT DEFAULT 0,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `Fecha` DATETIME NULL,
+  `Condicion` VARCHAR(255) DEFAULT NULL,
+  `Estado` VARCHAR(255) DEFAULT NULL,
+  `SubTotal` DOUBLE DEFAULT 0,
+  `DescTotal` DOUBLE DEFAULT 0,
+  `Exento` DOUBLE DEFAULT 0,
+  `Gravado` DOUBLE DEFAULT 0,
+  `ImpVenta` DOUBLE DEFAULT 0,
+  `Total` DOUBLE DEFAULT 0,
+  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
+  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
+  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
+  `CodigoPago` VARCHAR(255) DEFAULT NULL,
+  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `ActividadEmisor` VARCHAR(255) DEFAULT NULL,
+  `ActividadReceptor` VARCHAR(255) DEFAULT NULL,
+  `Hora` VARCHAR(20) DEFAULT NULL,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `ImpServ` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `facturadetalle` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdFactura` INT DEFAULT 0,
+  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `Cantidad` DOUBLE DEFAULT 0,
+  `Precio` DOUBLE DEFAULT 0,
+  `Impuesto` DOUBLE DEFAULT 0,
+  `Descuento` DOUBLE DEFAULT 0,
+  `MontoDescuento` DOUBLE DEFAULT 0,
+  `TotalLinea` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `facturaelectronica` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `ClaveHacienda` VARCHAR(255) DEFAULT NULL,
+  `ConsecutivoHacienda` VARCHAR(255) DEFAULT NULL,
+  `EnviadoHacienda` VARCHAR(255) DEFAULT NULL,
+  `EstadoEnvio` VARCHAR(255) DEFAULT NULL,
+  `RespuestaHacienda` VARCHAR(255) DEFAULT NULL,
+  `ConsecutivoInterno` INT DEFAULT 0,
+  `TipoDocumento` INT DEFAULT 0,
+  `EnvioCorreo` INT DEFAULT 0,
+  `IdCliente` INT DEFAULT 0,
+  `FechaRegistro` DATETIME NULL,
+  `FechaEnvio` DATETIME NULL,
+  `FechaRespuesta` DATETIME NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `hacienda` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `CorreoElectronicoRecepcion` VARCHAR(255) DEFAULT NULL,
+  `ClaveCorreo` VARCHAR(255) DEFAULT NULL,
+  `EnvioXml` TINYINT(1) DEFAULT 0,
+  `FolderSalida` VARCHAR(255) DEFAULT NULL,
+  `CertificadoInstalado` VARCHAR(255) DEFAULT NULL,
+  `CertificadoP12` TEXT NULL,
+  `Pin` VARCHAR(255) DEFAULT NULL,
+  `Usuario` VARCHAR(255) DEFAULT NULL,
+  `ClaveUsuario` VARCHAR(255) DEFAULT NULL,
+  `UrlApiRecepcion` VARCHAR(255) DEFAULT NULL,
+  `UrlAccesToken` VARCHAR(255) DEFAULT NULL,
+  `ApiClienteId` VARCHAR(255) DEFAULT NULL,
+  `Version` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `impuestos` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Tarifa` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `ingreso` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdProveedor` INT DEFAULT 0,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `Fecha` DATETIME NULL,
+  `Hora` VARCHAR(20) DEFAULT NULL,
+  `Condicion` VARCHAR(255) DEFAULT NULL,
+  `Estado` VARCHAR(255) DEFAULT NULL,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `SubTotal` DOUBLE DEFAULT 0,
+  `DescTotal` DOUBLE DEFAULT 0,
+  `Exento` DOUBLE DEFAULT 0,
+  `Gravado` DOUBLE DEFAULT 0,
+  `ImpVenta` DOUBLE DEFAULT 0,
+  `Total` DOUBLE DEFAULT 0,
+  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
+  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
+  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
+  `CodigoPago` VARCHAR(255) DEFAULT NULL,
+  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `Nota` TEXT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `ingresodetalle` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `Cantidad` DOUBLE DEFAULT 0,
+  `Precio` DOUBLE DEFAULT 0,
+  `Impuesto` DOUBLE DEFAULT 0,
+  `Descuento` DOUBLE DEFAULT 0,
+  `MontoDescuento` DOUBLE DEFAULT 0,
+  `TotalLinea` DOUBLE DEFAULT 0,
+  `IdIngreso` INT DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `institucion` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `kardex` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `Cantidad` DOUBLE DEFAULT 0,
+  `Costo` DOUBLE DEFAULT 0,
+  `Venta` DOUBLE DEFAULT 0,
+  `Doc` VARCHAR(255) DEFAULT NULL,
+  `Fecha` DATETIME NULL,
+  `IdTransaccion` INT DEFAULT 0,
+  `IdFactura` INT DEFAULT 0,
+  `Total` DOUBLE DEFAULT 0,
+  `Nota` TEXT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `mediospago` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `mesas` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Estado` INT DEFAULT 0,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `IdZona` INT DEFAULT 0,
+  `ImpServicio` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `meseros` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `notacredito` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdCliente` INT DEFAULT 0,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `Fecha` DATETIME NULL,
+  `Condicion` VARCHAR(255) DEFAULT NULL,
+  `Estado` VARCHAR(255) DEFAULT NULL,
+  `SubTotal` DOUBLE DEFAULT 0,
+  `DescTotal` DOUBLE DEFAULT 0,
+  `Exento` DOUBLE DEFAULT 0,
+  `Gravado` DOUBLE DEFAULT 0,
+  `ImpVenta` DOUBLE DEFAULT 0,
+  `Total` DOUBLE DEFAULT 0,
+  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
+  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
+  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
+  `CodigoPago` VARCHAR(255) DEFAULT NULL,
+  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `ActividadEmisor` VARCHAR(255) DEFAULT NULL,
+  `ActividadReceptor` VARCHAR(255) DEFAULT NULL,
+  `Hora` VARCHAR(20) DEFAULT NULL,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `ImpServ` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `notacreditodetalle` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdNotaCredito` INT DEFAULT 0,
+  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `Cantidad` DOUBLE DEFAULT 0,
+  `Precio` DOUBLE DEFAULT 0,
+  `Impuesto` DOUBLE DEFAULT 0,
+  `Descuento` DOUBLE DEFAULT 0,
+  `MontoDescuento` DOUBLE DEFAULT 0,
+  `TotalLinea` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `notadebito` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdCliente` INT DEFAULT 0,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `Fecha` DATETIME NULL,
+  `Hora` VARCHAR(20) DEFAULT NULL,
+  `Condicion` VARCHAR(255) DEFAULT NULL,
+  `Estado` VARCHAR(255) DEFAULT NULL,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `SubTotal` DOUBLE DEFAULT 0,
+  `DescTotal` DOUBLE DEFAULT 0,
+  `Exento` DOUBLE DEFAULT 0,
+  `Gravado` DOUBLE DEFAULT 0,
+  `ImpVenta` DOUBLE DEFAULT 0,
+  `Total` DOUBLE DEFAULT 0,
+  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
+  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
+  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
+  `CodigoPago` VARCHAR(255) DEFAULT NULL,
+  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `ImpServ` DOUBLE DEFAULT 0,
+  `ActividadEmisor` VARCHAR(255) DEFAULT NULL,
+  `ActividadReceptor` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `notadebitodetalle` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdNotaDebito` INT DEFAULT 0,
+  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `Cantidad` DOUBLE DEFAULT 0,
+  `Precio` DOUBLE DEFAULT 0,
+  `Impuesto` DOUBLE DEFAULT 0,
+  `Descuento` DOUBLE DEFAULT 0,
+  `MontoDescuento` DOUBLE DEFAULT 0,
+  `TotalLinea` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `pagocliente` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Fecha` DATETIME NULL,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `IdCliente` INT DEFAULT 0,
+  `Total` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `pagoproveedor` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Fecha` DATETIME NULL,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `IdProveedor` INT DEFAULT 0,
+  `Total` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `plazos` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Dias` VARCHAR(50) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `productos` (
+  `Codigo` VARCHAR(50) NOT NULL,
+  `Detalle` VARCHAR(255) DEFAULT NULL,
+  `Cabys` VARCHAR(255) DEFAULT NULL,
+  `UnidadMedida` VARCHAR(255) DEFAULT NULL,
+  `CodigoTarifa` VARCHAR(255) DEFAULT NULL,
+  `CodigoImpuesto` VARCHAR(255) DEFAULT NULL,
+  `CodigoPs` VARCHAR(255) DEFAULT NULL,
+  `RegistroMedicamento` VARCHAR(255) DEFAULT NULL,
+  `FormaFarmaceutica` VARCHAR(255) DEFAULT NULL,
+  `Existencia` DOUBLE DEFAULT 0,
+  `Tarifa` DOUBLE DEFAULT 0,
+  `Costo` DOUBLE DEFAULT 0,
+  `Precio1` DOUBLE DEFAULT 0,
+  `Precio2` DOUBLE DEFAULT 0,
+  `Precio3` DOUBLE DEFAULT 0,
+  `Utilidad1` DOUBLE DEFAULT 0,
+  `Utilidad2` DOUBLE DEFAULT 0,
+  `Utilidad3` DOUBLE DEFAULT 0,
+  `Pvp` DOUBLE DEFAULT 0,
+  `IdCategoria` INT DEFAULT 0,
+  `IdProveedor` INT DEFAULT 0,
+  `Minimo` DOUBLE DEFAULT 0,
+  `Maximo` DOUBLE DEFAULT 0,
+  `Descuento` DOUBLE DEFAULT 0,
+  `Factsinexistencia` TINYINT(1) DEFAULT 0,
+  `Estado` INT DEFAULT 1,
+  `Peso` DOUBLE DEFAULT 0,
+  `Foto` TEXT NULL,
+  PRIMARY KEY (`Codigo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `proveedores` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Cedula` VARCHAR(255) DEFAULT NULL,
+  `NombreComercial` VARCHAR(255) DEFAULT NULL,
+  `Representante` VARCHAR(255) DEFAULT NULL,
+  `Telefono` VARCHAR(255) DEFAULT NULL,
+  `CorreoElectronico` VARCHAR(255) DEFAULT NULL,
+  `Direccion` TEXT NULL,
+  `TipoCedula` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `Condicion` VARCHAR(255) DEFAULT NULL,
+  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `CreditoMaximo` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `respuestas` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Clave` VARCHAR(255) DEFAULT NULL,
+  `EstadoEnvio` VARCHAR(255) DEFAULT NULL,
+  `Consecutivo` VARCHAR(255) DEFAULT NULL,
+  `FechaFactura` DATETIME NULL,
+  `TipoDocumento` VARCHAR(255) DEFAULT NULL,
+  `NombreEmisor` VARCHAR(255) DEFAULT NULL,
+  `MontoImpuestos` DOUBLE DEFAULT 0,
+  `MontoTotal` DOUBLE DEFAULT 0,
+  `Mensaje` TEXT NULL,
+  `DetalleMensaje` TEXT NULL,
+  `FechaRespuesta` DATETIME NULL,
+  `RespuestaHacienda` VARCHAR(255) DEFAULT NULL,
+  `URLRespuesta` TEXT NULL,
+  `CedulaEmisor` VARCHAR(255) DEFAULT NULL,
+  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
+  `CodigoActividad` VARCHAR(255) DEFAULT NULL,
+  `CondicionImpuesto` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `rutas` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `salida` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdProveedor` INT DEFAULT 0,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `Fecha` DATETIME NULL,
+  `Hora` VARCHAR(20) DEFAULT NULL,
+  `Condicion` VARCHAR(255) DEFAULT NULL,
+  `Estado` VARCHAR(255) DEFAULT NULL,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `SubTotal` DOUBLE DEFAULT 0,
+  `DescTotal` DOUBLE DEFAULT 0,
+  `Exento` DOUBLE DEFAULT 0,
+  `Gravado` DOUBLE DEFAULT 0,
+  `ImpVenta` DOUBLE DEFAULT 0,
+  `Total` DOUBLE DEFAULT 0,
+  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
+  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
+  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
+  `CodigoPago` VARCHAR(255) DEFAULT NULL,
+  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `Nota` TEXT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `salidadetalle` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `Cantidad` DOUBLE DEFAULT 0,
+  `Precio` DOUBLE DEFAULT 0,
+  `Impuesto` DOUBLE DEFAULT 0,
+  `Descuento` DOUBLE DEFAULT 0,
+  `MontoDescuento` DOUBLE DEFAULT 0,
+  `TotalLinea` DOUBLE DEFAULT 0,
+  `IdSalida` INT DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `temp` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Estado` INT DEFAULT 0,
+  `IdMesa` INT DEFAULT 0,
+  `IdZona` INT DEFAULT 0,
+  `IdMesero` INT DEFAULT 0,
+  `Total` DOUBLE DEFAULT 0,
+  `Fecha` DATETIME NULL,
+  `Nota` TEXT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `tempdetalle` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdTemp` INT DEFAULT 0,
+  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `Detalle` VARCHAR(255) DEFAULT NULL,
+  `Cantidad` DOUBLE DEFAULT 0,
+  `Precio` DOUBLE DEFAULT 0,
+  `Impuesto` DOUBLE DEFAULT 0,
+  `Descuento` DOUBLE DEFAULT 0,
+  `MontoDescuento` DOUBLE DEFAULT 0,
+  `TotalLinea` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `terminales` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `NombreEquipo` VARCHAR(255) DEFAULT NULL,
+  `Impresora` VARCHAR(255) DEFAULT NULL,
+  `IdBodega` INT DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `tipodocumentos` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `tipoidentificacion` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `tipoprecio` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `tipousuario` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `tiquete` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdCliente` INT DEFAULT 0,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `Fecha` DATETIME NULL,
+  `Condicion` VARCHAR(255) DEFAULT NULL,
+  `Estado` VARCHAR(255) DEFAULT NULL,
+  `SubTotal` DOUBLE DEFAULT 0,
+  `DescTotal` DOUBLE DEFAULT 0,
+  `Exento` DOUBLE DEFAULT 0,
+  `Gravado` DOUBLE DEFAULT 0,
+  `ImpVenta` DOUBLE DEFAULT 0,
+  `Total` DOUBLE DEFAULT 0,
+  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
+  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
+  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
+  `CodigoPago` VARCHAR(255) DEFAULT NULL,
+  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `ActividadEmisor` VARCHAR(255) DEFAULT NULL,
+  `ActividadReceptor` VARCHAR(255) DEFAULT NULL,
+  `Hora` VARCHAR(20) DEFAULT NULL,
+  `IdCaja` INT DEFAULT 0,
+  `IdCajero` INT DEFAULT 0,
+  `ImpServ` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `tiquetedetalle` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `IdTiquete` INT DEFAULT 0,
+  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `Cantidad` DOUBLE DEFAULT 0,
+  `Precio` DOUBLE DEFAULT 0,
+  `Impuesto` DOUBLE DEFAULT 0,
+  `Descuento` DOUBLE DEFAULT 0,
+  `MontoDescuento` DOUBLE DEFAULT 0,
+  `TotalLinea` DOUBLE DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `unidadmedida` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `usuarios` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Clave` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Tipo` INT DEFAULT 0,
+  `Parametros` TINYINT(1) DEFAULT 0,
+  `Facturacion` TINYINT(1) DEFAULT 0,
+  `Compras` TINYINT(1) DEFAULT 0,
+  `Inventario` TINYINT(1) DEFAULT 0,
+  `Clientes` TINYINT(1) DEFAULT 0,
+  `Proveedores` TINYINT(1) DEFAULT 0,
+  `Estimados` TINYINT(1) DEFAULT 0,
+  `CuentasXcobrar` TINYINT(1) DEFAULT 0,
+  `CuentasXpagar` TINYINT(1) DEFAULT 0,
+  `ReportesCompras` TINYINT(1) DEFAULT 0,
+  `ReportesInventario` TINYINT(1) DEFAULT 0,
+  `ReportesVentas` TINYINT(1) DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `zonas` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
+  `Nombre` VARCHAR(255) DEFAULT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- Seed rows: only rows the programs read by a fixed id or compare by name and cannot create themselves.
+-- Empresa, Hacienda, configuracion and Encabezados hold one row each (Id=1); fill them in for the real business.
+INSERT INTO `empresa` (`Id`, `NombreComercial`, `CodigoPais`, `Pais`, `CasaMatriz`, `Terminal`) VALUES (1, '', '506', 'Costa Rica', '001', '00001');
+INSERT INTO `hacienda` (`Id`, `EnvioXml`) VALUES (1, 0);
+INSERT INTO `configuracion` (`Id`, `HttpURL`, `ModoUso`, `ImpresoraCocina`, `Medida`) VALUES (1, '', 1, '', '80MM');
+INSERT INTO `encabezados` (`Id`, `Medida`) VALUES (1, '80MM');
+-- Currencies: Id 1 colones, Id 2 dollars (TipoCambio of Id 2 is refreshed by 007 at start-up).
+INSERT INTO `codigomoneda` (`Id`, `Nombre`, `TipoCambio`) VALUES (1, 'CRC', 1), (2, 'USD', 1);
+INSERT INTO `tipodocumentos` (`Id`, `Nombre`) VALUES
+ (1, 'Factura electrónica'), (2, 'Nota de débito electrónica'), (3, 'Nota de crédito electrónica'), (4, 'Tiquete electrónico');
+-- Payment methods: the names are the texts 001 Invoice.AsignarMedioPago and 007 frmCierreDeCaja compare (Id = Hacienda code).
+INSERT INTO `mediospago` (`Id`, `Nombre`) VALUES
+ (1, 'Efectivo'), (2, 'Tarjeta'), (3, 'Cheque'), (4, 'Transferencia – depósito bancario'),
+ (5, 'Recaudado por terceros'), (6, 'SINPE MOVIL'), (7, 'Plataforma Digital');
+-- Reference codes (Id = Hacienda code; the sale forms offer 1, 2, 4 and 7).
+INSERT INTO `codigosreferencia` (`Id`, `Nombre`) VALUES
+ (1, 'Anula documento de referencia'), (2, 'Corrige texto del documento de referencia'),
+ (3, 'Corrige monto'), (4, 'Referencia a otro documento'), (5, 'Sustituye comprobante provisional por contingencia'),
+ (6, 'Devolución de mercadería'), (7, 'Sustituye comprobante electrónico'), (8, 'Factura Endosada'),
+ (9, 'Nota de crédito financiera'), (10, 'Nota de débito financiera'), (11, 'Proveedor no domiciliado'),
+ (12, 'Crédito por exoneración posterior a la facturación'), (99, 'Otros');
+INSERT INTO `condicionesventa` (`Id`, `Nombre`) VALUES (1, 'Contado'), (2, 'Crédito');
+INSERT INTO `tipoidentificacion` (`Id`, `Nombre`) VALUES
+ (1, 'Cédula Física'), (2, 'Cédula Jurídica'), (3, 'DIMEX'), (4, 'NITE'), (5, 'Extranjero No Domiciliado'), (6, 'No Contribuyente');
+INSERT INTO `tipoprecio` (`Id`, `Nombre`) VALUES (1, 'Precio 1'), (2, 'Precio 2'), (3, 'Precio 3');
+INSERT INTO `tipousuario` (`Id`, `Nombre`) VALUES (1, 'Administrador'), (2, 'Supervisor'), (3, 'Cajero');
+-- Client 1 is the generic client the sale forms load on every new sale (tiquete only).
+INSERT INTO `clientes` (`Id`, `NombreComercial`, `Representante`, `Cedula`, `TipoCedula`, `MedioPago`, `Condicion`, `Precio`, `Plazo`, `CreditoMaximo`, `Exoneracion`)
+ VALUES (1, 'CLIENTE GENERICO', 'CLIENTE GENERICO', '', 'Cédula Física', 'Efectivo', 'Contado', 'Precio 1', '0', 0, 0);
