@@ -1,8 +1,13 @@
-' Test helper: answers the message boxes that the forms open, so a test can run a form's own code unattended.
+' Test helper: answers the message boxes (Yes/OK) and file dialogs (with Archivo) that the forms open,
+' so a test can run a form's own code unattended. It reaches into Mono's dialog forms by reflection.
+Imports System.Reflection
+
 Public Class Dialogs
     Implements IDisposable
     Public ReadOnly Textos As New List(Of String)
+    Public Archivo As String
     Private ReadOnly reloj As New Timer With {.Interval = 50}
+    Private Const Privado = BindingFlags.Instance Or BindingFlags.NonPublic
 
     Public Sub New()
         AddHandler reloj.Tick, AddressOf Cerrar
@@ -12,10 +17,14 @@ Public Class Dialogs
     Private Sub Cerrar(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType().Name = "MessageBoxForm" Then
-                Dim msg = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                Textos.Add(If(msg Is Nothing, f.Text, CStr(msg.GetValue(f))))
+                Textos.Add(CStr(f.GetType().GetField("msgbox_text", Privado).GetValue(f)))
                 f.DialogResult = DialogResult.Yes
                 f.Close()
+            ElseIf f.GetType().Name = "DialogForm" Then
+                Dim dialogo = f.GetType().GetField("owner", Privado).GetValue(f)
+                Dim tipo = GetType(FileDialog)
+                CType(tipo.GetField("fileNameComboBox", Privado).GetValue(dialogo), ComboBox).Text = Archivo
+                CType(tipo.GetField("openSaveButton", Privado).GetValue(dialogo), Button).PerformClick()
             End If
         Next
     End Sub

@@ -3,7 +3,7 @@ Imports System.IO
 Module modFunciones
     Public Server, User, Pass, Port, Bd As String
     Public Ruta, RutaXML, RutaXMLR, RutaDump As String
-    Public chck1, chck2, chck3 As String
+    Public chck1 As String = "False", chck2 As String = "False", chck3 As String = "False"
     Public Sub LeerArchivo()
         If File.Exists(My.Application.Info.DirectoryPath + "\Backup.txt") Then
             Dim reader As TextReader = New StreamReader(My.Application.Info.DirectoryPath + "\Backup.txt")
