@@ -103,14 +103,13 @@ namespace DownloadGmail
             timer.Elapsed += TimerElapsed;
             timer.Start();
 
-            // Cambia o intervalo do timer para 3600000 ms (1 hora)
-            timer.Interval = Convert.ToDouble("3600000");
-
             Console.ReadLine();
         }
 
         public static void TimerElapsed(object sender, ElapsedEventArgs e)
         {
+            // Cambia o intervalo do timer para 3600000 ms (1 hora)
+            ((Timer)sender).Interval = Convert.ToDouble("3600000");
             DateTime eventTime = e.SignalTime;
             ConexionDB.LeerConfiguracion();
             BuscarDatosGmail();
@@ -153,6 +152,7 @@ namespace DownloadGmail
             string executablePath = My.MyProject.Application.Info.DirectoryPath;
             string archivos = "Email\\";
             string outputPath = Path.Combine(executablePath, archivos);
+            Directory.CreateDirectory(outputPath);
 
             Console.Clear();
 
@@ -237,7 +237,7 @@ namespace DownloadGmail
                     var Derecha = 6;
                     int des = Derecha - longitud;
                     des = Derecha - longitud;
-                    Numero = Numero.PadRight(des + longitud, '\0');
+                    Numero = Numero.PadRight(des + longitud);
 
                     longitud = from.Length;
                     Derecha = 40;
