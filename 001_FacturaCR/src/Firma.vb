@@ -32,7 +32,8 @@ Public Class Firma
         End If
 
         Dim xmlDoc As New XmlDocument()
-        xmlDoc.PreserveWhitespace = True
+        ' Sin PreserveWhitespace: el firmado queda sin espacios entre elementos, asi su firma sigue
+        ' valiendo cuando se vuelve a cargar el XML (Procesa lo carga sin preservar espacios).
         xmlDoc.Load(pathXml & "_01_SF.xml")
 
         Dim idFirma As String = "Signature-" & Guid.NewGuid().ToString()
@@ -136,12 +137,7 @@ Public Class Firma
 
     Private Function SerieDecimal(cert As X509Certificate2) As String
         ' El numero de serie viene en hexadecimal (big endian); XAdES lo pide en decimal.
-        Dim hex As String = cert.SerialNumber
-        Dim valor As New System.Numerics.BigInteger(0)
-        For Each c As Char In hex
-            valor = valor * 16 + Convert.ToInt32(c.ToString(), 16)
-        Next
-        Return valor.ToString()
+        Return New Org.BouncyCastle.Math.BigInteger(cert.SerialNumber, 16).ToString()
     End Function
 
     Private Sub CargarCertificadoP12(ruta As String, pin As String, ByRef cert As X509Certificate2, ByRef llave As RSA)
