@@ -125,6 +125,11 @@ CREATE TABLE `clientes` (
   `TipoCedula` VARCHAR(255) DEFAULT NULL,
   `Telefono` VARCHAR(255) DEFAULT NULL,
   `CorreoElectronico` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `Condicion` VARCHAR(255) DEFAULT NULL,
+  `Precio` VARCHAR(50) DEFAULT NULL,
+  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `CreditoMaximo` DOUBLE DEFAULT 0,
   `Direccion` TEXT NULL,
   `Exoneracion` TINYINT(1) DEFAULT 0,
   `TipoDocumentoEX` VARCHAR(255) DEFAULT NULL,
@@ -132,14 +137,9 @@ CREATE TABLE `clientes` (
   `Articulo` VARCHAR(255) DEFAULT NULL,
   `Inciso` VARCHAR(255) DEFAULT NULL,
   `CodigoInstitucion` VARCHAR(255) DEFAULT NULL,
-  `FechaEmisionEX` DATETIME NULL,
+  `FechaEmisionEX` VARCHAR(30) DEFAULT NULL,
   `TarifaExonerada` DOUBLE DEFAULT 0,
   `CodigoActividad` VARCHAR(255) DEFAULT NULL,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
-  `Condicion` VARCHAR(255) DEFAULT NULL,
-  `Precio` VARCHAR(50) DEFAULT NULL,
-  `Plazo` VARCHAR(255) DEFAULT NULL,
-  `CreditoMaximo` DOUBLE DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -636,31 +636,31 @@ CREATE TABLE `productos` (
   `Codigo` VARCHAR(50) NOT NULL,
   `Detalle` VARCHAR(255) DEFAULT NULL,
   `Cabys` VARCHAR(255) DEFAULT NULL,
+  `Costo` DOUBLE DEFAULT 0,
+  `Utilidad1` DOUBLE DEFAULT 0,
+  `Utilidad2` DOUBLE DEFAULT 0,
+  `Utilidad3` DOUBLE DEFAULT 0,
+  `Tarifa` DOUBLE DEFAULT 0,
+  `Precio1` DOUBLE DEFAULT 0,
+  `Precio2` DOUBLE DEFAULT 0,
+  `Precio3` DOUBLE DEFAULT 0,
+  `Pvp` DOUBLE DEFAULT 0,
+  `Existencia` DOUBLE DEFAULT 0,
+  `Minimo` DOUBLE DEFAULT 0,
+  `Maximo` DOUBLE DEFAULT 0,
+  `Descuento` DOUBLE DEFAULT 0,
+  `Factsinexistencia` INT DEFAULT 0,
+  `Estado` INT DEFAULT 1,
   `UnidadMedida` VARCHAR(255) DEFAULT NULL,
   `CodigoTarifa` VARCHAR(255) DEFAULT NULL,
   `CodigoImpuesto` VARCHAR(255) DEFAULT NULL,
   `CodigoPs` VARCHAR(255) DEFAULT NULL,
-  `RegistroMedicamento` VARCHAR(255) DEFAULT NULL,
-  `FormaFarmaceutica` VARCHAR(255) DEFAULT NULL,
-  `Existencia` DOUBLE DEFAULT 0,
-  `Tarifa` DOUBLE DEFAULT 0,
-  `Costo` DOUBLE DEFAULT 0,
-  `Precio1` DOUBLE DEFAULT 0,
-  `Precio2` DOUBLE DEFAULT 0,
-  `Precio3` DOUBLE DEFAULT 0,
-  `Utilidad1` DOUBLE DEFAULT 0,
-  `Utilidad2` DOUBLE DEFAULT 0,
-  `Utilidad3` DOUBLE DEFAULT 0,
-  `Pvp` DOUBLE DEFAULT 0,
-  `IdCategoria` INT DEFAULT 0,
   `IdProveedor` INT DEFAULT 0,
-  `Minimo` DOUBLE DEFAULT 0,
-  `Maximo` DOUBLE DEFAULT 0,
-  `Descuento` DOUBLE DEFAULT 0,
-  `Factsinexistencia` TINYINT(1) DEFAULT 0,
-  `Estado` INT DEFAULT 1,
+  `IdCategoria` INT DEFAULT 0,
   `Peso` DOUBLE DEFAULT 0,
   `Foto` TEXT NULL,
+  `RegistroMedicamento` VARCHAR(255) DEFAULT NULL,
+  `FormaFarmaceutica` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Codigo`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -906,3 +906,11 @@ INSERT INTO `tipousuario` (`Id`, `Nombre`) VALUES (1, 'Administrador'), (2, 'Sup
 -- Client 1 is the generic client the sale forms load on every new sale (tiquete only).
 INSERT INTO `clientes` (`Id`, `NombreComercial`, `Representante`, `Cedula`, `TipoCedula`, `MedioPago`, `Condicion`, `Precio`, `Plazo`, `CreditoMaximo`, `Exoneracion`)
  VALUES (1, 'CLIENTE GENERICO', 'CLIENTE GENERICO', '', 'Cédula Física', 'Efectivo', 'Contado', 'Precio 1', '0', 0, 0);
+-- User 1 is the administrator (007 frmRegistroUsuarios edits only its name and password; it cannot add users).
+-- Log in with ADMIN / ADMIN and change the password at once.
+INSERT INTO `usuarios` (`Id`, `Nombre`, `Tipo`, `Clave`, `Parametros`, `Facturacion`, `Compras`, `Inventario`, `Clientes`, `Proveedores`,
+ `Estimados`, `CuentasXcobrar`, `CuentasXpagar`, `ReportesCompras`, `ReportesInventario`, `ReportesVentas`)
+ VALUES (1, 'ADMIN', 1, 'ADMIN', 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1);
+-- 007 has no form to add warehouses or cashiers: one of each, for the terminal register and the cashier choice.
+INSERT INTO `bodegas` (`Id`, `Nombre`) VALUES (1, 'PRINCIPAL');
+INSERT INTO `cajeros` (`Id`, `Nombre`, `Cedula`, `Telefono`) VALUES (1, 'CAJERO 1', '', '');
