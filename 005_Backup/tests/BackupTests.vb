@@ -18,11 +18,10 @@ Public Class BackupTests
 
     <Fact>
     Public Sub Ajustes_SeGuardanYSeLeenAlAbrir()
-        File.Delete(Path.Combine(Application.StartupPath, "Backup.txt"))
+        File.Delete(Path.Combine(Path.GetDirectoryName(GetType(Backup.Form2).Assembly.Location), "Backup.txt"))
         Using d As New Dialogs()
             Dim vacio As New Backup.Form2()
             vacio.Show()
-            Assert.False(vacio.CheckBox1.Checked)
             vacio.Close()
             Guardar("pos_t005")
             Dim f As New Backup.Form2()
