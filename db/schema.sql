@@ -5,6 +5,7 @@
 -- Load: mysql pos < db/schema.sql  (db/setup.sh does it).
 SET NAMES utf8mb4;
 
+-- read/written by: frmAbonoCompra, frmCompraXml, frmListaComprasCredito, frmPagoFacturasCompra
 CREATE TABLE `abonocompra` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCompra` INT DEFAULT 0,
@@ -19,6 +20,7 @@ CREATE TABLE `abonocompra` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: RevisorConsecutividad, frmAbonoFactura, frmFactura.3, frmGestionTactil.4, frmListaFacturasCredito, frmPagoFacturasVenta and 1 more
 CREATE TABLE `abonoventa` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdFactura` INT DEFAULT 0,
@@ -33,6 +35,7 @@ CREATE TABLE `abonoventa` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmAbrirCajon
 CREATE TABLE `abrircajon` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Fecha` DATETIME NULL,
@@ -42,6 +45,7 @@ CREATE TABLE `abrircajon` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRegistroActividadEmisor
 CREATE TABLE `actividadesemisor` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Codigo` VARCHAR(255) DEFAULT NULL,
@@ -49,6 +53,7 @@ CREATE TABLE `actividadesemisor` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmFactura.5, frmGestionTactil.7, frmRegistroActividadReceptor, frmRestaurante.8
 CREATE TABLE `actividadesreceptor` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCliente` INT DEFAULT 0,
@@ -57,6 +62,7 @@ CREATE TABLE `actividadesreceptor` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ConsultasSQL, frmAperturaDeCaja, frmCierreDeCaja
 CREATE TABLE `arqueocajas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `EstadoCaja` VARCHAR(255) DEFAULT NULL,
@@ -82,12 +88,16 @@ CREATE TABLE `arqueocajas` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRegistroTerminales
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `bodegas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmListaCabys
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `cabys` (
   `Codigo` VARCHAR(50) NOT NULL,
   `Detalle` VARCHAR(255) DEFAULT NULL,
@@ -95,6 +105,8 @@ CREATE TABLE `cabys` (
   PRIMARY KEY (`Codigo`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ConsultasSQL, frmAperturaDeCaja, frmCierreDeCaja, frmSelelecionarCajero
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `cajeros` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
@@ -103,6 +115,8 @@ CREATE TABLE `cajeros` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ConsultasSQL, frmGestionTactil.3, frmListaCategorias, frmRestaurante.3
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `categorias` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
@@ -110,6 +124,9 @@ CREATE TABLE `categorias` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ConsultasSQL
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
+-- only ConsultasSQL.BuscarEstadoDeCaja(_old) reads it (IdCaja, EstadoCaja), and nothing calls those subs.
 CREATE TABLE `cierrecajas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCaja` INT DEFAULT 0,
@@ -117,6 +134,7 @@ CREATE TABLE `cierrecajas` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ConsultasSQL, Invoice, frmCorreosDocumentos, frmGestionTactil.5, frmImprimirDocumentoEstimado, frmImprimirDocumentoVenta and 15 more
 CREATE TABLE `clientes` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `NombreComercial` VARCHAR(255) DEFAULT NULL,
@@ -143,6 +161,7 @@ CREATE TABLE `clientes` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ExchangeRate, Invoice, frmEstimado, frmFactura.2, frmGestionTactil.2, frmRestaurante.2
 CREATE TABLE `codigomoneda` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
@@ -150,13 +169,18 @@ CREATE TABLE `codigomoneda` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmGestionTactil.3, frmListaPlus, frmRestaurante.2, frmRestaurante.3
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `codigoplus` (
+  `Id` INT NOT NULL AUTO_INCREMENT,
   `Codigo` VARCHAR(50) NOT NULL,
   `Detalle` VARCHAR(255) DEFAULT NULL,
   `Foto` TEXT NULL,
-  PRIMARY KEY (`Codigo`)
+  PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmBuscarXmlCompra, frmCompraXml, frmListaCodigosXproveedor, frmListaXmlCompra, frmRevizarCabys, frmVerXmlCompra
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `codigoproveedor` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdProveedor` INT DEFAULT 0,
@@ -165,12 +189,14 @@ CREATE TABLE `codigoproveedor` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmEstimado, frmFactura.2, frmGestionTactil.2, frmRestaurante.2
 CREATE TABLE `codigosreferencia` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmAbonoCompra, frmCompraXml, frmEtiquetaXcompra, frmGraficoComprasXfecha, frmImprimirDocumentoCompra, frmListaComprasCredito and 5 more
 CREATE TABLE `compra` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Estado` VARCHAR(255) DEFAULT NULL,
@@ -196,6 +222,7 @@ CREATE TABLE `compra` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmCompraXml, frmEtiquetaXcompra, frmImprimirDocumentoCompra, frmReporteComprasXiva
 CREATE TABLE `compradetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCompra` INT DEFAULT 0,
@@ -209,6 +236,7 @@ CREATE TABLE `compradetalle` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmCompraXml
 CREATE TABLE `compraxml` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCompra` INT DEFAULT 0,
@@ -218,12 +246,14 @@ CREATE TABLE `compraxml` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRegistroClientes, frmRegistroProveedores
 CREATE TABLE `condicionesventa` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ConsultasSQL, frmConfiguracionTPV
 CREATE TABLE `configuracion` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `HttpURL` VARCHAR(255) DEFAULT NULL,
@@ -233,6 +263,8 @@ CREATE TABLE `configuracion` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmImprimirDocumentoCompra
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `cotizacion` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdProveedor` INT DEFAULT 0,
@@ -258,6 +290,8 @@ CREATE TABLE `cotizacion` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmImprimirDocumentoCompra
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `cotizaciondetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdProducto` VARCHAR(255) DEFAULT NULL,
@@ -271,6 +305,7 @@ CREATE TABLE `cotizaciondetalle` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: Configuracion, ConsultasSQL
 CREATE TABLE `empresa` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `CodigoBarrio` VARCHAR(255) DEFAULT NULL,
@@ -303,6 +338,8 @@ CREATE TABLE `empresa` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ConsultasSQL
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `encabezados` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Encabezado1` VARCHAR(255) DEFAULT NULL,
@@ -321,6 +358,7 @@ CREATE TABLE `encabezados` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmCorreosDocumentos, frmEstimado, frmFactura.5, frmImprimirDocumentoEstimado, frmListaEstimados, frmMenuEstimados
 CREATE TABLE `estimado` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCliente` INT DEFAULT 0,
@@ -346,6 +384,7 @@ CREATE TABLE `estimado` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmCorreosDocumentos, frmEstimado, frmFactura.5, frmImprimirDocumentoEstimado
 CREATE TABLE `estimadodetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdProducto` VARCHAR(255) DEFAULT NULL,
@@ -359,12 +398,14 @@ CREATE TABLE `estimadodetalle` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRegistroClientes
 CREATE TABLE `exoneracion` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ConsultasSQL, Invoice, frmAbonoFactura, frmCierreDeCaja, frmFactura.5, frmGestionTactil.5 and 10 more
 CREATE TABLE `factura` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCliente` INT DEFAULT 0,
@@ -392,6 +433,7 @@ CREATE TABLE `factura` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: Invoice, frmFactura.5, frmGestionTactil.5, frmImprimirDocumentoVenta, frmReporteVentasXiva, frmRestaurante.6
 CREATE TABLE `facturadetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdFactura` INT DEFAULT 0,
@@ -405,6 +447,7 @@ CREATE TABLE `facturadetalle` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ConsultasSQL, EnviaCorreoElectronico, Invoice, RevisorConsecutividad, frmCorreosVentas, frmFactura.2 and 5 more
 CREATE TABLE `facturaelectronica` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `ClaveHacienda` VARCHAR(255) DEFAULT NULL,
@@ -422,6 +465,8 @@ CREATE TABLE `facturaelectronica` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ConsultasSQL, FrmDescargaCorreos, Module1.Designer.cs, frmCorreosDocumentos, frmCorreosVentas
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `hacienda` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `CorreoElectronicoRecepcion` VARCHAR(255) DEFAULT NULL,
@@ -440,12 +485,15 @@ CREATE TABLE `hacienda` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRegistroProductos
 CREATE TABLE `impuestos` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Tarifa` DOUBLE DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmImprimirDocumentoCompra
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `ingreso` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdProveedor` INT DEFAULT 0,
@@ -471,6 +519,8 @@ CREATE TABLE `ingreso` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmImprimirDocumentoCompra
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `ingresodetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdProducto` VARCHAR(255) DEFAULT NULL,
@@ -484,12 +534,14 @@ CREATE TABLE `ingresodetalle` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRegistroClientes
 CREATE TABLE `institucion` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: FrmReporteInventarioUtilidad, frmCompraXml, frmFactura.3, frmGestionTactil.4, frmRestaurante.4
 CREATE TABLE `kardex` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdProducto` VARCHAR(255) DEFAULT NULL,
@@ -505,12 +557,14 @@ CREATE TABLE `kardex` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmAbonoCompra, frmAbonoFactura, frmEstimado, frmFactura.2, frmGestionTactil.2, frmPagoFacturasCompra and 4 more
 CREATE TABLE `mediospago` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRestaurante.2, frmRestaurante.3, frmRestaurante.7, frmSaleccionarMesa
 CREATE TABLE `mesas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Estado` INT DEFAULT 0,
@@ -520,12 +574,15 @@ CREATE TABLE `mesas` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmSaleccionarMesero
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `meseros` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: Invoice, frmCierreDeCaja, frmFactura.5, frmGestionTactil.5, frmImprimirDocumentoVenta, frmListaFacturaElectronica and 2 more
 CREATE TABLE `notacredito` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCliente` INT DEFAULT 0,
@@ -553,6 +610,7 @@ CREATE TABLE `notacredito` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: Invoice, frmFactura.5, frmGestionTactil.5, frmImprimirDocumentoVenta, frmRestaurante.6
 CREATE TABLE `notacreditodetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdNotaCredito` INT DEFAULT 0,
@@ -566,6 +624,7 @@ CREATE TABLE `notacreditodetalle` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmFactura.5, frmGestionTactil.5, frmImprimirDocumentoVenta, frmRestaurante.6
 CREATE TABLE `notadebito` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCliente` INT DEFAULT 0,
@@ -593,6 +652,7 @@ CREATE TABLE `notadebito` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmFactura.5, frmGestionTactil.5, frmImprimirDocumentoVenta, frmRestaurante.6
 CREATE TABLE `notadebitodetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdNotaDebito` INT DEFAULT 0,
@@ -606,6 +666,7 @@ CREATE TABLE `notadebitodetalle` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmPagoFacturasVenta
 CREATE TABLE `pagocliente` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Fecha` DATETIME NULL,
@@ -616,6 +677,7 @@ CREATE TABLE `pagocliente` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmPagoFacturasCompra
 CREATE TABLE `pagoproveedor` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Fecha` DATETIME NULL,
@@ -626,12 +688,14 @@ CREATE TABLE `pagoproveedor` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRegistroClientes, frmRegistroProveedores
 CREATE TABLE `plazos` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Dias` VARCHAR(50) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ConsultasSQL, FrmReporteInventarioUtilidad, Invoice, RevisorConsecutividad, frmBuscarXmlCompra, frmCompraXml and 30 more
 CREATE TABLE `productos` (
   `Codigo` VARCHAR(50) NOT NULL,
   `Detalle` VARCHAR(255) DEFAULT NULL,
@@ -664,6 +728,7 @@ CREATE TABLE `productos` (
   PRIMARY KEY (`Codigo`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ConsultasSQL, frmBuscarXmlCompra, frmCompraXml, frmImprimirDocumentoCompra, frmListaCodigosXproveedor, frmListaComprasCredito and 11 more
 CREATE TABLE `proveedores` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Cedula` VARCHAR(255) DEFAULT NULL,
@@ -680,6 +745,7 @@ CREATE TABLE `proveedores` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: ConsultaDeCompras
 CREATE TABLE `respuestas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Clave` VARCHAR(255) DEFAULT NULL,
@@ -702,12 +768,15 @@ CREATE TABLE `respuestas` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRegistroRutas
 CREATE TABLE `rutas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmImprimirDocumentoCompra
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `salida` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdProveedor` INT DEFAULT 0,
@@ -733,6 +802,8 @@ CREATE TABLE `salida` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmImprimirDocumentoCompra
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `salidadetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdProducto` VARCHAR(255) DEFAULT NULL,
@@ -746,6 +817,7 @@ CREATE TABLE `salidadetalle` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRestaurante.3, frmRestaurante.7, frmSaleccionarMesa
 CREATE TABLE `temp` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Estado` INT DEFAULT 0,
@@ -758,6 +830,7 @@ CREATE TABLE `temp` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRestaurante.7
 CREATE TABLE `tempdetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdTemp` INT DEFAULT 0,
@@ -772,6 +845,7 @@ CREATE TABLE `tempdetalle` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmAperturaDeCaja, frmCierreDeCaja, frmRegistroTerminales, frmReporteVentasXcaja
 CREATE TABLE `terminales` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
@@ -781,30 +855,35 @@ CREATE TABLE `terminales` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmEstimado, frmFactura.2, frmGestionTactil.2, frmRestaurante.2
 CREATE TABLE `tipodocumentos` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRegistroClientes, frmRegistroClientesNuevo, frmRegistroProveedores
 CREATE TABLE `tipoidentificacion` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRegistroClientes
 CREATE TABLE `tipoprecio` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRegistroUsuarios
 CREATE TABLE `tipousuario` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: Invoice, frmCierreDeCaja, frmFactura.5, frmGestionTactil.5, frmImprimirDocumentoVenta, frmListaFacturaElectronica and 5 more
 CREATE TABLE `tiquete` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCliente` INT DEFAULT 0,
@@ -832,6 +911,7 @@ CREATE TABLE `tiquete` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: Invoice, frmFactura.5, frmGestionTactil.5, frmImprimirDocumentoVenta, frmReporteVentasXiva, frmRestaurante.6
 CREATE TABLE `tiquetedetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdTiquete` INT DEFAULT 0,
@@ -845,12 +925,14 @@ CREATE TABLE `tiquetedetalle` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmRegistroProductos
 CREATE TABLE `unidadmedida` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmLoginAdministracion, frmRegistroUsuarios
 CREATE TABLE `usuarios` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Clave` VARCHAR(255) DEFAULT NULL,
@@ -871,6 +953,8 @@ CREATE TABLE `usuarios` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- read/written by: frmSaleccionarMesa
+-- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `zonas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
@@ -914,3 +998,25 @@ INSERT INTO `usuarios` (`Id`, `Nombre`, `Tipo`, `Clave`, `Parametros`, `Facturac
 -- 007 has no form to add warehouses or cashiers: one of each, for the terminal register and the cashier choice.
 INSERT INTO `bodegas` (`Id`, `Nombre`) VALUES (1, 'PRINCIPAL');
 INSERT INTO `cajeros` (`Id`, `Nombre`, `Cedula`, `Telefono`) VALUES (1, 'CAJERO 1', '', '');
+-- Catalogues the product, client and supplier forms load into combo boxes and select item 0 of (an empty table
+-- makes them throw). Ids map to Hacienda codes in the code: impuestos.Tarifa to CodigoTarifa in
+-- frmRegistroProductos.VerificarImpuestos; exoneracion Id 1-11 = "01"-"11", Id 12 = "99"; institucion Id 1-12 =
+-- "01"-"12", Id 13 = "99" (frmRegistroClientes). "Unid" is the unit the sale forms refuse fractions for.
+INSERT INTO `impuestos` (`Id`, `Tarifa`) VALUES (1, 13), (2, 0), (3, 0.5), (4, 1), (5, 2), (6, 4);
+INSERT INTO `unidadmedida` (`Id`, `Nombre`) VALUES (1, 'Unid'), (2, 'Sp'), (3, 'kg'), (4, 'L'), (5, 'm');
+INSERT INTO `plazos` (`Id`, `Dias`) VALUES (1, '0'), (2, '8'), (3, '15'), (4, '30'), (5, '60'), (6, '90');
+INSERT INTO `exoneracion` (`Id`, `Nombre`) VALUES
+ (1, 'Compras autorizadas por la Dirección General de Tributación'), (2, 'Ventas exentas a diplomáticos'),
+ (3, 'Autorizado por Ley especial'), (4, 'Exenciones Dirección General de Hacienda Autorización Local Genérica'),
+ (5, 'Exenciones Transitorio V (servicios de ingeniería, arquitectura, topografía obra civil)'),
+ (6, 'Servicios turísticos inscritos ante el Instituto Costarricense de Turismo (ICT)'),
+ (7, 'Transitorio XVII (Recolección, Clasificación, almacenamiento de Reciclaje y reutilizable)'),
+ (8, 'Exoneración a Zona Franca'), (9, 'Exoneración de servicios complementarios para la exportación'),
+ (10, 'Órgano de las corporaciones municipales'),
+ (11, 'Exenciones Dirección General de Hacienda Autorización de Impuesto Local Concreta'), (12, 'Otros');
+INSERT INTO `institucion` (`Id`, `Nombre`) VALUES
+ (1, 'Ministerio de Hacienda'), (2, 'Ministerio de Relaciones Exteriores y Culto'), (3, 'Ministerio de Agricultura y Ganadería'),
+ (4, 'Ministerio de Economía, Industria y Comercio'), (5, 'Cruz Roja Costarricense'), (6, 'Benemérito Cuerpo de Bomberos de Costa Rica'),
+ (7, 'Asociación Obras del Espíritu Santo'), (8, 'Federación Cruzada Nacional de Protección al Anciano (FECRUNAPA)'),
+ (9, 'Escuela de Agricultura de la Región Húmeda (EARTH)'), (10, 'Instituto Centroamericano de Administración de Empresas (INCAE)'),
+ (11, 'Junta de Protección Social (JPS)'), (12, 'Autoridad Reguladora de los Servicios Públicos (ARESEP)'), (13, 'Otros');
