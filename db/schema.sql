@@ -308,19 +308,6 @@ CREATE TABLE `cotizaciondetalle` (
 -- read/written by: Configuracion, ConsultasSQL
 CREATE TABLE `empresa` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `CodigoBarrio` VARCHAR(255) DEFAULT NULL,
-  `Barrio` VARCHAR(255) DEFAULT NULL,
-  `CodigoDistrito` VARCHAR(255) DEFAULT NULL,
-  `Distrito` VARCHAR(255) DEFAULT NULL,
-  `CodigoCanton` VARCHAR(255) DEFAULT NULL,
-  `Canton` VARCHAR(255) DEFAULT NULL,
-  `CodigoProvincia` VARCHAR(255) DEFAULT NULL,
-  `Provincia` VARCHAR(255) DEFAULT NULL,
-  `CodigoPais` VARCHAR(255) DEFAULT NULL,
-  `CasaMatriz` VARCHAR(255) DEFAULT NULL,
-  `Terminal` VARCHAR(255) DEFAULT NULL,
-  `CodigoActividad` VARCHAR(255) DEFAULT NULL,
-  `ProveedorSistemas` VARCHAR(255) DEFAULT NULL,
   `NombreComercial` VARCHAR(255) DEFAULT NULL,
   `Representante` VARCHAR(255) DEFAULT NULL,
   `Cedula` VARCHAR(255) DEFAULT NULL,
@@ -333,8 +320,21 @@ CREATE TABLE `empresa` (
   `CorreoElectronico` VARCHAR(255) DEFAULT NULL,
   `Web` VARCHAR(255) DEFAULT NULL,
   `RegistroTributario` VARCHAR(255) DEFAULT NULL,
+  `CodigoBarrio` VARCHAR(255) DEFAULT NULL,
+  `Barrio` VARCHAR(255) DEFAULT NULL,
+  `Distrito` VARCHAR(255) DEFAULT NULL,
+  `CodigoDistrito` VARCHAR(255) DEFAULT NULL,
+  `CodigoCanton` VARCHAR(255) DEFAULT NULL,
+  `Canton` VARCHAR(255) DEFAULT NULL,
+  `CodigoProvincia` VARCHAR(255) DEFAULT NULL,
+  `Provincia` VARCHAR(255) DEFAULT NULL,
+  `CodigoPais` VARCHAR(255) DEFAULT NULL,
   `Pais` VARCHAR(255) DEFAULT NULL,
   `CodigoPostal` VARCHAR(255) DEFAULT NULL,
+  `CasaMatriz` VARCHAR(255) DEFAULT NULL,
+  `Terminal` VARCHAR(255) DEFAULT NULL,
+  `CodigoActividad` VARCHAR(255) DEFAULT NULL,
+  `ProveedorSistemas` VARCHAR(255) DEFAULT NULL,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -447,31 +447,30 @@ CREATE TABLE `facturadetalle` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- read/written by: ConsultasSQL, EnviaCorreoElectronico, Invoice, RevisorConsecutividad, frmCorreosVentas, frmFactura.2 and 5 more
+-- read/written by: ConsultasSQL, EnviaCorreoElectronico, EnvioHacienda, Invoice, RevisorConsecutividad, frmCorreosVentas and 6 more
 CREATE TABLE `facturaelectronica` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `ClaveHacienda` VARCHAR(255) DEFAULT NULL,
-  `ConsecutivoHacienda` VARCHAR(255) DEFAULT NULL,
-  `EnviadoHacienda` VARCHAR(255) DEFAULT NULL,
-  `EstadoEnvio` VARCHAR(255) DEFAULT NULL,
-  `RespuestaHacienda` VARCHAR(255) DEFAULT NULL,
   `ConsecutivoInterno` INT DEFAULT 0,
   `TipoDocumento` INT DEFAULT 0,
-  `EnvioCorreo` INT DEFAULT 0,
   `IdCliente` INT DEFAULT 0,
+  `ConsecutivoHacienda` VARCHAR(255) DEFAULT NULL,
   `FechaRegistro` DATETIME NULL,
+  `EnviadoHacienda` VARCHAR(255) DEFAULT NULL,
+  `EstadoEnvio` VARCHAR(255) DEFAULT NULL,
   `FechaEnvio` DATETIME NULL,
+  `ClaveHacienda` VARCHAR(255) DEFAULT NULL,
+  `RespuestaHacienda` VARCHAR(255) DEFAULT NULL,
   `FechaRespuesta` DATETIME NULL,
+  `EnvioCorreo` INT DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- read/written by: ConsultasSQL, FrmDescargaCorreos, Module1.Designer.cs, frmCorreosDocumentos, frmCorreosVentas
+-- read/written by: ConsultasSQL, DatosAPI, FrmDescargaCorreos, Module1.Designer.cs, frmCorreosDocumentos, frmCorreosVentas
 -- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `hacienda` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `CorreoElectronicoRecepcion` VARCHAR(255) DEFAULT NULL,
   `ClaveCorreo` VARCHAR(255) DEFAULT NULL,
-  `EnvioXml` TINYINT(1) DEFAULT 0,
   `FolderSalida` VARCHAR(255) DEFAULT NULL,
   `CertificadoInstalado` VARCHAR(255) DEFAULT NULL,
   `CertificadoP12` TEXT NULL,
@@ -482,6 +481,7 @@ CREATE TABLE `hacienda` (
   `UrlAccesToken` VARCHAR(255) DEFAULT NULL,
   `ApiClienteId` VARCHAR(255) DEFAULT NULL,
   `Version` VARCHAR(255) DEFAULT NULL,
+  `EnvioXml` TINYINT(1) DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -845,7 +845,7 @@ CREATE TABLE `tempdetalle` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- read/written by: frmAperturaDeCaja, frmCierreDeCaja, frmRegistroTerminales, frmReporteVentasXcaja
+-- read/written by: frmAperturaDeCaja, frmCierreDeCaja, frmLogin, frmRegistroTerminales, frmReporteVentasXcaja
 CREATE TABLE `terminales` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Nombre` VARCHAR(255) DEFAULT NULL,
@@ -932,12 +932,12 @@ CREATE TABLE `unidadmedida` (
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- read/written by: frmLoginAdministracion, frmRegistroUsuarios
+-- read/written by: frmLogin, frmLoginAdministracion, frmRegistroUsuarios
 CREATE TABLE `usuarios` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Clave` VARCHAR(255) DEFAULT NULL,
   `Nombre` VARCHAR(255) DEFAULT NULL,
   `Tipo` INT DEFAULT 0,
+  `Clave` VARCHAR(255) DEFAULT NULL,
   `Parametros` TINYINT(1) DEFAULT 0,
   `Facturacion` TINYINT(1) DEFAULT 0,
   `Compras` TINYINT(1) DEFAULT 0,
