@@ -123,11 +123,10 @@ Public Class frmImportarClientes
             'OJO si los campos son diferentes el proceso fallara 
 
             For Each row As DataGridViewRow In DataGridView1.Rows
-                Dim conexion As New OleDbConnection(ConexionDB.CadenaConexion)
-                ' OleDb ignores parameter names and binds by position, so the Add calls below must
-                ' follow the placeholder order. With no column list, that order must also match
-                ' the column order of the Clientes table.
-                Dim Cmd As New OleDbCommand("INSERT INTO Clientes VALUES(@Id, @NombreComercial, @Representante, @Cedula, @TipoCedula, @Telefono, @CorreoElectronico, @MedioPago, @Condicion, @Precio, @Plazo, @CreditoMaximo, @Direccion)", conexion)
+                Dim conexion As New MySql.Data.MySqlClient.MySqlConnection(ConexionDB.CadenaConexion)
+                ' With no column list, the placeholder order must match the column order of the
+                ' Clientes table.
+                Dim Cmd As New MySql.Data.MySqlClient.MySqlCommand("INSERT INTO Clientes VALUES(@Id, @NombreComercial, @Representante, @Cedula, @TipoCedula, @Telefono, @CorreoElectronico, @MedioPago, @Condicion, @Precio, @Plazo, @CreditoMaximo, @Direccion)", conexion)
                 ' Each cell is looked up by column name, so the sheet's header row must carry
                 ' these exact names. A missing one throws and ends the whole import.
                 Cmd.Parameters.AddWithValue("@Id", row.Cells("Id").Value)

@@ -111,11 +111,10 @@ Public Class frmImportarProductos
         Try
             For Each Row As DataGridViewRow In DataGridView1.Rows
                 ' A new connection is opened and closed for every row.
-                Dim M As New OleDbConnection(ConexionDB.CadenaConexion)
-                ' OleDbCommand binds parameters by position, not by name, so the AddWithValue
-                ' calls must follow the marker order. With no column list, the 28 values must also
-                ' match the order and count of the Productos columns.
-                Dim Comando = New OleDbCommand("INSERT INTO Productos VALUES(@Codigo, @Detalle, @Cabys, @Costo, @Utilidad1, @Utilidad2, @Utilidad3, @Tarifa, @Precio1, @Precio2, @Precio3, @Pvp, @Existencia, @Minimo, @Maximo, @Descuento, @Factsinexistencia, @Estado, @UnidadMedida, @CodigoTarifa, @CodigoImpuesto,  @CodigoPs, @IdProveedor, @IdCategoria, @Peso, @Foto, @RegistroMedicamento, @FormaFarmaceutica)", M)
+                Dim M As New MySqlConnection(ConexionDB.CadenaConexion)
+                ' With no column list, the 28 values must match the order and count of the
+                ' Productos columns.
+                Dim Comando = New MySqlCommand("INSERT INTO Productos VALUES(@Codigo, @Detalle, @Cabys, @Costo, @Utilidad1, @Utilidad2, @Utilidad3, @Tarifa, @Precio1, @Precio2, @Precio3, @Pvp, @Existencia, @Minimo, @Maximo, @Descuento, @Factsinexistencia, @Estado, @UnidadMedida, @CodigoTarifa, @CodigoImpuesto,  @CodigoPs, @IdProveedor, @IdCategoria, @Peso, @Foto, @RegistroMedicamento, @FormaFarmaceutica)", M)
                 ' Each cell is looked up by a grid column name, which comes from the sheet's
                 ' header row (HDR=Yes). A missing header throws and ends the loop, and rows
                 ' already inserted remain.
