@@ -466,7 +466,6 @@ CREATE TABLE `facturaelectronica` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: ConsultasSQL, DatosAPI, FrmDescargaCorreos, Module1.Designer.cs, frmCorreosDocumentos, frmCorreosVentas
--- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `hacienda` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `CorreoElectronicoRecepcion` VARCHAR(255) DEFAULT NULL,
