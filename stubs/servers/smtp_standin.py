@@ -153,6 +153,9 @@ def main():
     a = p.parse_args()
     servidor = Servidor(("", a.port), Sesion)
     servidor.contexto = ssl.create_default_context(ssl.Purpose.CLIENT_AUTH)
+    # Mono's SmtpClient may offer only TLS 1.0, so older protocol versions are accepted too.
+    servidor.contexto.minimum_version = ssl.TLSVersion.TLSv1
+    servidor.contexto.set_ciphers("DEFAULT:@SECLEVEL=0")
     servidor.contexto.load_cert_chain(a.cert, a.key)
     servidor.usuarios, servidor.salida, servidor.nombre = a.users, a.out, a.name
     servidor.serve_forever()
