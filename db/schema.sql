@@ -10,13 +10,13 @@ CREATE TABLE `abonocompra` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCompra` INT DEFAULT 0,
   `Fecha` DATETIME NULL,
-  `TipoDocumento` VARCHAR(255) DEFAULT NULL,
+  `TipoDocumento` VARCHAR(255) DEFAULT '',
   `IdProveedor` INT DEFAULT 0,
   `IdCaja` INT DEFAULT 0,
   `IdCajero` INT DEFAULT 0,
   `Abono` DOUBLE DEFAULT 0,
   `Saldo` DOUBLE DEFAULT 0,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -25,13 +25,13 @@ CREATE TABLE `abonoventa` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdFactura` INT DEFAULT 0,
   `Fecha` DATETIME NULL,
-  `TipoDocumento` VARCHAR(255) DEFAULT NULL,
+  `TipoDocumento` VARCHAR(255) DEFAULT '',
   `IdCliente` INT DEFAULT 0,
   `IdCaja` INT DEFAULT 0,
   `IdCajero` INT DEFAULT 0,
   `Abono` DOUBLE DEFAULT 0,
   `Saldo` DOUBLE DEFAULT 0,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -41,15 +41,15 @@ CREATE TABLE `abrircajon` (
   `Fecha` DATETIME NULL,
   `IdCaja` INT DEFAULT 0,
   `IdCajero` INT DEFAULT 0,
-  `Motivo` VARCHAR(255) DEFAULT NULL,
+  `Motivo` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: frmRegistroActividadEmisor
 CREATE TABLE `actividadesemisor` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Codigo` VARCHAR(255) DEFAULT NULL,
-  `Descripcion` VARCHAR(255) DEFAULT NULL,
+  `Codigo` VARCHAR(255) DEFAULT '',
+  `Descripcion` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -57,22 +57,22 @@ CREATE TABLE `actividadesemisor` (
 CREATE TABLE `actividadesreceptor` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCliente` INT DEFAULT 0,
-  `Codigo` VARCHAR(255) DEFAULT NULL,
-  `Descripcion` VARCHAR(255) DEFAULT NULL,
+  `Codigo` VARCHAR(255) DEFAULT '',
+  `Descripcion` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: ConsultasSQL, frmAperturaDeCaja, frmCierreDeCaja
 CREATE TABLE `arqueocajas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `EstadoCaja` VARCHAR(255) DEFAULT NULL,
+  `EstadoCaja` VARCHAR(255) DEFAULT '',
   `IdCaja` INT DEFAULT 0,
   `FechaInicio` DATETIME NULL,
   `IdCajero` INT DEFAULT 0,
-  `HoraInicio` VARCHAR(20) DEFAULT NULL,
+  `HoraInicio` VARCHAR(20) DEFAULT '',
   `EfectivoInicio` DOUBLE DEFAULT 0,
   `FechaCierre` DATETIME NULL,
-  `HoraCierre` VARCHAR(20) DEFAULT NULL,
+  `HoraCierre` VARCHAR(20) DEFAULT '',
   `EfectivoCierre` DOUBLE DEFAULT 0,
   `EfectivoVenta` DOUBLE DEFAULT 0,
   `VentaTarjeta` DOUBLE DEFAULT 0,
@@ -92,7 +92,7 @@ CREATE TABLE `arqueocajas` (
 -- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `bodegas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -100,7 +100,7 @@ CREATE TABLE `bodegas` (
 -- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `cabys` (
   `Codigo` VARCHAR(50) NOT NULL,
-  `Detalle` VARCHAR(255) DEFAULT NULL,
+  `Detalle` VARCHAR(255) DEFAULT '',
   `Impuesto` DOUBLE DEFAULT 0,
   PRIMARY KEY (`Codigo`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
@@ -109,9 +109,9 @@ CREATE TABLE `cabys` (
 -- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `cajeros` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
-  `Cedula` VARCHAR(255) DEFAULT NULL,
-  `Telefono` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
+  `Cedula` VARCHAR(255) DEFAULT '',
+  `Telefono` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -119,8 +119,8 @@ CREATE TABLE `cajeros` (
 -- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `categorias` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
-  `Foto` TEXT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
+  `Foto` TEXT NULL DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -130,41 +130,41 @@ CREATE TABLE `categorias` (
 CREATE TABLE `cierrecajas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCaja` INT DEFAULT 0,
-  `EstadoCaja` VARCHAR(255) DEFAULT NULL,
+  `EstadoCaja` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: ConsultasSQL, Invoice, frmCorreosDocumentos, frmGestionTactil.5, frmImprimirDocumentoEstimado, frmImprimirDocumentoVenta and 15 more
 CREATE TABLE `clientes` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `NombreComercial` VARCHAR(255) DEFAULT NULL,
-  `Representante` VARCHAR(255) DEFAULT NULL,
-  `Cedula` VARCHAR(255) DEFAULT NULL,
-  `TipoCedula` VARCHAR(255) DEFAULT NULL,
-  `Telefono` VARCHAR(255) DEFAULT NULL,
-  `CorreoElectronico` VARCHAR(255) DEFAULT NULL,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
-  `Condicion` VARCHAR(255) DEFAULT NULL,
-  `Precio` VARCHAR(50) DEFAULT NULL,
-  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `NombreComercial` VARCHAR(255) DEFAULT '',
+  `Representante` VARCHAR(255) DEFAULT '',
+  `Cedula` VARCHAR(255) DEFAULT '',
+  `TipoCedula` VARCHAR(255) DEFAULT '',
+  `Telefono` VARCHAR(255) DEFAULT '',
+  `CorreoElectronico` VARCHAR(255) DEFAULT '',
+  `MedioPago` VARCHAR(255) DEFAULT '',
+  `Condicion` VARCHAR(255) DEFAULT '',
+  `Precio` VARCHAR(50) DEFAULT '',
+  `Plazo` VARCHAR(255) DEFAULT '',
   `CreditoMaximo` DOUBLE DEFAULT 0,
-  `Direccion` TEXT NULL,
+  `Direccion` TEXT NULL DEFAULT '',
   `Exoneracion` TINYINT(1) DEFAULT 0,
-  `TipoDocumentoEX` VARCHAR(255) DEFAULT NULL,
-  `NumeroDocumentoEX` VARCHAR(255) DEFAULT NULL,
-  `Articulo` VARCHAR(255) DEFAULT NULL,
-  `Inciso` VARCHAR(255) DEFAULT NULL,
-  `CodigoInstitucion` VARCHAR(255) DEFAULT NULL,
-  `FechaEmisionEX` VARCHAR(30) DEFAULT NULL,
+  `TipoDocumentoEX` VARCHAR(255) DEFAULT '',
+  `NumeroDocumentoEX` VARCHAR(255) DEFAULT '',
+  `Articulo` VARCHAR(255) DEFAULT '',
+  `Inciso` VARCHAR(255) DEFAULT '',
+  `CodigoInstitucion` VARCHAR(255) DEFAULT '',
+  `FechaEmisionEX` VARCHAR(30) DEFAULT '',
   `TarifaExonerada` DOUBLE DEFAULT 0,
-  `CodigoActividad` VARCHAR(255) DEFAULT NULL,
+  `CodigoActividad` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: ExchangeRate, Invoice, frmEstimado, frmFactura.2, frmGestionTactil.2, frmRestaurante.2
 CREATE TABLE `codigomoneda` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   `TipoCambio` DOUBLE DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
@@ -174,8 +174,8 @@ CREATE TABLE `codigomoneda` (
 CREATE TABLE `codigoplus` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Codigo` VARCHAR(50) NOT NULL,
-  `Detalle` VARCHAR(255) DEFAULT NULL,
-  `Foto` TEXT NULL,
+  `Detalle` VARCHAR(255) DEFAULT '',
+  `Foto` TEXT NULL DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -184,27 +184,27 @@ CREATE TABLE `codigoplus` (
 CREATE TABLE `codigoproveedor` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdProveedor` INT DEFAULT 0,
-  `CodigoProveedor` VARCHAR(255) DEFAULT NULL,
-  `CodigoAlmacen` VARCHAR(255) DEFAULT NULL,
+  `CodigoProveedor` VARCHAR(255) DEFAULT '',
+  `CodigoAlmacen` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: frmEstimado, frmFactura.2, frmGestionTactil.2, frmRestaurante.2
 CREATE TABLE `codigosreferencia` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: frmAbonoCompra, frmCompraXml, frmEtiquetaXcompra, frmGraficoComprasXfecha, frmImprimirDocumentoCompra, frmListaComprasCredito and 5 more
 CREATE TABLE `compra` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Estado` VARCHAR(255) DEFAULT NULL,
+  `Estado` VARCHAR(255) DEFAULT '',
   `IdProveedor` INT DEFAULT 0,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT '',
   `Fecha` DATETIME NULL,
-  `Hora` VARCHAR(20) DEFAULT NULL,
-  `Condicion` VARCHAR(255) DEFAULT NULL,
+  `Hora` VARCHAR(20) DEFAULT '',
+  `Condicion` VARCHAR(255) DEFAULT '',
   `IdCaja` INT DEFAULT 0,
   `IdCajero` INT DEFAULT 0,
   `SubTotal` DOUBLE DEFAULT 0,
@@ -213,12 +213,12 @@ CREATE TABLE `compra` (
   `Gravado` DOUBLE DEFAULT 0,
   `ImpVenta` DOUBLE DEFAULT 0,
   `Total` DOUBLE DEFAULT 0,
-  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
-  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
-  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
-  `CodigoPago` VARCHAR(255) DEFAULT NULL,
-  `Plazo` VARCHAR(255) DEFAULT NULL,
-  `Nota` TEXT NULL,
+  `CodigoReferencia` VARCHAR(255) DEFAULT '',
+  `ClaveReferencia` VARCHAR(255) DEFAULT '',
+  `CodigoMoneda` VARCHAR(255) DEFAULT '',
+  `CodigoPago` VARCHAR(255) DEFAULT '',
+  `Plazo` VARCHAR(255) DEFAULT '',
+  `Nota` TEXT NULL DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -226,7 +226,7 @@ CREATE TABLE `compra` (
 CREATE TABLE `compradetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCompra` INT DEFAULT 0,
-  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `IdProducto` VARCHAR(255) DEFAULT '',
   `Cantidad` DOUBLE DEFAULT 0,
   `Precio` DOUBLE DEFAULT 0,
   `Impuesto` DOUBLE DEFAULT 0,
@@ -241,25 +241,25 @@ CREATE TABLE `compraxml` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCompra` INT DEFAULT 0,
   `Fecha` DATETIME NULL,
-  `ClaveCompra` VARCHAR(255) DEFAULT NULL,
-  `NombreArchivo` VARCHAR(255) DEFAULT NULL,
+  `ClaveCompra` VARCHAR(255) DEFAULT '',
+  `NombreArchivo` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: frmRegistroClientes, frmRegistroProveedores
 CREATE TABLE `condicionesventa` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: ConsultasSQL, frmConfiguracionTPV
 CREATE TABLE `configuracion` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `HttpURL` VARCHAR(255) DEFAULT NULL,
+  `HttpURL` VARCHAR(255) DEFAULT '',
   `ModoUso` INT DEFAULT 1,
-  `ImpresoraCocina` VARCHAR(255) DEFAULT NULL,
-  `Medida` VARCHAR(255) DEFAULT NULL,
+  `ImpresoraCocina` VARCHAR(255) DEFAULT '',
+  `Medida` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -268,11 +268,11 @@ CREATE TABLE `configuracion` (
 CREATE TABLE `cotizacion` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdProveedor` INT DEFAULT 0,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT '',
   `Fecha` DATETIME NULL,
-  `Hora` VARCHAR(20) DEFAULT NULL,
-  `Condicion` VARCHAR(255) DEFAULT NULL,
-  `Estado` VARCHAR(255) DEFAULT NULL,
+  `Hora` VARCHAR(20) DEFAULT '',
+  `Condicion` VARCHAR(255) DEFAULT '',
+  `Estado` VARCHAR(255) DEFAULT '',
   `IdCaja` INT DEFAULT 0,
   `IdCajero` INT DEFAULT 0,
   `SubTotal` DOUBLE DEFAULT 0,
@@ -281,12 +281,12 @@ CREATE TABLE `cotizacion` (
   `Gravado` DOUBLE DEFAULT 0,
   `ImpVenta` DOUBLE DEFAULT 0,
   `Total` DOUBLE DEFAULT 0,
-  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
-  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
-  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
-  `CodigoPago` VARCHAR(255) DEFAULT NULL,
-  `Plazo` VARCHAR(255) DEFAULT NULL,
-  `Nota` TEXT NULL,
+  `CodigoReferencia` VARCHAR(255) DEFAULT '',
+  `ClaveReferencia` VARCHAR(255) DEFAULT '',
+  `CodigoMoneda` VARCHAR(255) DEFAULT '',
+  `CodigoPago` VARCHAR(255) DEFAULT '',
+  `Plazo` VARCHAR(255) DEFAULT '',
+  `Nota` TEXT NULL DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -294,7 +294,7 @@ CREATE TABLE `cotizacion` (
 -- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `cotizaciondetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `IdProducto` VARCHAR(255) DEFAULT '',
   `Cantidad` DOUBLE DEFAULT 0,
   `Precio` DOUBLE DEFAULT 0,
   `Impuesto` DOUBLE DEFAULT 0,
@@ -308,33 +308,33 @@ CREATE TABLE `cotizaciondetalle` (
 -- read/written by: Configuracion, ConsultasSQL
 CREATE TABLE `empresa` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `NombreComercial` VARCHAR(255) DEFAULT NULL,
-  `Representante` VARCHAR(255) DEFAULT NULL,
-  `Cedula` VARCHAR(255) DEFAULT NULL,
-  `TipoCedula` VARCHAR(255) DEFAULT NULL,
-  `Direccion1` TEXT NULL,
-  `Direccion2` TEXT NULL,
-  `Telefono` VARCHAR(255) DEFAULT NULL,
-  `Celular` VARCHAR(255) DEFAULT NULL,
-  `Fax` VARCHAR(255) DEFAULT NULL,
-  `CorreoElectronico` VARCHAR(255) DEFAULT NULL,
-  `Web` VARCHAR(255) DEFAULT NULL,
-  `RegistroTributario` VARCHAR(255) DEFAULT NULL,
-  `CodigoBarrio` VARCHAR(255) DEFAULT NULL,
-  `Barrio` VARCHAR(255) DEFAULT NULL,
-  `Distrito` VARCHAR(255) DEFAULT NULL,
-  `CodigoDistrito` VARCHAR(255) DEFAULT NULL,
-  `CodigoCanton` VARCHAR(255) DEFAULT NULL,
-  `Canton` VARCHAR(255) DEFAULT NULL,
-  `CodigoProvincia` VARCHAR(255) DEFAULT NULL,
-  `Provincia` VARCHAR(255) DEFAULT NULL,
-  `CodigoPais` VARCHAR(255) DEFAULT NULL,
-  `Pais` VARCHAR(255) DEFAULT NULL,
-  `CodigoPostal` VARCHAR(255) DEFAULT NULL,
-  `CasaMatriz` VARCHAR(255) DEFAULT NULL,
-  `Terminal` VARCHAR(255) DEFAULT NULL,
-  `CodigoActividad` VARCHAR(255) DEFAULT NULL,
-  `ProveedorSistemas` VARCHAR(255) DEFAULT NULL,
+  `NombreComercial` VARCHAR(255) DEFAULT '',
+  `Representante` VARCHAR(255) DEFAULT '',
+  `Cedula` VARCHAR(255) DEFAULT '',
+  `TipoCedula` VARCHAR(255) DEFAULT '',
+  `Direccion1` TEXT NULL DEFAULT '',
+  `Direccion2` TEXT NULL DEFAULT '',
+  `Telefono` VARCHAR(255) DEFAULT '',
+  `Celular` VARCHAR(255) DEFAULT '',
+  `Fax` VARCHAR(255) DEFAULT '',
+  `CorreoElectronico` VARCHAR(255) DEFAULT '',
+  `Web` VARCHAR(255) DEFAULT '',
+  `RegistroTributario` VARCHAR(255) DEFAULT '',
+  `CodigoBarrio` VARCHAR(255) DEFAULT '',
+  `Barrio` VARCHAR(255) DEFAULT '',
+  `Distrito` VARCHAR(255) DEFAULT '',
+  `CodigoDistrito` VARCHAR(255) DEFAULT '',
+  `CodigoCanton` VARCHAR(255) DEFAULT '',
+  `Canton` VARCHAR(255) DEFAULT '',
+  `CodigoProvincia` VARCHAR(255) DEFAULT '',
+  `Provincia` VARCHAR(255) DEFAULT '',
+  `CodigoPais` VARCHAR(255) DEFAULT '',
+  `Pais` VARCHAR(255) DEFAULT '',
+  `CodigoPostal` VARCHAR(255) DEFAULT '',
+  `CasaMatriz` VARCHAR(255) DEFAULT '',
+  `Terminal` VARCHAR(255) DEFAULT '',
+  `CodigoActividad` VARCHAR(255) DEFAULT '',
+  `ProveedorSistemas` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -342,19 +342,19 @@ CREATE TABLE `empresa` (
 -- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `encabezados` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Encabezado1` VARCHAR(255) DEFAULT NULL,
-  `Encabezado2` VARCHAR(255) DEFAULT NULL,
-  `Encabezado3` VARCHAR(255) DEFAULT NULL,
-  `Encabezado4` VARCHAR(255) DEFAULT NULL,
-  `Encabezado5` VARCHAR(255) DEFAULT NULL,
-  `Encabezado6` VARCHAR(255) DEFAULT NULL,
-  `Encabezado7` VARCHAR(255) DEFAULT NULL,
-  `Pie1` VARCHAR(255) DEFAULT NULL,
-  `Pie2` VARCHAR(255) DEFAULT NULL,
-  `Pie3` VARCHAR(255) DEFAULT NULL,
-  `Pie4` VARCHAR(255) DEFAULT NULL,
-  `Pie5` VARCHAR(255) DEFAULT NULL,
-  `Medida` VARCHAR(255) DEFAULT NULL,
+  `Encabezado1` VARCHAR(255) DEFAULT '',
+  `Encabezado2` VARCHAR(255) DEFAULT '',
+  `Encabezado3` VARCHAR(255) DEFAULT '',
+  `Encabezado4` VARCHAR(255) DEFAULT '',
+  `Encabezado5` VARCHAR(255) DEFAULT '',
+  `Encabezado6` VARCHAR(255) DEFAULT '',
+  `Encabezado7` VARCHAR(255) DEFAULT '',
+  `Pie1` VARCHAR(255) DEFAULT '',
+  `Pie2` VARCHAR(255) DEFAULT '',
+  `Pie3` VARCHAR(255) DEFAULT '',
+  `Pie4` VARCHAR(255) DEFAULT '',
+  `Pie5` VARCHAR(255) DEFAULT '',
+  `Medida` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -362,11 +362,11 @@ CREATE TABLE `encabezados` (
 CREATE TABLE `estimado` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCliente` INT DEFAULT 0,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT '',
   `Fecha` DATETIME NULL,
-  `Hora` VARCHAR(20) DEFAULT NULL,
-  `Condicion` VARCHAR(255) DEFAULT NULL,
-  `Estado` VARCHAR(255) DEFAULT NULL,
+  `Hora` VARCHAR(20) DEFAULT '',
+  `Condicion` VARCHAR(255) DEFAULT '',
+  `Estado` VARCHAR(255) DEFAULT '',
   `IdCaja` INT DEFAULT 0,
   `IdCajero` INT DEFAULT 0,
   `SubTotal` DOUBLE DEFAULT 0,
@@ -375,11 +375,11 @@ CREATE TABLE `estimado` (
   `Gravado` DOUBLE DEFAULT 0,
   `ImpVenta` DOUBLE DEFAULT 0,
   `Total` DOUBLE DEFAULT 0,
-  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
-  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
-  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
-  `CodigoPago` VARCHAR(255) DEFAULT NULL,
-  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `CodigoReferencia` VARCHAR(255) DEFAULT '',
+  `ClaveReferencia` VARCHAR(255) DEFAULT '',
+  `CodigoMoneda` VARCHAR(255) DEFAULT '',
+  `CodigoPago` VARCHAR(255) DEFAULT '',
+  `Plazo` VARCHAR(255) DEFAULT '',
   `ImpServ` DOUBLE DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
@@ -387,7 +387,7 @@ CREATE TABLE `estimado` (
 -- read/written by: frmCorreosDocumentos, frmEstimado, frmFactura.5, frmImprimirDocumentoEstimado
 CREATE TABLE `estimadodetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `IdProducto` VARCHAR(255) DEFAULT '',
   `IdEstimado` INT DEFAULT 0,
   `Cantidad` DOUBLE DEFAULT 0,
   `Precio` DOUBLE DEFAULT 0,
@@ -401,7 +401,7 @@ CREATE TABLE `estimadodetalle` (
 -- read/written by: frmRegistroClientes
 CREATE TABLE `exoneracion` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -409,24 +409,24 @@ CREATE TABLE `exoneracion` (
 CREATE TABLE `factura` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCliente` INT DEFAULT 0,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT '',
   `Fecha` DATETIME NULL,
-  `Condicion` VARCHAR(255) DEFAULT NULL,
-  `Estado` VARCHAR(255) DEFAULT NULL,
+  `Condicion` VARCHAR(255) DEFAULT '',
+  `Estado` VARCHAR(255) DEFAULT '',
   `SubTotal` DOUBLE DEFAULT 0,
   `DescTotal` DOUBLE DEFAULT 0,
   `Exento` DOUBLE DEFAULT 0,
   `Gravado` DOUBLE DEFAULT 0,
   `ImpVenta` DOUBLE DEFAULT 0,
   `Total` DOUBLE DEFAULT 0,
-  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
-  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
-  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
-  `CodigoPago` VARCHAR(255) DEFAULT NULL,
-  `Plazo` VARCHAR(255) DEFAULT NULL,
-  `ActividadEmisor` VARCHAR(255) DEFAULT NULL,
-  `ActividadReceptor` VARCHAR(255) DEFAULT NULL,
-  `Hora` VARCHAR(20) DEFAULT NULL,
+  `CodigoReferencia` VARCHAR(255) DEFAULT '',
+  `ClaveReferencia` VARCHAR(255) DEFAULT '',
+  `CodigoMoneda` VARCHAR(255) DEFAULT '',
+  `CodigoPago` VARCHAR(255) DEFAULT '',
+  `Plazo` VARCHAR(255) DEFAULT '',
+  `ActividadEmisor` VARCHAR(255) DEFAULT '',
+  `ActividadReceptor` VARCHAR(255) DEFAULT '',
+  `Hora` VARCHAR(20) DEFAULT '',
   `IdCaja` INT DEFAULT 0,
   `IdCajero` INT DEFAULT 0,
   `ImpServ` DOUBLE DEFAULT 0,
@@ -437,7 +437,7 @@ CREATE TABLE `factura` (
 CREATE TABLE `facturadetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdFactura` INT DEFAULT 0,
-  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `IdProducto` VARCHAR(255) DEFAULT '',
   `Cantidad` DOUBLE DEFAULT 0,
   `Precio` DOUBLE DEFAULT 0,
   `Impuesto` DOUBLE DEFAULT 0,
@@ -453,13 +453,13 @@ CREATE TABLE `facturaelectronica` (
   `ConsecutivoInterno` INT DEFAULT 0,
   `TipoDocumento` INT DEFAULT 0,
   `IdCliente` INT DEFAULT 0,
-  `ConsecutivoHacienda` VARCHAR(255) DEFAULT NULL,
+  `ConsecutivoHacienda` VARCHAR(255) DEFAULT '',
   `FechaRegistro` DATETIME NULL,
-  `EnviadoHacienda` VARCHAR(255) DEFAULT NULL,
-  `EstadoEnvio` VARCHAR(255) DEFAULT NULL,
+  `EnviadoHacienda` VARCHAR(255) DEFAULT '',
+  `EstadoEnvio` VARCHAR(255) DEFAULT '',
   `FechaEnvio` DATETIME NULL,
-  `ClaveHacienda` VARCHAR(255) DEFAULT NULL,
-  `RespuestaHacienda` VARCHAR(255) DEFAULT NULL,
+  `ClaveHacienda` VARCHAR(255) DEFAULT '',
+  `RespuestaHacienda` VARCHAR(255) DEFAULT '',
   `FechaRespuesta` DATETIME NULL,
   `EnvioCorreo` INT DEFAULT 0,
   PRIMARY KEY (`Id`)
@@ -468,18 +468,18 @@ CREATE TABLE `facturaelectronica` (
 -- read/written by: ConsultasSQL, DatosAPI, FrmDescargaCorreos, Module1.Designer.cs, frmCorreosDocumentos, frmCorreosVentas
 CREATE TABLE `hacienda` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `CorreoElectronicoRecepcion` VARCHAR(255) DEFAULT NULL,
-  `ClaveCorreo` VARCHAR(255) DEFAULT NULL,
-  `FolderSalida` VARCHAR(255) DEFAULT NULL,
-  `CertificadoInstalado` VARCHAR(255) DEFAULT NULL,
-  `CertificadoP12` TEXT NULL,
-  `Pin` VARCHAR(255) DEFAULT NULL,
-  `Usuario` VARCHAR(255) DEFAULT NULL,
-  `ClaveUsuario` VARCHAR(255) DEFAULT NULL,
-  `UrlApiRecepcion` VARCHAR(255) DEFAULT NULL,
-  `UrlAccesToken` VARCHAR(255) DEFAULT NULL,
-  `ApiClienteId` VARCHAR(255) DEFAULT NULL,
-  `Version` VARCHAR(255) DEFAULT NULL,
+  `CorreoElectronicoRecepcion` VARCHAR(255) DEFAULT '',
+  `ClaveCorreo` VARCHAR(255) DEFAULT '',
+  `FolderSalida` VARCHAR(255) DEFAULT '',
+  `CertificadoInstalado` VARCHAR(255) DEFAULT '',
+  `CertificadoP12` TEXT NULL DEFAULT '',
+  `Pin` VARCHAR(255) DEFAULT '',
+  `Usuario` VARCHAR(255) DEFAULT '',
+  `ClaveUsuario` VARCHAR(255) DEFAULT '',
+  `UrlApiRecepcion` VARCHAR(255) DEFAULT '',
+  `UrlAccesToken` VARCHAR(255) DEFAULT '',
+  `ApiClienteId` VARCHAR(255) DEFAULT '',
+  `Version` VARCHAR(255) DEFAULT '',
   `EnvioXml` TINYINT(1) DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
@@ -496,11 +496,11 @@ CREATE TABLE `impuestos` (
 CREATE TABLE `ingreso` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdProveedor` INT DEFAULT 0,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT '',
   `Fecha` DATETIME NULL,
-  `Hora` VARCHAR(20) DEFAULT NULL,
-  `Condicion` VARCHAR(255) DEFAULT NULL,
-  `Estado` VARCHAR(255) DEFAULT NULL,
+  `Hora` VARCHAR(20) DEFAULT '',
+  `Condicion` VARCHAR(255) DEFAULT '',
+  `Estado` VARCHAR(255) DEFAULT '',
   `IdCaja` INT DEFAULT 0,
   `IdCajero` INT DEFAULT 0,
   `SubTotal` DOUBLE DEFAULT 0,
@@ -509,12 +509,12 @@ CREATE TABLE `ingreso` (
   `Gravado` DOUBLE DEFAULT 0,
   `ImpVenta` DOUBLE DEFAULT 0,
   `Total` DOUBLE DEFAULT 0,
-  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
-  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
-  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
-  `CodigoPago` VARCHAR(255) DEFAULT NULL,
-  `Plazo` VARCHAR(255) DEFAULT NULL,
-  `Nota` TEXT NULL,
+  `CodigoReferencia` VARCHAR(255) DEFAULT '',
+  `ClaveReferencia` VARCHAR(255) DEFAULT '',
+  `CodigoMoneda` VARCHAR(255) DEFAULT '',
+  `CodigoPago` VARCHAR(255) DEFAULT '',
+  `Plazo` VARCHAR(255) DEFAULT '',
+  `Nota` TEXT NULL DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -522,7 +522,7 @@ CREATE TABLE `ingreso` (
 -- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `ingresodetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `IdProducto` VARCHAR(255) DEFAULT '',
   `Cantidad` DOUBLE DEFAULT 0,
   `Precio` DOUBLE DEFAULT 0,
   `Impuesto` DOUBLE DEFAULT 0,
@@ -536,30 +536,30 @@ CREATE TABLE `ingresodetalle` (
 -- read/written by: frmRegistroClientes
 CREATE TABLE `institucion` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: FrmReporteInventarioUtilidad, frmCompraXml, frmFactura.3, frmGestionTactil.4, frmRestaurante.4
 CREATE TABLE `kardex` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `IdProducto` VARCHAR(255) DEFAULT '',
   `Cantidad` DOUBLE DEFAULT 0,
   `Costo` DOUBLE DEFAULT 0,
   `Venta` DOUBLE DEFAULT 0,
-  `Doc` VARCHAR(255) DEFAULT NULL,
+  `Doc` VARCHAR(255) DEFAULT '',
   `Fecha` DATETIME NULL,
   `IdTransaccion` INT DEFAULT 0,
   `IdFactura` INT DEFAULT 0,
   `Total` DOUBLE DEFAULT 0,
-  `Nota` TEXT NULL,
+  `Nota` TEXT NULL DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: frmAbonoCompra, frmAbonoFactura, frmEstimado, frmFactura.2, frmGestionTactil.2, frmPagoFacturasCompra and 4 more
 CREATE TABLE `mediospago` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -567,7 +567,7 @@ CREATE TABLE `mediospago` (
 CREATE TABLE `mesas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `Estado` INT DEFAULT 0,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   `IdZona` INT DEFAULT 0,
   `ImpServicio` DOUBLE DEFAULT 0,
   PRIMARY KEY (`Id`)
@@ -577,7 +577,7 @@ CREATE TABLE `mesas` (
 -- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `meseros` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -585,24 +585,24 @@ CREATE TABLE `meseros` (
 CREATE TABLE `notacredito` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCliente` INT DEFAULT 0,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT '',
   `Fecha` DATETIME NULL,
-  `Condicion` VARCHAR(255) DEFAULT NULL,
-  `Estado` VARCHAR(255) DEFAULT NULL,
+  `Condicion` VARCHAR(255) DEFAULT '',
+  `Estado` VARCHAR(255) DEFAULT '',
   `SubTotal` DOUBLE DEFAULT 0,
   `DescTotal` DOUBLE DEFAULT 0,
   `Exento` DOUBLE DEFAULT 0,
   `Gravado` DOUBLE DEFAULT 0,
   `ImpVenta` DOUBLE DEFAULT 0,
   `Total` DOUBLE DEFAULT 0,
-  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
-  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
-  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
-  `CodigoPago` VARCHAR(255) DEFAULT NULL,
-  `Plazo` VARCHAR(255) DEFAULT NULL,
-  `ActividadEmisor` VARCHAR(255) DEFAULT NULL,
-  `ActividadReceptor` VARCHAR(255) DEFAULT NULL,
-  `Hora` VARCHAR(20) DEFAULT NULL,
+  `CodigoReferencia` VARCHAR(255) DEFAULT '',
+  `ClaveReferencia` VARCHAR(255) DEFAULT '',
+  `CodigoMoneda` VARCHAR(255) DEFAULT '',
+  `CodigoPago` VARCHAR(255) DEFAULT '',
+  `Plazo` VARCHAR(255) DEFAULT '',
+  `ActividadEmisor` VARCHAR(255) DEFAULT '',
+  `ActividadReceptor` VARCHAR(255) DEFAULT '',
+  `Hora` VARCHAR(20) DEFAULT '',
   `IdCaja` INT DEFAULT 0,
   `IdCajero` INT DEFAULT 0,
   `ImpServ` DOUBLE DEFAULT 0,
@@ -613,7 +613,7 @@ CREATE TABLE `notacredito` (
 CREATE TABLE `notacreditodetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdNotaCredito` INT DEFAULT 0,
-  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `IdProducto` VARCHAR(255) DEFAULT '',
   `Cantidad` DOUBLE DEFAULT 0,
   `Precio` DOUBLE DEFAULT 0,
   `Impuesto` DOUBLE DEFAULT 0,
@@ -627,11 +627,11 @@ CREATE TABLE `notacreditodetalle` (
 CREATE TABLE `notadebito` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCliente` INT DEFAULT 0,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT '',
   `Fecha` DATETIME NULL,
-  `Hora` VARCHAR(20) DEFAULT NULL,
-  `Condicion` VARCHAR(255) DEFAULT NULL,
-  `Estado` VARCHAR(255) DEFAULT NULL,
+  `Hora` VARCHAR(20) DEFAULT '',
+  `Condicion` VARCHAR(255) DEFAULT '',
+  `Estado` VARCHAR(255) DEFAULT '',
   `IdCaja` INT DEFAULT 0,
   `IdCajero` INT DEFAULT 0,
   `SubTotal` DOUBLE DEFAULT 0,
@@ -640,14 +640,14 @@ CREATE TABLE `notadebito` (
   `Gravado` DOUBLE DEFAULT 0,
   `ImpVenta` DOUBLE DEFAULT 0,
   `Total` DOUBLE DEFAULT 0,
-  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
-  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
-  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
-  `CodigoPago` VARCHAR(255) DEFAULT NULL,
-  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `CodigoReferencia` VARCHAR(255) DEFAULT '',
+  `ClaveReferencia` VARCHAR(255) DEFAULT '',
+  `CodigoMoneda` VARCHAR(255) DEFAULT '',
+  `CodigoPago` VARCHAR(255) DEFAULT '',
+  `Plazo` VARCHAR(255) DEFAULT '',
   `ImpServ` DOUBLE DEFAULT 0,
-  `ActividadEmisor` VARCHAR(255) DEFAULT NULL,
-  `ActividadReceptor` VARCHAR(255) DEFAULT NULL,
+  `ActividadEmisor` VARCHAR(255) DEFAULT '',
+  `ActividadReceptor` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -655,7 +655,7 @@ CREATE TABLE `notadebito` (
 CREATE TABLE `notadebitodetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdNotaDebito` INT DEFAULT 0,
-  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `IdProducto` VARCHAR(255) DEFAULT '',
   `Cantidad` DOUBLE DEFAULT 0,
   `Precio` DOUBLE DEFAULT 0,
   `Impuesto` DOUBLE DEFAULT 0,
@@ -690,15 +690,15 @@ CREATE TABLE `pagoproveedor` (
 -- read/written by: frmRegistroClientes, frmRegistroProveedores
 CREATE TABLE `plazos` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Dias` VARCHAR(50) DEFAULT NULL,
+  `Dias` VARCHAR(50) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: ConsultasSQL, FrmReporteInventarioUtilidad, Invoice, RevisorConsecutividad, frmBuscarXmlCompra, frmCompraXml and 30 more
 CREATE TABLE `productos` (
   `Codigo` VARCHAR(50) NOT NULL,
-  `Detalle` VARCHAR(255) DEFAULT NULL,
-  `Cabys` VARCHAR(255) DEFAULT NULL,
+  `Detalle` VARCHAR(255) DEFAULT '',
+  `Cabys` VARCHAR(255) DEFAULT '',
   `Costo` DOUBLE DEFAULT 0,
   `Utilidad1` DOUBLE DEFAULT 0,
   `Utilidad2` DOUBLE DEFAULT 0,
@@ -714,32 +714,32 @@ CREATE TABLE `productos` (
   `Descuento` DOUBLE DEFAULT 0,
   `Factsinexistencia` INT DEFAULT 0,
   `Estado` INT DEFAULT 1,
-  `UnidadMedida` VARCHAR(255) DEFAULT NULL,
-  `CodigoTarifa` VARCHAR(255) DEFAULT NULL,
-  `CodigoImpuesto` VARCHAR(255) DEFAULT NULL,
-  `CodigoPs` VARCHAR(255) DEFAULT NULL,
+  `UnidadMedida` VARCHAR(255) DEFAULT '',
+  `CodigoTarifa` VARCHAR(255) DEFAULT '',
+  `CodigoImpuesto` VARCHAR(255) DEFAULT '',
+  `CodigoPs` VARCHAR(255) DEFAULT '',
   `IdProveedor` INT DEFAULT 0,
   `IdCategoria` INT DEFAULT 0,
   `Peso` DOUBLE DEFAULT 0,
-  `Foto` TEXT NULL,
-  `RegistroMedicamento` VARCHAR(255) DEFAULT NULL,
-  `FormaFarmaceutica` VARCHAR(255) DEFAULT NULL,
+  `Foto` TEXT NULL DEFAULT '',
+  `RegistroMedicamento` VARCHAR(255) DEFAULT '',
+  `FormaFarmaceutica` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Codigo`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: ConsultasSQL, frmBuscarXmlCompra, frmCompraXml, frmImprimirDocumentoCompra, frmListaCodigosXproveedor, frmListaComprasCredito and 11 more
 CREATE TABLE `proveedores` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Cedula` VARCHAR(255) DEFAULT NULL,
-  `NombreComercial` VARCHAR(255) DEFAULT NULL,
-  `Representante` VARCHAR(255) DEFAULT NULL,
-  `Telefono` VARCHAR(255) DEFAULT NULL,
-  `CorreoElectronico` VARCHAR(255) DEFAULT NULL,
-  `Direccion` TEXT NULL,
-  `TipoCedula` VARCHAR(255) DEFAULT NULL,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
-  `Condicion` VARCHAR(255) DEFAULT NULL,
-  `Plazo` VARCHAR(255) DEFAULT NULL,
+  `Cedula` VARCHAR(255) DEFAULT '',
+  `NombreComercial` VARCHAR(255) DEFAULT '',
+  `Representante` VARCHAR(255) DEFAULT '',
+  `Telefono` VARCHAR(255) DEFAULT '',
+  `CorreoElectronico` VARCHAR(255) DEFAULT '',
+  `Direccion` TEXT NULL DEFAULT '',
+  `TipoCedula` VARCHAR(255) DEFAULT '',
+  `MedioPago` VARCHAR(255) DEFAULT '',
+  `Condicion` VARCHAR(255) DEFAULT '',
+  `Plazo` VARCHAR(255) DEFAULT '',
   `CreditoMaximo` DOUBLE DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
@@ -747,30 +747,30 @@ CREATE TABLE `proveedores` (
 -- read/written by: ConsultaDeCompras
 CREATE TABLE `respuestas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Clave` VARCHAR(255) DEFAULT NULL,
-  `EstadoEnvio` VARCHAR(255) DEFAULT NULL,
-  `Consecutivo` VARCHAR(255) DEFAULT NULL,
+  `Clave` VARCHAR(255) DEFAULT '',
+  `EstadoEnvio` VARCHAR(255) DEFAULT '',
+  `Consecutivo` VARCHAR(255) DEFAULT '',
   `FechaFactura` DATETIME NULL,
-  `TipoDocumento` VARCHAR(255) DEFAULT NULL,
-  `NombreEmisor` VARCHAR(255) DEFAULT NULL,
+  `TipoDocumento` VARCHAR(255) DEFAULT '',
+  `NombreEmisor` VARCHAR(255) DEFAULT '',
   `MontoImpuestos` DOUBLE DEFAULT 0,
   `MontoTotal` DOUBLE DEFAULT 0,
-  `Mensaje` TEXT NULL,
-  `DetalleMensaje` TEXT NULL,
+  `Mensaje` TEXT NULL DEFAULT '',
+  `DetalleMensaje` TEXT NULL DEFAULT '',
   `FechaRespuesta` DATETIME NULL,
-  `RespuestaHacienda` VARCHAR(255) DEFAULT NULL,
-  `URLRespuesta` TEXT NULL,
-  `CedulaEmisor` VARCHAR(255) DEFAULT NULL,
-  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
-  `CodigoActividad` VARCHAR(255) DEFAULT NULL,
-  `CondicionImpuesto` VARCHAR(255) DEFAULT NULL,
+  `RespuestaHacienda` VARCHAR(255) DEFAULT '',
+  `URLRespuesta` TEXT NULL DEFAULT '',
+  `CedulaEmisor` VARCHAR(255) DEFAULT '',
+  `CodigoMoneda` VARCHAR(255) DEFAULT '',
+  `CodigoActividad` VARCHAR(255) DEFAULT '',
+  `CondicionImpuesto` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: frmRegistroRutas
 CREATE TABLE `rutas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -779,11 +779,11 @@ CREATE TABLE `rutas` (
 CREATE TABLE `salida` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdProveedor` INT DEFAULT 0,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT '',
   `Fecha` DATETIME NULL,
-  `Hora` VARCHAR(20) DEFAULT NULL,
-  `Condicion` VARCHAR(255) DEFAULT NULL,
-  `Estado` VARCHAR(255) DEFAULT NULL,
+  `Hora` VARCHAR(20) DEFAULT '',
+  `Condicion` VARCHAR(255) DEFAULT '',
+  `Estado` VARCHAR(255) DEFAULT '',
   `IdCaja` INT DEFAULT 0,
   `IdCajero` INT DEFAULT 0,
   `SubTotal` DOUBLE DEFAULT 0,
@@ -792,12 +792,12 @@ CREATE TABLE `salida` (
   `Gravado` DOUBLE DEFAULT 0,
   `ImpVenta` DOUBLE DEFAULT 0,
   `Total` DOUBLE DEFAULT 0,
-  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
-  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
-  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
-  `CodigoPago` VARCHAR(255) DEFAULT NULL,
-  `Plazo` VARCHAR(255) DEFAULT NULL,
-  `Nota` TEXT NULL,
+  `CodigoReferencia` VARCHAR(255) DEFAULT '',
+  `ClaveReferencia` VARCHAR(255) DEFAULT '',
+  `CodigoMoneda` VARCHAR(255) DEFAULT '',
+  `CodigoPago` VARCHAR(255) DEFAULT '',
+  `Plazo` VARCHAR(255) DEFAULT '',
+  `Nota` TEXT NULL DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -805,7 +805,7 @@ CREATE TABLE `salida` (
 -- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `salidadetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `IdProducto` VARCHAR(255) DEFAULT '',
   `Cantidad` DOUBLE DEFAULT 0,
   `Precio` DOUBLE DEFAULT 0,
   `Impuesto` DOUBLE DEFAULT 0,
@@ -825,7 +825,7 @@ CREATE TABLE `temp` (
   `IdMesero` INT DEFAULT 0,
   `Total` DOUBLE DEFAULT 0,
   `Fecha` DATETIME NULL,
-  `Nota` TEXT NULL,
+  `Nota` TEXT NULL DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -833,8 +833,8 @@ CREATE TABLE `temp` (
 CREATE TABLE `tempdetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdTemp` INT DEFAULT 0,
-  `IdProducto` VARCHAR(255) DEFAULT NULL,
-  `Detalle` VARCHAR(255) DEFAULT NULL,
+  `IdProducto` VARCHAR(255) DEFAULT '',
+  `Detalle` VARCHAR(255) DEFAULT '',
   `Cantidad` DOUBLE DEFAULT 0,
   `Precio` DOUBLE DEFAULT 0,
   `Impuesto` DOUBLE DEFAULT 0,
@@ -847,9 +847,9 @@ CREATE TABLE `tempdetalle` (
 -- read/written by: frmAperturaDeCaja, frmCierreDeCaja, frmLogin, frmRegistroTerminales, frmReporteVentasXcaja
 CREATE TABLE `terminales` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
-  `NombreEquipo` VARCHAR(255) DEFAULT NULL,
-  `Impresora` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
+  `NombreEquipo` VARCHAR(255) DEFAULT '',
+  `Impresora` VARCHAR(255) DEFAULT '',
   `IdBodega` INT DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
@@ -857,28 +857,28 @@ CREATE TABLE `terminales` (
 -- read/written by: frmEstimado, frmFactura.2, frmGestionTactil.2, frmRestaurante.2
 CREATE TABLE `tipodocumentos` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: frmRegistroClientes, frmRegistroClientesNuevo, frmRegistroProveedores
 CREATE TABLE `tipoidentificacion` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: frmRegistroClientes
 CREATE TABLE `tipoprecio` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: frmRegistroUsuarios
 CREATE TABLE `tipousuario` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -886,24 +886,24 @@ CREATE TABLE `tipousuario` (
 CREATE TABLE `tiquete` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdCliente` INT DEFAULT 0,
-  `MedioPago` VARCHAR(255) DEFAULT NULL,
+  `MedioPago` VARCHAR(255) DEFAULT '',
   `Fecha` DATETIME NULL,
-  `Condicion` VARCHAR(255) DEFAULT NULL,
-  `Estado` VARCHAR(255) DEFAULT NULL,
+  `Condicion` VARCHAR(255) DEFAULT '',
+  `Estado` VARCHAR(255) DEFAULT '',
   `SubTotal` DOUBLE DEFAULT 0,
   `DescTotal` DOUBLE DEFAULT 0,
   `Exento` DOUBLE DEFAULT 0,
   `Gravado` DOUBLE DEFAULT 0,
   `ImpVenta` DOUBLE DEFAULT 0,
   `Total` DOUBLE DEFAULT 0,
-  `CodigoReferencia` VARCHAR(255) DEFAULT NULL,
-  `ClaveReferencia` VARCHAR(255) DEFAULT NULL,
-  `CodigoMoneda` VARCHAR(255) DEFAULT NULL,
-  `CodigoPago` VARCHAR(255) DEFAULT NULL,
-  `Plazo` VARCHAR(255) DEFAULT NULL,
-  `ActividadEmisor` VARCHAR(255) DEFAULT NULL,
-  `ActividadReceptor` VARCHAR(255) DEFAULT NULL,
-  `Hora` VARCHAR(20) DEFAULT NULL,
+  `CodigoReferencia` VARCHAR(255) DEFAULT '',
+  `ClaveReferencia` VARCHAR(255) DEFAULT '',
+  `CodigoMoneda` VARCHAR(255) DEFAULT '',
+  `CodigoPago` VARCHAR(255) DEFAULT '',
+  `Plazo` VARCHAR(255) DEFAULT '',
+  `ActividadEmisor` VARCHAR(255) DEFAULT '',
+  `ActividadReceptor` VARCHAR(255) DEFAULT '',
+  `Hora` VARCHAR(20) DEFAULT '',
   `IdCaja` INT DEFAULT 0,
   `IdCajero` INT DEFAULT 0,
   `ImpServ` DOUBLE DEFAULT 0,
@@ -914,7 +914,7 @@ CREATE TABLE `tiquete` (
 CREATE TABLE `tiquetedetalle` (
   `Id` INT NOT NULL AUTO_INCREMENT,
   `IdTiquete` INT DEFAULT 0,
-  `IdProducto` VARCHAR(255) DEFAULT NULL,
+  `IdProducto` VARCHAR(255) DEFAULT '',
   `Cantidad` DOUBLE DEFAULT 0,
   `Precio` DOUBLE DEFAULT 0,
   `Impuesto` DOUBLE DEFAULT 0,
@@ -927,16 +927,16 @@ CREATE TABLE `tiquetedetalle` (
 -- read/written by: frmRegistroProductos
 CREATE TABLE `unidadmedida` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- read/written by: frmLogin, frmLoginAdministracion, frmRegistroUsuarios
 CREATE TABLE `usuarios` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   `Tipo` INT DEFAULT 0,
-  `Clave` VARCHAR(255) DEFAULT NULL,
+  `Clave` VARCHAR(255) DEFAULT '',
   `Parametros` TINYINT(1) DEFAULT 0,
   `Facturacion` TINYINT(1) DEFAULT 0,
   `Compras` TINYINT(1) DEFAULT 0,
@@ -956,7 +956,7 @@ CREATE TABLE `usuarios` (
 -- no program writes this table: its rows are entered with SQL (or come from a restored backup).
 CREATE TABLE `zonas` (
   `Id` INT NOT NULL AUTO_INCREMENT,
-  `Nombre` VARCHAR(255) DEFAULT NULL,
+  `Nombre` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
