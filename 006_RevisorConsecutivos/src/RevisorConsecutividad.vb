@@ -232,7 +232,7 @@ Module RevisorConsecutividad
                     Dim fechasCoinciden As Boolean = (FechaGlobal = archivoFechaHora)
                     Dim totalesCoinciden As Boolean = (TotalGlobal = archivoTotal)
 
-                    If fechasCoinciden AndAlso totalesCoinciden Then
+                    If fechasCoinciden AndAlso totalesCoinciden AndAlso tipoDocumento.StartsWith(NombreDocumento) Then
                         ProcesarDocumentoFaltante()
                     End If
 
@@ -371,7 +371,7 @@ Module RevisorConsecutividad
             ", ConexionDB.Conexion)
 
                 With detalleRegistro
-                    cmdUpdateStock.Parameters.AddWithValue("@Cantidad", detalleRegistro.Value.Cantidad)
+                    cmdUpdateStock.Parameters.AddWithValue("@Cantidad", If(TipoDoc = 3, -1, 1) * detalleRegistro.Value.Cantidad) ' la nota de crédito devuelve existencias
                     cmdUpdateStock.Parameters.AddWithValue("@Codigo", detalleRegistro.Value.IdProducto.ToString())
                 End With
                 cmdUpdateStock.ExecuteNonQuery()
