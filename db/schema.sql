@@ -156,7 +156,7 @@ CREATE TABLE `clientes` (
   `Inciso` VARCHAR(255) DEFAULT '',
   `CodigoInstitucion` VARCHAR(255) DEFAULT '',
   `FechaEmisionEX` VARCHAR(30) DEFAULT '',
-  `TarifaExonerada` DOUBLE DEFAULT 0,
+  `TarifaExonerada` VARCHAR(20) DEFAULT '',
   `CodigoActividad` VARCHAR(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
