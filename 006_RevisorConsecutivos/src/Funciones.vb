@@ -14,7 +14,7 @@ Module Funciones
             PathBaseDatos = archivo.ReadLine
             archivo.Close()
         Else
-            WriteLine("El archivo no existe Conf..!!")
+            MsgBox("El archivo no existe Conf..!!", MsgBoxStyle.Exclamation, ":::RevisorConsecutivos:::")
         End If
     End Sub
 End Module
