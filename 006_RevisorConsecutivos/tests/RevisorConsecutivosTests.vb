@@ -33,6 +33,7 @@ Public Class Corrida
         For Each a In archivos
             File.Delete(a)
         Next
+        File.Delete(Path.Combine(Carpeta, "Conf.txt"))
     End Sub
 
     Private Sub Limpiar()
