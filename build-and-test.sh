@@ -10,6 +10,7 @@ TESTS=(
   003_Execute/tests/Execute.Tests.vbproj
   004_BackupUtility/tests/BackupUtility.Tests.vbproj
   005_Backup/tests/Backup.Tests.vbproj
+  006_RevisorConsecutivos/tests/RevisorConsecutivos.Tests.vbproj
 )
 XUNIT=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
 status=0; passed=0; failed=0
