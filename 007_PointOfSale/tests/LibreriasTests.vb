@@ -1,6 +1,5 @@
 Imports System.Drawing
 Imports System.Reflection
-Imports System.Text
 Imports MySql.Data.MySqlClient
 Imports PointOfSale
 Imports ZXing
@@ -89,38 +88,34 @@ Public Class LibreriasTests
             Invoke(caja, {New KeyPressEventArgs(ChrW(13))})
     End Sub
 
-    ' El primer PDF nuevo que deja la cola de impresion (cups-pdf lo escribe al terminar el trabajo).
-    Private Shared Function PdfImpreso(antes As HashSet(Of String)) As String
+    Private Shared Function Correr(programa As String, argumentos As String) As String
+        Using p = Process.Start(New ProcessStartInfo(programa, argumentos) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim texto = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return texto
+        End Using
+    End Function
+
+    ' El PDF nuevo que deja la cola de impresion (cups-pdf lo escribe al terminar el trabajo) con ese texto.
+    Private Shared Function PdfImpreso(antes As HashSet(Of String), contiene As String, ByRef texto As String) As String
         For i = 1 To 100
             Threading.Thread.Sleep(200)
-            Dim nuevo = If(Directory.Exists(CarpetaPdf), Directory.GetFiles(CarpetaPdf, "*.pdf"), {}).FirstOrDefault(Function(a) Not antes.Contains(a))
-            If nuevo IsNot Nothing AndAlso New FileInfo(nuevo).Length > 0 Then
-                Threading.Thread.Sleep(300)
-                Return nuevo
-            End If
+            For Each nuevo In If(Directory.Exists(CarpetaPdf), Directory.GetFiles(CarpetaPdf, "*.pdf"), {}).Where(Function(a) Not antes.Contains(a))
+                texto = Correr("pdftotext", $"-layout ""{nuevo}"" -")
+                If texto.Contains(contiene) Then Return nuevo
+            Next
         Next
         Return Nothing
     End Function
 
-    Private Shared Sub Correr(programa As String, argumentos As String, Optional salida As StringBuilder = Nothing)
-        Using p = Process.Start(New ProcessStartInfo(programa, argumentos) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim texto = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-            salida?.Append(texto)
-        End Using
-    End Sub
-
-    Private Shared Function TextoImpreso(antes As HashSet(Of String)) As String
-        Dim pdf = PdfImpreso(antes)
-        If pdf Is Nothing Then Return Nothing
-        Dim texto As New StringBuilder
-        Correr("pdftotext", $"-layout ""{pdf}"" -", texto)
-        Return texto.ToString()
+    Private Shared Function TextoImpreso(antes As HashSet(Of String), contiene As String) As String
+        Dim texto As String = Nothing
+        Return If(PdfImpreso(antes, contiene, texto) Is Nothing, Nothing, texto)
     End Function
 
     ' Lo que un lector saca de la pagina impresa, pasada a imagen a 300 ppp.
-    Private Shared Function LeerImpreso(antes As HashSet(Of String)) As String
-        Dim pdf = PdfImpreso(antes)
+    Private Shared Function LeerImpreso(antes As HashSet(Of String), contiene As String) As String
+        Dim pdf = PdfImpreso(antes, contiene, Nothing)
         If pdf Is Nothing Then Return Nothing
         Dim png = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Correr("pdftoppm", $"-r 300 -png -singlefile ""{pdf}"" ""{png}""")
@@ -161,7 +156,7 @@ Public Class LibreriasTests
             Assert.Equal(Marca, Leer(f.picCodBar.Image))
             Assert.Empty(d.Textos)
         End Using
-        Assert.Equal(Marca, LeerImpreso(antes))
+        Assert.Equal(Marca, LeerImpreso(antes, Marca))
         Ejecutar("DELETE FROM productos WHERE Codigo = @p0", Marca)
     End Sub
 
@@ -183,7 +178,7 @@ Public Class LibreriasTests
             Assert.Equal(clave, Leer(f.picQRCode.Image))
             Assert.Empty(d.Textos)
         End Using
-        Assert.Equal(clave, LeerImpreso(antes))
+        Assert.Equal(clave, LeerImpreso(antes, clave))
     End Sub
 
     Private Shared Sub LlenarCaja(cajas As TextBox(), total As TextBox)
@@ -204,7 +199,7 @@ Public Class LibreriasTests
                         f.TextBox8, f.TextBox9, f.TextBox10, f.TextBox11, f.TextBox12, f.TextBox13}, f.txtTotal)
             f.btnImprimir.PerformClick()
         End Using
-        Dim texto = TextoImpreso(antes)
+        Dim texto = TextoImpreso(antes, "SUMA PARA APERTURA CAJA")
         Assert.NotNull(texto)
         Dim lineas = texto.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) l.Trim()).ToList()
         Assert.Equal("SUMA PARA APERTURA CAJA", lineas(0))
@@ -225,9 +220,8 @@ Public Class LibreriasTests
                         f.TextBox8, f.TextBox9, f.TextBox10, f.TextBox11, f.TextBox12, f.TextBox13}, f.txtTotal)
             f.btnImprimir.PerformClick()
         End Using
-        Dim texto = TextoImpreso(antes)
+        Dim texto = TextoImpreso(antes, "SUMA PARA CIERRE CAJA")
         Assert.NotNull(texto)
-        Assert.Contains("SUMA PARA CIERRE CAJA", texto)
         Assert.Matches("TOTAL = +91\.00", texto)
     End Sub
 
