@@ -187,3 +187,19 @@ Public Class PuntoVentaInicioTests
         End Using
     End Sub
 End Class
+
+Public Class RecursosFormulariosTests
+    <Fact>
+    Public Sub CadaFormulario_EncuentraSusImagenesEIconos()
+        Dim fallas As New List(Of String)
+        For Each tipo In GetType(Form1).Assembly.GetTypes().Where(Function(t) GetType(Form).IsAssignableFrom(t) AndAlso Not t.IsAbstract)
+            Try
+                CType(Activator.CreateInstance(tipo), Form).Dispose()
+            Catch ex As Exception
+                ' Mono no trae el control Chart de los dos graficos (NotImplementedException): ajeno a los recursos.
+                If Not TypeOf ex.GetBaseException() Is NotImplementedException Then fallas.Add(tipo.Name & ": " & ex.GetBaseException().Message)
+            End Try
+        Next
+        Assert.Empty(fallas)
+    End Sub
+End Class
