@@ -1,0 +1,169 @@
+Imports PointOfSale
+
+' Login detrás de la licencia, selección de cajero y menú principal (issue 12).
+Public Class LoginTests
+    Implements IDisposable
+
+    Public Sub New()
+        Preparar("3")
+        Variables.Seccion = 0
+        Ejecutar("DELETE FROM usuarios WHERE Nombre LIKE 'T12%'")
+        Ejecutar("INSERT INTO usuarios (Nombre, Clave, Tipo, Facturacion, Clientes, ReportesVentas) VALUES ('T12CAJA', 'clave12', 2, 1, 1, 1)")
+        Ejecutar("INSERT INTO terminales (Nombre, NombreEquipo, Impresora, IdBodega) VALUES ('CAJA T12', 'EQUIPO T12', 'PDF', 1)")
+        Variables.TerminalTXT = CInt(Escalar("SELECT MAX(Id) FROM terminales"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Cerrar()
+        Global.PointOfSale.My.MyProject.Forms.frmMenuPrincipal = Nothing
+        Global.PointOfSale.My.MyProject.Forms.frmSelelecionarCajero = Nothing
+        Variables.Seccion = 0
+    End Sub
+
+    Private Shared Function Login(usuario As String, clave As String) As frmLogin
+        Dim f As New frmLogin
+        f.Show()
+        f.txtUsuario.Text = usuario
+        f.txtClave.Text = clave
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Login_SinLicenciaVigente_NadieEntra()
+        Dim lic = Path.Combine(Global.PointOfSale.My.MyProject.Application.Info.DirectoryPath, "Lic.txt")
+        File.WriteAllText(lic, "")
+        VariablesClases.Usuario = New clsUsuario
+        Try
+            Using d As New Dialogs
+                Dim f = Login("T12CAJA", "clave12")
+                f.btnAceptar.PerformClick()
+                Assert.Contains(d.Textos, Function(t) t.StartsWith("Licencia vencida o no válida"))
+                Assert.False(Variables.Licencia)
+                Assert.Equal(0, Variables.Seccion)
+                Assert.Null(VariablesClases.Usuario.Nombre)
+                Assert.False(f.IsDisposed)
+                f.Dispose()
+            End Using
+        Finally
+            File.Delete(lic)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Login_ClaveIncorrecta_SeRechaza()
+        Using d As New Dialogs
+            Dim f = Login("T12CAJA", "otra")
+            f.IniciarSeccion()
+            Assert.Contains("Clave incorrecta!", d.Textos)
+            Assert.Equal(0, Variables.Seccion)
+            Assert.False(f.IsDisposed)
+            Assert.Equal("", f.txtClave.Text)
+            f.Dispose()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Login_ConClave_CargaLaSesion_EligeCajero_YAbreElMenu()
+        Using d As New Dialogs
+            Dim f = Login("t12caja", "CLAVE12")
+            f.IniciarSeccion()
+            Assert.Empty(d.Textos)
+            Assert.True(f.IsDisposed)
+            Assert.Equal(1, Variables.Seccion)
+            Assert.Equal("T12CAJA", VariablesClases.Usuario.Nombre)
+            Assert.Equal("2", VariablesClases.Usuario.Tipo)
+            Assert.True(VariablesClases.Usuario.Facturacion)
+            Assert.False(VariablesClases.Usuario.Parametros)
+            Assert.Equal(Variables.TerminalTXT, VariablesClases.Terminal.Id)
+            Assert.Equal("PDF", VariablesClases.Terminal.ImpPtoVenta)
+            Assert.NotNull(VariablesClases.Empresa)
+
+            Dim cajero = Global.PointOfSale.My.MyProject.Forms.frmSelelecionarCajero
+            Assert.True(cajero.Visible)
+            CType(cajero.Controls.Find("cmbCajeros", True)(0), ComboBox).Text = "CAJERO 1"
+            cajero.btnAceptar.PerformClick()
+            Assert.Equal("CAJERO 1", VariablesClases.Cajero.Nombre)
+            Dim menu = Global.PointOfSale.My.MyProject.Forms.frmMenuPrincipal
+            Assert.True(menu.Visible)
+            Assert.Equal("Cajero : CAJERO 1", menu.lblCajero.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Menu_MuestraSoloLasAreasDelUsuario()
+        VariablesClases.Usuario = New clsUsuario With {.Nombre = "T12CAJA", .Facturacion = True, .Clientes = True}
+        Using d As New Dialogs
+            Dim m As New frmMenuPrincipal
+            m.Show()
+            Dim visibles = m.flpMenu.Controls.Cast(Of Control).Where(Function(c) c.Visible).Select(Function(c) c.Name)
+            Assert.Equal({"btnVentas", "btnAperturaCaja", "btnCierreCaja", "btnReimprimirVenta", "btnCorreosVentas",
+                          "btnClientes", "btnExportarClientes", "btnImportarClientes", "btnSalir"}, visibles)
+            m.btnSalir.PerformClick()
+            Assert.True(m.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Menu_Ventas_PideCajaAbierta_YAbreLaPantallaDelModoDeUso()
+        VariablesClases.Terminal = New clsTerminales With {.Id = Variables.TerminalTXT, .Nombre = "CAJA T12", .ImpPtoVenta = "PDF"}
+        VariablesClases.Usuario = New clsUsuario With {.Nombre = "T12CAJA", .Tipo = "2", .Facturacion = True}
+        Using d As New Dialogs
+            Dim m As New frmMenuPrincipal
+            m.Show()
+            m.btnVentas.PerformClick()
+            Assert.Contains("La caja está cerrada, realice la apertura de caja...!!!", d.Textos)
+            Assert.Null(Application.OpenForms("frmGestionTactil"))
+
+            Ejecutar("INSERT INTO arqueocajas (EstadoCaja, IdCaja, IdCajero, FechaInicio) VALUES ('ABIERTA', @p0, 1, NOW())", Variables.TerminalTXT)
+            m.btnVentas.PerformClick()
+            Assert.True(Global.PointOfSale.My.MyProject.Forms.frmGestionTactil.Visible)
+            m.btnAperturaCaja.PerformClick()
+            Assert.Contains("La caja ya está abierta...!!!", d.Textos)
+            m.btnCierreCaja.PerformClick()
+            Assert.NotNull(Application.OpenForms("frmCierreDeCaja"))
+            m.Dispose()
+        End Using
+        Ejecutar("UPDATE arqueocajas SET EstadoCaja = 'CERRADA' WHERE IdCaja = @p0", Variables.TerminalTXT)
+    End Sub
+
+    <Fact>
+    Public Sub Menu_ConTodosLosPermisos_CadaBotonAbreSuPantalla()
+        VariablesClases.Terminal = New clsTerminales With {.Id = Variables.TerminalTXT, .Nombre = "CAJA T12", .ImpPtoVenta = "PDF"}
+        Dim u As New clsUsuario With {.Nombre = "T12CAJA", .Tipo = "1"}
+        For Each prop In GetType(clsUsuario).GetProperties().Where(Function(x) x.PropertyType Is GetType(Boolean))
+            prop.SetValue(u, True)
+        Next
+        VariablesClases.Usuario = u
+        ' frmRegistroRutas arma su grilla solo si hay filas.
+        If CInt(Escalar("SELECT COUNT(*) FROM rutas")) = 0 Then Ejecutar("INSERT INTO rutas (Nombre) VALUES ('T12 RUTA')")
+        Dim esperado As New Dictionary(Of String, String) From {
+            {"btnAperturaCaja", "frmAperturaDeCaja"}, {"btnCompras", "frmMenuReportesCompras"}, {"btnInventario", "frmMenuInventario"},
+            {"btnExportarProductos", "frmExportarProductos"}, {"btnImportarProductos", "frmImportarProductos"},
+            {"btnReportesInventario", "frmMenuReportesInventario"}, {"btnClientes", "frmMenuClientes"},
+            {"btnExportarClientes", "frmExportarClientes"}, {"btnImportarClientes", "frmImportarClientes"},
+            {"btnProveedores", "frmMenuProveedores"}, {"btnExportarProveedores", "frmExportarProveedores"},
+            {"btnEstimados", "frmMenuEstimados"}, {"btnCuentasXcobrar", "frmMenuCuentasXcobrar"}, {"btnCuentasXpagar", "frmMenuCuentasXpagar"},
+            {"btnReportesCompras", "frmMenuReportesCompras"}, {"btnReportesVentas", "frmMenuReportesVentas"},
+            {"btnConfiguracion", "frmConfiguracionTpv"}, {"btnTerminales", "frmRegistroTerminales"}, {"btnUsuarios", "frmRegistroUsuarios"},
+            {"btnRutas", "frmRegistroRutas"}, {"btnActividades", "frmRegistroActividadEmisor"}, {"btnRespaldo", "frmRespaldoDatos"}}
+        Using d As New Dialogs
+            Dim m As New frmMenuPrincipal
+            m.Show()
+            Assert.True(m.flpMenu.Controls.Cast(Of Control).All(Function(c) c.Visible))
+            For Each par In esperado
+                CType(m.flpMenu.Controls(par.Key), Button).PerformClick()
+                Application.DoEvents()
+                Assert.True(Application.OpenForms(par.Value) IsNot Nothing, par.Key & " -> " & par.Value)
+            Next
+            ' Reimprimir necesita un documento guardado en la sesión.
+            VariablesClases.Factura = Nothing
+            m.btnReimprimirVenta.PerformClick()
+            Assert.Contains("No hay documento para procesar...!!!", d.Textos)
+            VariablesClases.Factura = New clsFactura With {.Consecutivo = "7", .TipoDocumento = "04"}
+            m.btnReimprimirVenta.PerformClick()
+            Assert.Equal("4", Global.PointOfSale.My.MyProject.Forms.frmImprimirDocumentoVenta.txtTipoDocumento.Text)
+            Assert.Equal("7", Global.PointOfSale.My.MyProject.Forms.frmImprimirDocumentoVenta.txtIdFactura.Text)
+            m.Dispose()
+        End Using
+    End Sub
+End Class

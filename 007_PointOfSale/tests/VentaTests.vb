@@ -1,0 +1,324 @@
+Imports System.Reflection
+Imports MySql.Data.MySqlClient
+Imports PointOfSale
+
+' Formas de venta (issue 13) probadas por sus pantallas llamadoras. Base de datos: `pos` (POS_TEST_DB cambia el nombre).
+Public Module Pos
+    Public ReadOnly BaseDatos As String = If(Environment.GetEnvironmentVariable("POS_TEST_DB"), "pos")
+    ' "Server=...;Database" para que Funciones.ExtraerServidor halle el servidor al que hace ping el cobro.
+    Public ReadOnly Cadena As String = $"Server=localhost;Database={BaseDatos};user id=pos;password=pos;port=3306;"
+
+    Public Sub Ejecutar(sql As String, ParamArray valores() As Object)
+        Using cn As New MySqlConnection(Cadena)
+            cn.Open()
+            Using cmd As New MySqlCommand(sql, cn)
+                For i = 0 To valores.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, valores(i))
+                Next
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Public Function Escalar(sql As String, ParamArray valores() As Object) As Object
+        Using cn As New MySqlConnection(Cadena)
+            cn.Open()
+            Using cmd As New MySqlCommand(sql, cn)
+                For i = 0 To valores.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, valores(i))
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>Contesta una vez la ventana modal de tipo T que abra el código de la pantalla.</summary>
+    Public Function Responder(Of T As Form)(accion As Action(Of T)) As Timer
+        Dim reloj As New Timer With {.Interval = 50}
+        AddHandler reloj.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                   If f IsNot Nothing AndAlso f.Visible Then
+                                       reloj.Stop()
+                                       accion(f)
+                                   End If
+                               End Sub
+        reloj.Start()
+        Return reloj
+    End Function
+
+    ''' <summary>Sesión detrás del login: terminal, cajero, empresa y un producto de 1000 con 13 %.</summary>
+    Public Sub Preparar(modo As String)
+        ' Mono puede correr el inicializador de ConexionDB (String.Format(PathBaseDatos)) al compilar el
+        ' método que lo nombra, así que la cadena se fija antes, en otro método.
+        Variables.PathBaseDatos = Cadena
+        FijarConexion()
+        Variables.FolderSalida = Application.StartupPath & "/"
+        Variables.ModoUso = modo
+        Variables.ImpPapel = "80MM"
+        Variables.RespuestaH = ""
+        VariablesClases.Terminal = New clsTerminales With {.Id = 1, .Nombre = "CAJA 1", .ImpPtoVenta = "PDF"}
+        VariablesClases.Cajero = New clsCajeros With {.Id = 1, .Nombre = "CAJERO 1"}
+        VariablesClases.Empresa = New clsEmpresa With {.CodigoActividad = "523501", .Cedula = "3101123456", .CodigoPais = "506", .Terminal = "00001", .CasaMatriz = "001", .NombreComercial = "MI TIENDA"}
+        VariablesClases.Ticket = New clsTicket With {.Medida = "80MM", .Encabezado1 = "MI TIENDA"}
+        VariablesClases.Usuario = New clsUsuario With {.Nombre = "T13ADMIN", .Tipo = "1"}
+        AbrirForm1()
+        Variables.ModoUso = modo
+        Variables.ImpresoraCocina = "PDF"
+        Ejecutar("INSERT INTO productos (Codigo, Detalle, Precio1, Precio2, Precio3, Pvp, Tarifa, Existencia, Estado, UnidadMedida) VALUES ('T13-P1', 'CAFE T13', 1000, 1000, 1000, 1130, 13, 100, 1, 'Unid') ON DUPLICATE KEY UPDATE Precio1 = 1000, Tarifa = 13, Existencia = 100, Estado = 1")
+    End Sub
+
+    ' Las pantallas se abren como hijas MDI de Form1, que debe estar a la vista para que carguen.
+    Private Sub AbrirForm1()
+        Dim carpeta = Global.PointOfSale.My.MyProject.Application.Info.DirectoryPath
+        ' CrearJson escribe en Application.StartupPath\Json (en el programa, la misma carpeta).
+        Directory.CreateDirectory(Path.Combine(Application.StartupPath, "Json"))
+        File.WriteAllText(Path.Combine(carpeta, "Conf.txt"), Cadena & vbLf & Application.StartupPath & "/" & vbLf & "1" & vbLf)
+        Using New Dialogs
+            Global.PointOfSale.My.MyProject.Forms.Form1.Show()
+            Application.DoEvents()
+        End Using
+    End Sub
+
+    Private Sub FijarConexion()
+        ConexionDB.CadenaConexion = Cadena
+    End Sub
+
+    Public Sub Cerrar()
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Assembly Is GetType(Form1).Assembly Then f.Dispose()
+        Next
+        Global.PointOfSale.My.MyProject.Forms.frmGestionTactil = Nothing
+        Global.PointOfSale.My.MyProject.Forms.frmRestaurante = Nothing
+        Global.PointOfSale.My.MyProject.Forms.frmCobroTactil = Nothing
+        Global.PointOfSale.My.MyProject.Forms.frmCambio = Nothing
+        Global.PointOfSale.My.MyProject.Forms.Form1 = Nothing
+    End Sub
+End Module
+
+Public Class VentaTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Cerrar()
+    End Sub
+
+    Private Shared Function Tactil() As frmGestionTactil
+        Dim f = Global.PointOfSale.My.MyProject.Forms.frmGestionTactil
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Sub AgregarLinea(cantidad As Double)
+        Variables.PasaCodigo = "T13-P1"
+        Variables.PasaCantidad = cantidad
+        Global.PointOfSale.My.MyProject.Forms.frmGestionTactil.CargarProducto()
+    End Sub
+
+    <Fact>
+    Public Sub GestionTactil_CantidadPorInputBox_CobroTactil_GuardaTiquetePendiente_YMuestraCambio()
+        Preparar("3")
+        Ejecutar("DELETE FROM codigoplus WHERE Codigo = 'T13-P1'")
+        Ejecutar("INSERT INTO codigoplus (Codigo, Detalle, Foto) VALUES ('T13-P1', 'CAFE T13', '')")
+        Dim antes = CInt(Escalar("SELECT IFNULL(MAX(Id), 0) FROM tiquete"))
+        Using d As New Dialogs
+            Dim f = Tactil()
+            ' El botón del producto abre frmInputBox; su cantidad entra a la línea.
+            Dim boton As New Button With {.Tag = "T13-P1"}
+            Using Responder(Of frmInputBox)(Sub(i)
+                                                i.txtCantidad.Text = "2"
+                                                i.btnAceptar.PerformClick()
+                                            End Sub)
+                f.GetType().GetMethod("btn_done_clicked2", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {boton, EventArgs.Empty})
+            End Using
+            Assert.Equal(1, f.dgvDatos.RowCount)
+            Assert.Equal(2.0, CDbl(f.dgvDatos.Item(2, 0).Value))
+
+            f.btnCobro.PerformClick()
+            Dim c = Global.PointOfSale.My.MyProject.Forms.frmCobroTactil
+            Assert.Equal("2,260.00", c.lblTotal.Text)
+            Assert.Equal("Tiquete electrónico", c.lblOperacion.Text)
+            c.txtPago.Text = "3000"
+            c.cmdGuardar.PerformClick()
+            Application.DoEvents()
+            Assert.Empty(d.Textos)
+
+            Dim id = CInt(Escalar("SELECT MAX(Id) FROM tiquete"))
+            Assert.True(id > antes)
+            Assert.Equal(2260.0, CDbl(Escalar("SELECT Total FROM tiquete WHERE Id = @p0", id)))
+            Assert.Equal(2.0, CDbl(Escalar("SELECT Cantidad FROM tiquetedetalle WHERE IdTiquete = @p0 AND IdProducto = 'T13-P1'", id)))
+            Assert.Equal("Pendiente", Escalar("SELECT EstadoEnvio FROM facturaelectronica WHERE ConsecutivoInterno = @p0 AND TipoDocumento = 4", id))
+
+            Dim cambio = Global.PointOfSale.My.MyProject.Forms.frmCambio
+            Assert.True(cambio.Visible)
+            Assert.Equal("740.00", cambio.lblVuelto.Text)
+            Assert.Equal("Tiquete electrónico", cambio.lblOperacion.Text)
+            cambio.btnAceptar.PerformClick()
+            Assert.Equal(0, f.dgvDatos.RowCount)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("")>
+    <InlineData("abc")>
+    Public Sub CobroTactil_PagoVacioONoNumerico_SeRechaza(pago As String)
+        Preparar("3")
+        Dim antes = CInt(Escalar("SELECT COUNT(*) FROM tiquete"))
+        Using d As New Dialogs
+            Variables.NombreForm = "GestionTactil"
+            Dim c As New frmCobroTactil
+            c.lblTotal.Text = "1,130.00"
+            c.Show()
+            c.txtPago.Text = pago
+            c.cmdGuardar.PerformClick()
+            Application.DoEvents()
+            Assert.Contains("Monto no es valido...!!!", d.Textos)
+            Assert.False(c.IsDisposed)
+            Assert.True(c.cmdGuardar.Enabled)
+            c.Dispose()
+        End Using
+        Assert.Equal(antes, CInt(Escalar("SELECT COUNT(*) FROM tiquete")))
+    End Sub
+
+    <Fact>
+    Public Sub CobroTactil_PagoInsuficiente_NoGuarda()
+        Preparar("3")
+        Dim antes = CInt(Escalar("SELECT COUNT(*) FROM tiquete"))
+        Using d As New Dialogs
+            Variables.NombreForm = "GestionTactil"
+            Dim c As New frmCobroTactil
+            c.lblTotal.Text = "1,130.00"
+            c.Show()
+            c.btn1.PerformClick()
+            c.btn0.PerformClick()
+            c.btn0.PerformClick()
+            c.cmdImprimir.PerformClick()
+            Assert.Contains("El valor del pago es Insuficiente...!!!", d.Textos)
+            Assert.False(c.IsDisposed)
+            c.Dispose()
+        End Using
+        Assert.Equal(antes, CInt(Escalar("SELECT COUNT(*) FROM tiquete")))
+    End Sub
+
+    <Fact>
+    Public Sub EditarLineaVenta_DevuelveLaLineaCalculada_YSalirLaDejaIgual()
+        Preparar("3")
+        Using d As New Dialogs
+            Dim f = Tactil()
+            AgregarLinea(1)
+            Dim editar = f.GetType().GetMethod("dgvDatos_CellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic)
+            f.dgvDatos.CurrentCell = f.dgvDatos.Item(0, 0)
+            Using Responder(Of frmEditarLineaVenta)(Sub(x)
+                                                        x.txtCantidad.Text = "3"
+                                                        x.txtDescuento.Text = "10"
+                                                        x.btnAceptar.PerformClick()
+                                                    End Sub)
+                editar.Invoke(f, {f.dgvDatos, New DataGridViewCellEventArgs(0, 0)})
+            End Using
+            Assert.Equal({"3.00", "1000.00", "10.00", "13.00", "300.00", "3000.00"},
+                         Enumerable.Range(2, 6).Select(Function(i) CStr(f.dgvDatos.Item(i, 0).Value)))
+            ' (3000 - 300) + 13 % = 3051.
+            Assert.Equal(3051.0, CDbl(f.GetType().GetField("txtTotal", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f)))
+
+            Using Responder(Of frmEditarLineaVenta)(Sub(x)
+                                                        x.txtCantidad.Text = "9"
+                                                        x.btnSalir.PerformClick()
+                                                    End Sub)
+                editar.Invoke(f, {f.dgvDatos, New DataGridViewCellEventArgs(0, 0)})
+            End Using
+            Assert.Equal("3.00", CStr(f.dgvDatos.Item(2, 0).Value))
+            Assert.Empty(d.Textos)
+            f.dgvDatos.Rows.Clear()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ListaActividadEmisor_TrasClaveDeAdministrador_CambiaLaActividadDeLaVenta()
+        Preparar("3")
+        Ejecutar("DELETE FROM usuarios WHERE Nombre = 'T13ADMIN'")
+        Ejecutar("INSERT INTO usuarios (Nombre, Clave, Tipo) VALUES ('T13ADMIN', 'clave13', 1)")
+        Ejecutar("DELETE FROM actividadesemisor WHERE Codigo = '13T001'")
+        Ejecutar("INSERT INTO actividadesemisor (Codigo, Descripcion) VALUES ('13T001', 'ACTIVIDAD T13')")
+        Using d As New Dialogs
+            Dim f = Tactil()
+            f.btnActividadEmisor.PerformClick()
+            Dim login = Global.PointOfSale.My.MyProject.Forms.frmLoginAdministracion
+            login.txtClave.Text = "CLAVE13"
+            login.btnAceptar.PerformClick()
+            Dim lista = Global.PointOfSale.My.MyProject.Forms.frmListaActividadEmisor
+            Assert.True(lista.Visible)
+            Dim fila = lista.dvgDatos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = "13T001")
+            lista.dvgDatos.CurrentCell = fila.Cells(0)
+            lista.btnAceptar.PerformClick()
+            Assert.Equal("13T001", f.lblActividadEmisor.Text)
+            Assert.Empty(d.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ListaActividadReceptor_MuestraSoloLasDelCliente_YPasaLaElegida()
+        Preparar("3")
+        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE T13', 'Contado', 'Precio 1')")
+        Dim idCliente = CInt(Escalar("SELECT MAX(Id) FROM clientes"))
+        Ejecutar("INSERT INTO actividadesreceptor (IdCliente, Codigo, Descripcion) VALUES (@p0, '13R001', 'UNA'), (@p0, '13R002', 'DOS'), (1, '13R999', 'OTRO CLIENTE')", idCliente)
+        Using d As New Dialogs
+            Dim f = Tactil()
+            VariablesClases.Cliente.Id = idCliente
+            f.btnActividadReceptor.PerformClick()
+            Dim lista = Global.PointOfSale.My.MyProject.Forms.frmListaActividadReceptor
+            Assert.Equal({"13R001", "13R002"}, lista.dvgDatos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+            lista.dvgDatos.CurrentCell = lista.dvgDatos.Item(0, 1)
+            lista.btnAceptar.PerformClick()
+            Assert.Equal("13R002", f.lblActividadReceptor.Text)
+            Assert.Empty(d.Textos)
+        End Using
+        Ejecutar("DELETE FROM actividadesreceptor WHERE Codigo LIKE '13R%'")
+    End Sub
+
+    <Fact>
+    Public Sub MessageBox_MuestraElErrorDeConsecutivo()
+        Preparar("1")
+        VariablesClases.Factura = New clsFactura With {.Consecutivo = ""}
+        Dim mostrado As String = Nothing
+        Using d As New Dialogs
+            Using Responder(Of frmMessageBox)(Sub(m)
+                                                  mostrado = m.lblMensaje.Text
+                                                  m.btnAceptar.PerformClick()
+                                              End Sub)
+                Funciones.VerificarConsecutivo()
+            End Using
+        End Using
+        Assert.Equal(Variables.msjError, mostrado)
+        Assert.StartsWith("Se detecto un error de comunicación", mostrado)
+    End Sub
+
+    <Fact>
+    Public Sub Restaurante_ImprimirComanda_GuardaLaOrdenDeLaMesa_YLaImprimeEnCocina()
+        Preparar("2")
+        Variables.ImpresoraCocina = "PDF"
+        Ejecutar("INSERT INTO mesas (Nombre, Estado, IdZona) VALUES ('MESA T13', 0, 1)")
+        Dim mesa = CInt(Escalar("SELECT MAX(Id) FROM mesas"))
+        Using d As New Dialogs
+            Dim r = Global.PointOfSale.My.MyProject.Forms.frmRestaurante
+            r.Show()
+            Application.DoEvents()
+            r.lblCodigoZona.Text = "1"
+            r.lblCodigoMesa.Text = mesa.ToString()
+            r.lblCodigoMesero.Text = "1"
+            Variables.PasaCodigo = "T13-P1"
+            Variables.PasaCantidad = 2
+            r.CargarProducto()
+            Assert.Equal(1, r.dgvDatos.RowCount)
+            r.btnComanda.PerformClick()
+            Dim c = Global.PointOfSale.My.MyProject.Forms.frmImprimirComanda
+            Assert.True(c.Visible)
+            c.txtNota.Text = "SIN AZUCAR"
+            c.btnImprimir.PerformClick()
+            Assert.DoesNotContain(d.Textos, Function(t) t.StartsWith("No se pudo imprimir"))
+            Assert.Equal(0, r.dgvDatos.RowCount)
+        End Using
+        Dim orden = CInt(Escalar("SELECT Id FROM temp WHERE IdMesa = @p0 AND Estado = 1 AND Nota = 'SIN AZUCAR'", mesa))
+        Assert.Equal(2.0, CDbl(Escalar("SELECT Cantidad FROM tempdetalle WHERE IdTemp = @p0 AND IdProducto = 'T13-P1'", orden)))
+        Assert.Equal(1, CInt(Escalar("SELECT Estado FROM mesas WHERE Id = @p0", mesa)))
+    End Sub
+End Class
