@@ -12,6 +12,7 @@ Public Class PuntoVentaInicioTests
     ' Form1 lee Conf.txt de la carpeta de PointOfSale y Logo\portada.PNG de la del programa que corre (aqui, el ejecutor de pruebas).
     Private Shared ReadOnly Carpeta As String = Global.PointOfSale.My.MyProject.Application.Info.DirectoryPath
     Private ReadOnly Formas As New List(Of Form)
+    Private ReadOnly Cultura As Globalization.CultureInfo = Application.CurrentCulture
 
     Public Sub New()
         ' Mono inicia el modulo ConexionDB (CadenaConexion = PathBaseDatos) al compilar el metodo que lo usa:
@@ -35,6 +36,10 @@ Public Class PuntoVentaInicioTests
         For Each f In Formas
             f.Dispose()
         Next
+        ' Deja Conf.txt, la ruta y la cultura como estaban para las demas pruebas.
+        If File.Exists(Path.Combine(Carpeta, "Conf.txt")) Then EscribirConf(Cadena)
+        FijarRuta()
+        Application.CurrentCulture = Cultura
     End Sub
 
     Private Function Abrir(Of T As {Form, New})() As T
