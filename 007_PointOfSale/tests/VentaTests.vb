@@ -69,15 +69,22 @@ Public Module Pos
 
     ' Las pantallas se abren como hijas MDI de Form1, que debe estar a la vista para que carguen.
     Private Sub AbrirForm1()
-        Dim carpeta = Global.PointOfSale.My.MyProject.Application.Info.DirectoryPath
         ' CrearJson escribe en Application.StartupPath\Json (en el programa, la misma carpeta).
         Directory.CreateDirectory(Path.Combine(Application.StartupPath, "Json"))
-        File.WriteAllText(Path.Combine(carpeta, "Conf.txt"), Cadena & vbLf & Application.StartupPath & "/" & vbLf & "1" & vbLf)
+        ConfPrevio = If(File.Exists(ConfTxt()), File.ReadAllText(ConfTxt()), Nothing)
+        File.WriteAllText(ConfTxt(), Cadena & vbLf & Application.StartupPath & "/" & vbLf & "1" & vbLf)
         Using New Dialogs
             Global.PointOfSale.My.MyProject.Forms.Form1.Show()
             Application.DoEvents()
         End Using
     End Sub
+
+    ' Conf.txt de la carpeta del programa tal como estaba antes de la prueba; Cerrar lo repone.
+    Private ConfPrevio As String
+
+    Private Function ConfTxt() As String
+        Return Path.Combine(Global.PointOfSale.My.MyProject.Application.Info.DirectoryPath, "Conf.txt")
+    End Function
 
     Private Sub FijarConexion()
         ConexionDB.CadenaConexion = Cadena
@@ -92,6 +99,7 @@ Public Module Pos
         Global.PointOfSale.My.MyProject.Forms.frmCobroTactil = Nothing
         Global.PointOfSale.My.MyProject.Forms.frmCambio = Nothing
         Global.PointOfSale.My.MyProject.Forms.Form1 = Nothing
+        If ConfPrevio Is Nothing Then File.Delete(ConfTxt()) Else File.WriteAllText(ConfTxt(), ConfPrevio)
     End Sub
 End Module
 
