@@ -98,6 +98,8 @@ Public Module Pos
         Global.PointOfSale.My.MyProject.Forms.frmRestaurante = Nothing
         Global.PointOfSale.My.MyProject.Forms.frmCobroTactil = Nothing
         Global.PointOfSale.My.MyProject.Forms.frmCambio = Nothing
+        Global.PointOfSale.My.MyProject.Forms.frmFactura = Nothing
+        Global.PointOfSale.My.MyProject.Forms.frmCobro = Nothing
         Global.PointOfSale.My.MyProject.Forms.Form1 = Nothing
         If ConfPrevio Is Nothing Then File.Delete(ConfTxt()) Else File.WriteAllText(ConfTxt(), ConfPrevio)
     End Sub
@@ -313,6 +315,7 @@ Public Class VentaTests
             r.lblCodigoZona.Text = "1"
             r.lblCodigoMesa.Text = mesa.ToString()
             r.lblCodigoMesero.Text = "1"
+            r.txtImpServ.Text = "0"
             Variables.PasaCodigo = "T13-P1"
             Variables.PasaCantidad = 2
             r.CargarProducto()
@@ -322,11 +325,71 @@ Public Class VentaTests
             Assert.True(c.Visible)
             c.txtNota.Text = "SIN AZUCAR"
             c.btnImprimir.PerformClick()
-            Assert.DoesNotContain(d.Textos, Function(t) t.StartsWith("No se pudo imprimir"))
+            Assert.Equal({"Nueva orden creada Mesa  : " & mesa}, d.Textos)
             Assert.Equal(0, r.dgvDatos.RowCount)
         End Using
         Dim orden = CInt(Escalar("SELECT Id FROM temp WHERE IdMesa = @p0 AND Estado = 1 AND Nota = 'SIN AZUCAR'", mesa))
         Assert.Equal(2.0, CDbl(Escalar("SELECT Cantidad FROM tempdetalle WHERE IdTemp = @p0 AND IdProducto = 'T13-P1'", orden)))
         Assert.Equal(1, CInt(Escalar("SELECT Estado FROM mesas WHERE Id = @p0", mesa)))
+    End Sub
+    <Fact>
+    Public Sub Factura_CobroGuarda_YCambioMuestraElVuelto_YLimpiaLaVenta()
+        Preparar("1")
+        Dim antes = CInt(Escalar("SELECT IFNULL(MAX(Id), 0) FROM tiquete"))
+        Using d As New Dialogs
+            Dim f = Global.PointOfSale.My.MyProject.Forms.frmFactura
+            f.Show()
+            Variables.PasaCodigo = "T13-P1"
+            f.CargarProducto()
+            f.txtCantidad.Text = "1"
+            f.AgregarLineaDetalle()
+            f.btnCobro.PerformClick()
+            Dim c = Global.PointOfSale.My.MyProject.Forms.frmCobro
+            c.txtPago.Text = "2000"
+            c.GetType().GetMethod("txtPago_KeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {c.txtPago, New KeyPressEventArgs(ChrW(13))})
+            c.cmdGuardar.PerformClick()
+            Dim cambio = Global.PointOfSale.My.MyProject.Forms.frmCambio
+            Assert.True(cambio.Visible)
+            Assert.Equal("Tiquete electrónico", cambio.lblOperacion.Text)
+            Assert.Equal("1,130.00", cambio.lblTotal.Text)
+            Assert.Equal("870.00", cambio.lblVuelto.Text)
+            cambio.btnAceptar.PerformClick()
+            Assert.Equal(0, f.dgvDatos.RowCount)
+            Assert.Empty(d.Textos)
+        End Using
+        Dim id = CInt(Escalar("SELECT MAX(Id) FROM tiquete"))
+        Assert.True(id > antes)
+        Assert.Equal("Pendiente", Escalar("SELECT EstadoEnvio FROM facturaelectronica WHERE ConsecutivoInterno = @p0 AND TipoDocumento = 4", id))
+    End Sub
+
+    <Fact>
+    Public Sub Restaurante_CobroTactilImprime_GuardaElTiquete()
+        Preparar("2")
+        Ejecutar("INSERT INTO mesas (Nombre, Estado, IdZona) VALUES ('MESA T13', 0, 1)")
+        Dim mesa = CInt(Escalar("SELECT MAX(Id) FROM mesas"))
+        Dim antes = CInt(Escalar("SELECT IFNULL(MAX(Id), 0) FROM tiquete"))
+        Using d As New Dialogs
+            Dim r = Global.PointOfSale.My.MyProject.Forms.frmRestaurante
+            r.Show()
+            Application.DoEvents()
+            ' Lo que deja frmSaleccionarMesa al elegir la mesa.
+            r.lblCodigoZona.Text = "1"
+            r.lblCodigoMesa.Text = mesa.ToString()
+            r.lblCodigoMesero.Text = "1"
+            r.txtImpServ.Text = "0"
+            Variables.PasaCodigo = "T13-P1"
+            Variables.PasaCantidad = 1
+            r.CargarProducto()
+            r.btnCobro.PerformClick()
+            Dim c = Global.PointOfSale.My.MyProject.Forms.frmCobroTactil
+            c.txtPago.Text = "2000"
+            c.cmdImprimir.PerformClick()
+            Application.DoEvents()
+            Assert.Empty(d.Textos)
+            Assert.True(Global.PointOfSale.My.MyProject.Forms.frmCambio.Visible)
+        End Using
+        Dim id = CInt(Escalar("SELECT MAX(Id) FROM tiquete"))
+        Assert.True(id > antes)
+        Assert.Equal(1130.0, CDbl(Escalar("SELECT Total FROM tiquete WHERE Id = @p0", id)))
     End Sub
 End Class
