@@ -9,7 +9,7 @@ Public Class clsImprimirRAW
 
     Public Class CreaTicket
         ' Ancho del tiquete en caracteres.
-        Public Const MaxCaracteres As Integer = 40
+        Friend Const MaxCaracteres As Integer = 40
         ' LineasGuion y EncabezadoVenta son Shared: escriben en el tiquete que se esta armando.
         Private Shared Lineas As New StringBuilder
 
