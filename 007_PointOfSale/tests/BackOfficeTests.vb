@@ -1,0 +1,360 @@
+Imports MySql.Data.MySqlClient
+Imports PointOfSale
+
+' Pantallas de administración (issue 14) abiertas desde sus llamadoras, detrás del login (Pos.Preparar fija la sesión).
+' Base de datos: `pos`; cada prueba usa códigos T14 y borra lo que inserta.
+Public Class BackOfficeTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Cerrar()
+    End Sub
+
+    Private Shared Function Forms() As Global.PointOfSale.My.MyProject.MyForms
+        Return Global.PointOfSale.My.MyProject.Forms
+    End Function
+
+    Private Shared Function Mostrar(Of T As Form)(f As T) As T
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ' Elige en una lista la fila cuya columna 0 vale id.
+    Private Shared Sub Elegir(grid As DataGridView, id As Object)
+        For Each fila As DataGridViewRow In grid.Rows
+            If Convert.ToString(fila.Cells(0).Value) = Convert.ToString(id) Then
+                grid.CurrentCell = fila.Cells(0)
+                Exit Sub
+            End If
+        Next
+        Throw New Exception("No está en la lista: " & Convert.ToString(id))
+    End Sub
+
+    Private Shared Sub Producto(codigo As String, detalle As String, existencia As Double, costo As Double, Optional idProveedor As Integer = 0)
+        Ejecutar("INSERT INTO productos (Codigo, Detalle, Existencia, Costo, Tarifa, Precio1, Estado, UnidadMedida, IdProveedor) VALUES (@p0, @p1, @p2, @p3, 13, 1000, 1, 'Unid', @p4) " &
+                 "ON DUPLICATE KEY UPDATE Detalle = @p1, Existencia = @p2, Costo = @p3, IdProveedor = @p4", codigo, detalle, existencia, costo, idProveedor)
+        Ejecutar("DELETE FROM kardex WHERE IdProducto = @p0", codigo)
+    End Sub
+
+    Private Shared Function Insertar(sql As String, ParamArray valores() As Object) As Integer
+        Ejecutar(sql, valores)
+        Return CInt(Escalar("SELECT MAX(Id) FROM " & sql.Split(" "c)(2).Split("("c)(0)))
+    End Function
+
+    <Fact>
+    Public Sub RegistroCategorias_DesdeMenuInventario_AgregaLaCategoria()
+        Preparar("1")
+        Dim nombre = "T14 CATEGORIA " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuInventario).cmdFamilia.PerformClick()
+            Dim f As frmRegistroCategorias = Forms.frmRegistroCategorias
+            Assert.True(f.Visible)
+            f.btnNuevo.PerformClick()
+            f.txtNombre.Text = nombre
+            f.txtFoto.Text = "t14.png"
+            f.btnGuardar.PerformClick()
+            Assert.Empty(d.Textos)
+            Assert.Equal("t14.png", Escalar("SELECT Foto FROM categorias WHERE Nombre = @p0", nombre))
+            f.txtBuscar.Text = nombre
+            Assert.Equal(1, f.dvgDatos.RowCount)
+            Assert.Equal(nombre, f.dvgDatos.Item(1, 0).Value)
+        End Using
+        Ejecutar("DELETE FROM categorias WHERE Nombre = @p0", nombre)
+    End Sub
+
+    <Fact>
+    Public Sub AjusteInventario_ProductoDeLaLista_AjustaExistencia_YSeVeEnElKardex()
+        Preparar("1")
+        Producto("T14-AJ", "T14 AJUSTE", 10, 500)
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesInventario).btnAjusteInventario.PerformClick()
+            Dim f As frmAjusteInventario = Forms.frmAjusteInventario
+            f.cmdProducto.PerformClick()
+            Dim lista As frmListaProductos = Forms.frmListaProductos
+            lista.txtFiltro.Text = "T14 AJUSTE"
+            Elegir(lista.dvgDatos, "T14-AJ")
+            lista.btnAceptar.PerformClick()
+            Assert.Equal(1, f.dvgDatos.RowCount)
+            Assert.Equal(10.0, CDbl(f.dvgDatos.Item(2, 0).Value))
+
+            f.dvgDatos.Item(3, 0).Value = "7"
+            f.txtNota.Text = "Conteo T14"
+            f.btnGuardar.PerformClick()
+            Assert.Contains("Ajuste guardado con éxito (1 productos)", d.Textos)
+            Assert.Equal(7.0, CDbl(Escalar("SELECT Existencia FROM productos WHERE Codigo = 'T14-AJ'")))
+
+            Mostrar(Forms.frmMenuInventario).cmdKardex.PerformClick()
+            Dim k As frmKardex = Forms.frmKardex
+            k.txtCodigo.Text = "T14-AJ"
+            k.cmdBuscar.PerformClick()
+            Assert.Equal("7.00", k.lblExistencia.Text)
+            Assert.Equal(1, k.dgvDatos.RowCount)
+            Assert.Equal("Ajuste", k.dgvDatos.Item(1, 0).Value)
+            Assert.Equal(0.0, CDbl(k.dgvDatos.Item(3, 0).Value))
+            Assert.Equal(3.0, CDbl(k.dgvDatos.Item(4, 0).Value))
+            Assert.Equal(1500.0, CDbl(k.dgvDatos.Item(7, 0).Value))
+            Assert.Equal("Conteo T14", k.dgvDatos.Item(8, 0).Value)
+        End Using
+        Ejecutar("DELETE FROM kardex WHERE IdProducto = 'T14-AJ'")
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-AJ'")
+    End Sub
+
+    <Fact>
+    Public Sub AjusteInventario_ConteoNoNumerico_NoAjustaNada()
+        Preparar("1")
+        Producto("T14-AJ2", "T14 AJUSTE DOS", 4, 100)
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T14 PROVEEDOR AJUSTE')")
+        Ejecutar("UPDATE productos SET IdProveedor = @p0 WHERE Codigo = 'T14-AJ2'", idProv)
+        Using d As New Dialogs
+            Dim f = Mostrar(CType(Forms.frmAjusteInventario, frmAjusteInventario))
+            ' El proveedor elegido trae todos sus productos para el conteo.
+            f.cmdBuscar.PerformClick()
+            Dim lista As frmListaProveedores = Forms.frmListaProveedores
+            Elegir(lista.dvgDatos, idProv)
+            lista.btnAceptar.PerformClick()
+            Assert.Equal(1, f.dvgDatos.RowCount)
+            f.dvgDatos.Item(3, 0).Value = "cinco"
+            f.btnGuardar.PerformClick()
+            Assert.Contains("Conteo no valido para el producto T14-AJ2", d.Textos)
+        End Using
+        Assert.Equal(4.0, CDbl(Escalar("SELECT Existencia FROM productos WHERE Codigo = 'T14-AJ2'")))
+        Assert.Equal(0L, CLng(Escalar("SELECT COUNT(*) FROM kardex WHERE IdProducto = 'T14-AJ2'")))
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-AJ2'")
+        Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
+    End Sub
+
+    <Fact>
+    Public Sub CompraManual_ACredito_SubeExistencia_RegistraCompraKardexYAbono()
+        Preparar("1")
+        Producto("T14-CM", "T14 COMPRA MANUAL", 5, 100)
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial, Plazo) VALUES ('T14 PROVEEDOR COMPRA', '30')")
+        Dim idCompra As Integer
+        Using d As New Dialogs
+            Dim c = Mostrar(CType(Forms.frmCompraManual, frmCompraManual))
+            c.cmdBuscar.PerformClick()
+            Dim proveedores As frmListaProveedores = Forms.frmListaProveedores
+            Elegir(proveedores.dvgDatos, idProv)
+            proveedores.btnAceptar.PerformClick()
+            Assert.Equal(CStr(idProv), c.lblCodigoProveedor.Text)
+            Assert.Equal("30", c.txtPlazo.Text)
+
+            c.cmdProducto.PerformClick()
+            Dim productos As frmListaProductos = Forms.frmListaProductos
+            productos.txtFiltro.Text = "T14 COMPRA"
+            Elegir(productos.dvgDatos, "T14-CM")
+            productos.btnAceptar.PerformClick()
+            Assert.Equal("T14 COMPRA MANUAL", c.lblDetalle.Text)
+            c.txtCantidad.Text = "4"
+            c.txtCosto.Text = "120"
+            c.cmdAgregar.PerformClick()
+            Assert.Equal("542.40", c.txtTotal.Text)
+            c.cmbCondicion.SelectedIndex = 1
+            c.cmdGuardar.PerformClick()
+            Assert.Contains("Compra guardada con éxito", d.Textos)
+        End Using
+        idCompra = CInt(Escalar("SELECT MAX(Id) FROM compra WHERE IdProveedor = @p0", idProv))
+        Assert.Equal(9.0, CDbl(Escalar("SELECT Existencia FROM productos WHERE Codigo = 'T14-CM'")))
+        Assert.Equal(120.0, CDbl(Escalar("SELECT Costo FROM productos WHERE Codigo = 'T14-CM'")))
+        Assert.Equal(542.4, CDbl(Escalar("SELECT Total FROM compra WHERE Id = @p0", idCompra)), 2)
+        Assert.Equal("Pendiente", Escalar("SELECT Estado FROM compra WHERE Id = @p0", idCompra))
+        Assert.Equal(4.0, CDbl(Escalar("SELECT Cantidad FROM compradetalle WHERE IdCompra = @p0 AND IdProducto = 'T14-CM'", idCompra)))
+        Assert.Equal(4.0, CDbl(Escalar("SELECT Cantidad FROM kardex WHERE IdFactura = @p0 AND Doc = 'Compra' AND IdTransaccion = 1 AND IdProducto = 'T14-CM'", idCompra)))
+        Assert.Equal(1L, CLng(Escalar("SELECT COUNT(*) FROM abonocompra WHERE IdCompra = @p0", idCompra)))
+
+        ' La compra guardada se elige en la lista de compras de las etiquetas.
+        Using d As New Dialogs
+            Dim et = Mostrar(CType(Forms.frmEtiquetaXcompra, frmEtiquetaXcompra))
+            et.cmdBuscar.PerformClick()
+            Dim lc As frmListaCompras = Forms.frmListaCompras
+            Elegir(lc.dvgDatos, idCompra)
+            lc.btnAceptar.PerformClick()
+            Assert.Equal(CStr(idCompra), et.txtNumeroFactura.Text)
+        End Using
+        Ejecutar("DELETE FROM abonocompra WHERE IdCompra = @p0", idCompra)
+        Ejecutar("DELETE FROM compradetalle WHERE IdCompra = @p0", idCompra)
+        Ejecutar("DELETE FROM compra WHERE Id = @p0", idCompra)
+        Ejecutar("DELETE FROM kardex WHERE IdProducto = 'T14-CM'")
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-CM'")
+        Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
+    End Sub
+
+    <Fact>
+    Public Sub CompraManual_SinProveedor_NoGuarda()
+        Preparar("1")
+        Dim antes = CLng(Escalar("SELECT COUNT(*) FROM compra"))
+        Using d As New Dialogs
+            Dim c = Mostrar(CType(Forms.frmCompraManual, frmCompraManual))
+            c.cmdGuardar.PerformClick()
+            Assert.Contains("Seleccione proveedor...!!!", d.Textos)
+        End Using
+        Assert.Equal(antes, CLng(Escalar("SELECT COUNT(*) FROM compra")))
+    End Sub
+
+    <Fact>
+    Public Sub RegistroProductos_CodigoProveedor_YTeclaPlus_SeGuardan()
+        Preparar("1")
+        Producto("T14-RP", "T14 REGISTRO", 1, 1)
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T14 PROVEEDOR CODIGO')")
+        Using d As New Dialogs
+            Dim rp = Mostrar(CType(Forms.frmRegistroProductos, frmRegistroProductos))
+            rp.txtCodigo.Text = "T14-RP"
+            rp.txtDetalle.Text = "T14 REGISTRO"
+            rp.txtFoto.Text = "t14rp.jpg"
+
+            rp.btnCodigosProveedor.PerformClick()
+            Dim cp As frmCodigoProveedor = Forms.frmCodigoProveedor
+            Assert.Equal("T14-RP", cp.lblCodigoAlmacen.Text)
+            cp.cmdBuscar.PerformClick()
+            Dim lista As frmListaProveedores = Forms.frmListaProveedores
+            Elegir(lista.dvgDatos, idProv)
+            lista.btnAceptar.PerformClick()
+            cp.txtCodigoProveedor.Text = "PRV-77"
+            cp.btnGuardar.PerformClick()
+            Assert.Equal("T14-RP", Escalar("SELECT CodigoAlmacen FROM codigoproveedor WHERE IdProveedor = @p0 AND CodigoProveedor = 'PRV-77'", idProv))
+            Assert.Equal(1, cp.dvgDatos.RowCount)
+
+            rp.btnPlus.PerformClick()
+            Dim plus As frmRegistroPlus = Forms.frmRegistroPlus
+            Assert.Equal("T14 REGISTRO", plus.txtDetalle.Text)
+            plus.btnGuardar.PerformClick()
+            Assert.Equal("t14rp.jpg", Escalar("SELECT Foto FROM codigoplus WHERE Codigo = 'T14-RP' AND Detalle = 'T14 REGISTRO'"))
+            Assert.Empty(d.Textos.Where(Function(t) t.Contains("Error")))
+        End Using
+        Ejecutar("DELETE FROM codigoplus WHERE Codigo = 'T14-RP'")
+        Ejecutar("DELETE FROM codigoproveedor WHERE IdProveedor = @p0", idProv)
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-RP'")
+        Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
+    End Sub
+
+    <Fact>
+    Public Sub RegistroProductos_ListaTarifas_DevuelveCodigoYTarifa()
+        Preparar("1")
+        Dim rp = Mostrar(CType(Forms.frmRegistroProductos, frmRegistroProductos))
+        Using Responder(Of frmListaTarifas)(Sub(t)
+                                               Elegir(t.dvgDatos, "08")
+                                               t.btnAceptar.PerformClick()
+                                           End Sub)
+            rp.btnCodigoTarifa.PerformClick()
+        End Using
+        Assert.Equal("08", rp.txtCodigoTarifa.Text)
+        Assert.Equal(13.0, CDbl(rp.txtTarifa.Text))
+    End Sub
+
+    <Fact>
+    Public Sub ReporteVentasXcliente_DesdeListaClientes_ListaSoloSusFacturas()
+        Preparar("1")
+        Dim idCli = Insertar("INSERT INTO clientes (NombreComercial) VALUES ('T14 CLIENTE REPORTE')")
+        Dim hoy = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss")
+        Ejecutar("INSERT INTO factura (IdCliente, Fecha, MedioPago, Condicion, Total) VALUES (@p0, @p1, 'Efectivo', 'Contado', 100), (@p0, @p1, 'Tarjeta', 'Contado', 250.5), (1, @p1, 'Efectivo', 'Contado', 999)", idCli, hoy)
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesVentas).btnVentasXcliente.PerformClick()
+            Dim r As frmReporteVentasXcliente = Forms.frmReporteVentasXcliente
+            r.cmdCliente.PerformClick()
+            Dim lista As frmListaClientes = Forms.frmListaClientes
+            Elegir(lista.dvgDatos, idCli)
+            lista.btnAceptar.PerformClick()
+            Assert.Equal("T14 CLIENTE REPORTE", r.txtNombreCliente.Text)
+            r.cmdBuscar.PerformClick()
+            Assert.Equal(2, r.dgvDatos.RowCount)
+            Assert.Equal(350.5, CDbl(r.txtTotalCosto.Text))
+            Assert.Empty(d.Textos)
+        End Using
+        Ejecutar("DELETE FROM factura WHERE IdCliente = @p0 OR (IdCliente = 1 AND Total = 999 AND Fecha = @p1)", idCli, hoy)
+        Ejecutar("DELETE FROM clientes WHERE Id = @p0", idCli)
+    End Sub
+
+    <Fact>
+    Public Sub ListaArqueos_DesdeMenuReportesVentas_MuestraElArqueoConCajaYCajero()
+        Preparar("1")
+        Dim id = Insertar("INSERT INTO arqueocajas (EstadoCaja, IdCaja, FechaInicio, IdCajero, EfectivoInicio) VALUES ('ABIERTA', 1, NOW(), 1, 14014)")
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesVentas).btnListaArqueos.PerformClick()
+            Dim a As frmlistaArqueos = Forms.frmlistaArqueos
+            Elegir(a.dgvDatos, id)
+            Assert.Equal(14014.0, CDbl(a.dgvDatos.CurrentRow.Cells(4).Value))
+            Assert.Equal("CAJERO 1", a.dgvDatos.CurrentRow.Cells(2).Value)
+        End Using
+        Ejecutar("DELETE FROM arqueocajas WHERE Id = @p0", id)
+    End Sub
+
+    <Fact>
+    Public Sub Estimados_SeSuben_YSeBajanComoEstimadoNuevo()
+        Preparar("1")
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "t14nube")
+        If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
+        Dim id = Insertar("INSERT INTO estimado (IdCliente, Fecha, Hora, Estado, IdCaja, IdCajero, Total) VALUES (1, NOW(), '10:00:00', 'Pendiente', 914, 1, 226)")
+        Ejecutar("INSERT INTO estimadodetalle (IdProducto, IdEstimado, Cantidad, Precio, Impuesto, TotalLinea) VALUES ('T14-ES', @p0, 2, 100, 13, 226)", id)
+        Using d As New Dialogs
+            Dim menu = Mostrar(CType(Forms.frmMenuEstimados, frmMenuEstimados))
+            menu.btnSubir.PerformClick()
+            Dim u As frmUploadEstimados = Forms.frmUploadEstimados
+            u.txtCarpeta.Text = carpeta
+            u.btnSubir.PerformClick()
+            Dim archivo = Path.Combine(carpeta, "Estimado_914_" & id & ".json")
+            Assert.True(File.Exists(archivo))
+            ' Only this test's file is taken in.
+            For Each otro In Directory.GetFiles(carpeta).Where(Function(a) a <> archivo)
+                File.Delete(otro)
+            Next
+
+            menu.btnBajar.PerformClick()
+            Dim b As frmDownloadEstimados = Forms.frmDownloadEstimados
+            b.txtCarpeta.Text = carpeta
+            b.cmdBuscar.PerformClick()
+            Assert.Equal(1, b.dgvDatos.RowCount)
+            b.btnBajar.PerformClick()
+            Assert.Contains("Estimados bajados: 1", d.Textos)
+            Assert.False(File.Exists(archivo))
+            Assert.True(File.Exists(Path.Combine(carpeta, "Procesados", Path.GetFileName(archivo))))
+        End Using
+        Dim nuevo = CInt(Escalar("SELECT MAX(Id) FROM estimado WHERE IdCaja = 914"))
+        Assert.NotEqual(id, nuevo)
+        Assert.Equal(226.0, CDbl(Escalar("SELECT Total FROM estimado WHERE Id = @p0", nuevo)))
+        Assert.Equal(2.0, CDbl(Escalar("SELECT Cantidad FROM estimadodetalle WHERE IdEstimado = @p0 AND IdProducto = 'T14-ES'", nuevo)))
+        Ejecutar("DELETE estimadodetalle FROM estimadodetalle JOIN estimado ON estimado.Id = estimadodetalle.IdEstimado WHERE estimado.IdCaja = 914")
+        Ejecutar("DELETE FROM estimado WHERE IdCaja = 914")
+        Directory.Delete(carpeta, True)
+    End Sub
+
+    <Fact>
+    Public Sub RespaldoDatos_CreaLaCopia_YLaRestaura()
+        Preparar("1")
+        Dim bd = "pos_t14respaldo"
+        Dim raiz = "server=localhost;user id=pos;password=pos;port=3306;"
+        Using cn As New MySqlConnection(raiz)
+            cn.Open()
+            Call New MySqlCommand("DROP DATABASE IF EXISTS " & bd & "; CREATE DATABASE " & bd & " DEFAULT CHARACTER SET utf8mb4; USE " & bd & ";" &
+                                  "CREATE TABLE clientes (Id INT PRIMARY KEY, Nombre VARCHAR(50), Saldo DOUBLE, Alta DATETIME NULL);" &
+                                  "INSERT INTO clientes VALUES (1, 'José; O''Neil \\ x', 0.1, '2026-12-15 08:30:00'), (2, NULL, -3.25, NULL);", cn).ExecuteNonQuery()
+        End Using
+        Dim archivo = Path.Combine(Path.GetTempPath(), "t14respaldo.sql")
+        File.Delete(archivo)
+        Try
+            ConexionDB.CadenaConexion = raiz & "database=" & bd
+            Using d As New Dialogs
+                d.Archivo = archivo
+                Dim f = Mostrar(CType(Forms.frmRespaldoDatos, frmRespaldoDatos))
+                f.btnbackup.PerformClick()
+                Assert.Contains("Copia de seguridad creada con exito", d.Textos)
+                Assert.True(File.Exists(archivo))
+                Using cn As New MySqlConnection(raiz & "database=" & bd)
+                    cn.Open()
+                    Call New MySqlCommand("DELETE FROM clientes", cn).ExecuteNonQuery()
+                End Using
+                f.btnrestore.PerformClick()
+                Assert.Contains("Información restaurada con exito", d.Textos)
+            End Using
+        Finally
+            ConexionDB.CadenaConexion = Pos.Cadena
+        End Try
+        Using cn As New MySqlConnection(raiz & "database=" & bd & ";charset=utf8mb4")
+            cn.Open()
+            Assert.Equal("José; O'Neil \ x", New MySqlCommand("SELECT Nombre FROM clientes WHERE Id = 1", cn).ExecuteScalar())
+            Assert.Equal(0.1, CDbl(New MySqlCommand("SELECT Saldo FROM clientes WHERE Id = 1", cn).ExecuteScalar()))
+            Assert.Equal(New DateTime(2026, 12, 15, 8, 30, 0), New MySqlCommand("SELECT Alta FROM clientes WHERE Id = 1", cn).ExecuteScalar())
+            Assert.Equal(DBNull.Value, New MySqlCommand("SELECT Nombre FROM clientes WHERE Id = 2", cn).ExecuteScalar())
+            Call New MySqlCommand("DROP DATABASE " & bd, cn).ExecuteNonQuery()
+        End Using
+    End Sub
+End Class
