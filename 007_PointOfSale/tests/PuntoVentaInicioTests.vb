@@ -50,7 +50,8 @@ Public Class PuntoVentaInicioTests
         Return f
     End Function
 
-    Private Shared Sub Ejecutar(sql As String, ParamArray valores() As Object)
+    ' Devuelve el Id que genero el INSERT.
+    Private Shared Function Ejecutar(sql As String, ParamArray valores() As Object) As Integer
         Using cn As New MySqlConnection(Cadena)
             cn.Open()
             Using cmd As New MySqlCommand(sql, cn)
@@ -58,14 +59,8 @@ Public Class PuntoVentaInicioTests
                     cmd.Parameters.AddWithValue("@p" & i, valores(i))
                 Next
                 cmd.ExecuteNonQuery()
+                Return CInt(cmd.LastInsertedId)
             End Using
-        End Using
-    End Sub
-
-    Private Shared Function Escalar(sql As String) As Object
-        Using cn As New MySqlConnection(Cadena)
-            cn.Open()
-            Return New MySqlCommand(sql, cn).ExecuteScalar()
         End Using
     End Function
 
@@ -107,8 +102,7 @@ Public Class PuntoVentaInicioTests
 
     ' Factura con una linea: 2 x 1000, 10% de descuento, 13% de impuesto = 2034.00.
     Private Shared Function CrearFactura(detalle As String) As Integer
-        Ejecutar("INSERT INTO factura (IdCliente, Fecha, Hora) VALUES (1, @p0, '10:20:30')", New DateTime(2026, 12, 14, 10, 20, 30))
-        Dim id = CInt(Escalar("SELECT MAX(Id) FROM factura"))
+        Dim id = Ejecutar("INSERT INTO factura (IdCliente, Fecha, Hora) VALUES (1, @p0, '10:20:30')", New DateTime(2026, 12, 14, 10, 20, 30))
         Ejecutar("INSERT INTO productos (Codigo, Detalle) VALUES (@p0, @p1) ON DUPLICATE KEY UPDATE Detalle = @p1", "T11-" & id, detalle)
         Ejecutar("INSERT INTO facturadetalle (IdFactura, IdProducto, Cantidad, Precio, Impuesto, Descuento, MontoDescuento, TotalLinea) VALUES (@p0, @p1, 2, 1000, 13, 10, 200, 2034)", id, "T11-" & id)
         Return id
@@ -160,8 +154,7 @@ Public Class PuntoVentaInicioTests
     Public Sub GestionTactil_MuestraCategoriasYAlTocarUnaSusProductos()
         Ejecutar("DELETE FROM codigoplus WHERE Codigo LIKE 'T11-%'")
         Ejecutar("DELETE FROM categorias WHERE Nombre = 'T11 BEBIDAS'")
-        Ejecutar("INSERT INTO categorias (Nombre, Foto) VALUES ('T11 BEBIDAS', '')")
-        Dim cat = CInt(Escalar("SELECT Id FROM categorias WHERE Nombre = 'T11 BEBIDAS'"))
+        Dim cat = Ejecutar("INSERT INTO categorias (Nombre, Foto) VALUES ('T11 BEBIDAS', '')")
         Ejecutar("INSERT INTO productos (Codigo, Detalle, IdCategoria) VALUES ('T11-CAFE', 'CAFE NEGRO', @p0) ON DUPLICATE KEY UPDATE IdCategoria = @p0", cat)
         Ejecutar("INSERT INTO codigoplus (Codigo, Detalle, Foto) VALUES ('T11-CAFE', 'CAFE NEGRO GRANDE CON LECHE', '')")
         VariablesClases.Empresa = New clsEmpresa With {.CodigoActividad = "523501"}
