@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports MySql.Data.MySqlClient
 Imports PointOfSale
 
