@@ -11,6 +11,7 @@ TESTS=(
   004_BackupUtility/tests/BackupUtility.Tests.vbproj
   005_Backup/tests/Backup.Tests.vbproj
   006_RevisorConsecutivos/tests/RevisorConsecutivos.Tests.vbproj
+  007_PointOfSale/tests/PointOfSale.Tests.vbproj
 )
 XUNIT=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
 status=0; passed=0; failed=0
