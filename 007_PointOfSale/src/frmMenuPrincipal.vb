@@ -111,7 +111,7 @@ Public Class frmMenuPrincipal
     End Sub
 
     Private Sub btnCompras_Click(sender As Object, e As EventArgs) Handles btnCompras.Click
-        Abrir(frmMenuReportesCompras)
+        Abrir(frmCompraManual)
     End Sub
 
     Private Sub btnReimprimirCompra_Click(sender As Object, e As EventArgs) Handles btnReimprimirCompra.Click

@@ -137,7 +137,7 @@ Public Class LoginTests
         ' frmRegistroRutas arma su grilla solo si hay filas.
         If CInt(Escalar("SELECT COUNT(*) FROM rutas")) = 0 Then Ejecutar("INSERT INTO rutas (Nombre) VALUES ('T12 RUTA')")
         Dim esperado As New Dictionary(Of String, String) From {
-            {"btnAperturaCaja", "frmAperturaDeCaja"}, {"btnCompras", "frmMenuReportesCompras"}, {"btnInventario", "frmMenuInventario"},
+            {"btnAperturaCaja", "frmAperturaDeCaja"}, {"btnCompras", "frmCompraManual"}, {"btnInventario", "frmMenuInventario"},
             {"btnExportarProductos", "frmExportarProductos"}, {"btnImportarProductos", "frmImportarProductos"},
             {"btnReportesInventario", "frmMenuReportesInventario"}, {"btnClientes", "frmMenuClientes"},
             {"btnExportarClientes", "frmExportarClientes"}, {"btnImportarClientes", "frmImportarClientes"},
