@@ -80,7 +80,7 @@ Public Class frmAperturaDeCaja
         VariablesClases.Arqueo = New clsAqueoCaja
         Try
             Conectar()
-            Dim command As New MySqlCommand("SELECT * FROM AqueoCajas WHERE Id = @PasaCodigo AND EstadoCaja = 'ABIERTA'", Conexion)
+            Dim command As New MySqlCommand("SELECT * FROM ArqueoCajas WHERE Id = @PasaCodigo AND EstadoCaja = 'ABIERTA'", Conexion)
             command.Parameters.AddWithValue("@PasaCodigo", Variables.PasaCodigo)
             Dim reader As MySqlDataReader = command.ExecuteReader()
 

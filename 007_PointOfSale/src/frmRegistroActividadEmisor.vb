@@ -136,7 +136,7 @@ Public Class frmRegistroActividadEmisor
         Call ConexionDB.Conectar()
         ' Backslashes are doubled before quotes so the text stays inside the quoted MySQL literal;
         ' the trailing % makes it a prefix match.
-        Call ConexionDB.cargarGrid("actividadesemisor", "*", "where Nombre Like '" & txtBuscar.Text.Replace("\", "\\").Replace("'", "''") & "%'", dvgDatos)
+        Call ConexionDB.cargarGrid("actividadesemisor", "*", "where Descripcion Like '" & txtBuscar.Text.Replace("\", "\\").Replace("'", "''") & "%'", dvgDatos)
         Call ConexionDB.Desconectar()
     End Sub
     Private Sub btnSalir_Click(sender As Object, e As EventArgs) Handles btnSalir.Click
