@@ -271,7 +271,7 @@ Module ConsultasSQL
     ''' </summary>
     Public Sub CargarDatosEmpresa()
         ' Crear una nueva instancia de la clase Empresa
-        Emp = New Empresa()
+        Emp = New clsEmpresa()
         ' Every exception is caught here, including an unknown column name in the reader, so a
         ' failure only shows on the label.
         Try

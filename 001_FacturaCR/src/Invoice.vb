@@ -1286,7 +1286,7 @@ Module Invoice
         SituacionComprobante = "3"
         TerminalPos = Emp.Terminal
         ' TipoDoc holds "1" to "4"; padding turns it into the two-digit type, e.g. "3" → "03".
-        TipoDocumento = Fact.TipoDoc
+        Dim TipoDocumento As String = Fact.TipoDoc
         NumeroFactura = ConsecutivoInterno
         Try
 

@@ -1,7 +1,7 @@
 Module VariablesClases
 
-    Public Emp As Empresa
-    Public Cli As Cliente
+    Public Emp As clsEmpresa
+    Public Cli As clsCliente
     Public Hac As Hacienda
     Public Fact As Bill
     Public Email As CorreoElectronico
