@@ -20,7 +20,8 @@ Module EnvioHacienda
     Public Sub FirmarEnviarDocumentoHacienda()
         Dim RUTA As String = Application.StartupPath & "\Respaldos\"
         Dim NOMBRECOMPROBANTE As String = Variables.xmlArchivo.Trim
-        Dim origen As String = Application.StartupPath & "\DocXmls\" & NOMBRECOMPROBANTE & ".xml"
+        ' En la misma carpeta donde lo escribe GenerarDocumentoXml_44.
+        Dim origen As String = My.Application.Info.DirectoryPath & "\DocXmls\" & NOMBRECOMPROBANTE & ".xml"
         Try
             If Not File.Exists(origen) Then
                 Form1.lblMsgError.Text = "No existe el XML del documento: " & origen
