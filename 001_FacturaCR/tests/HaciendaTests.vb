@@ -124,24 +124,24 @@ Public Class HaciendaTests
     End Sub
 
     <Fact>
-    Public Sub CicloVenta_FacturaPendienteQuedaAceptada()
+    Public Sub CicloForm1_FacturaPendienteQuedaAceptadaConPdf()
         BaseDePrueba.SinDocumentos()
-        BaseDePrueba.Carpeta("DocXmls")
+        Directory.CreateDirectory(Path.Combine(FacturaCR.My.MyProject.Application.Info.DirectoryPath, "DocXmls"))
         BaseDePrueba.NuevoDocumento(1)
-        FacturaCR.ConsultasSQL.RevisarDocumentoSinEnviarHacienda()
-        FacturaCR.Invoice.CargarGenerarXML_44()
+        ' El correo al cliente es otro paso (y otro servidor): aquí no se pide.
+        BaseDePrueba.Ejecutar("UPDATE facturaelectronica SET EnvioCorreo=0")
+
+        Using d As New Dialogs()
+            FacturaCR.My.MyProject.Forms.Form1.ProcesarDocumentos()
+        End Using
+
         Dim archivo = FacturaCR.Variables.xmlArchivo
-
-        FacturaCR.EnvioHacienda.FirmarEnviarDocumentoHacienda()
-
-        Assert.Equal("Correcto|Procesando", BaseDePrueba.Valor("SELECT CONCAT(EnviadoHacienda,'|',EstadoEnvio) FROM facturaelectronica"))
-        Assert.True(FirmaValida(File.ReadAllText(Path.Combine(Application.StartupPath, "Respaldos", archivo & "_02_Firmado.xml"))))
-
-        FacturaCR.ConsultasSQL.RevisarDocumentoSinRespuestaHacienda()
-        FacturaCR.EnvioHacienda.ConsultarRespuestaHacienda()
-
-        Assert.Equal("Aceptado", BaseDePrueba.Valor("SELECT RespuestaHacienda FROM facturaelectronica"))
-        Assert.True(File.Exists(Path.Combine(Application.StartupPath, "Respaldos", archivo & "_07_RespuestaClave.xml")))
+        Dim clave = CStr(BaseDePrueba.Valor("SELECT ClaveHacienda FROM facturaelectronica"))
+        Assert.Equal("Correcto|Aceptado", BaseDePrueba.Valor("SELECT CONCAT(EnviadoHacienda,'|',RespuestaHacienda) FROM facturaelectronica"))
+        Dim respaldos = BaseDePrueba.Carpeta("Respaldos"), atv = BaseDePrueba.Carpeta("Atv")
+        Assert.True(FirmaValida(File.ReadAllText(Path.Combine(respaldos, archivo & "_02_Firmado.xml"))))
+        Assert.True(File.Exists(Path.Combine(respaldos, archivo & ".pdf")))
+        Assert.Contains("<Mensaje>1</Mensaje>", File.ReadAllText(Path.Combine(atv, clave & "_respuesta.xml")))
     End Sub
 
     <Fact>
