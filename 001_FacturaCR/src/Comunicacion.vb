@@ -48,8 +48,10 @@ Public Class Comunicacion
             Try
                 wc.UploadString(VariablesClases.Hac.ApiRecepcion.Trim.TrimEnd("/"c), "POST", jsonEnvio)
             Catch ex As WebException
-                jsonRespuesta = LeerError(ex)
-                mensajeRespuesta = "Error al enviar el documento a Hacienda: " & ex.Message & " " & jsonRespuesta
+                ' Mensaje de menos de 45 caracteres: sin estado, el documento se puede volver a
+                ' enviar. El detalle queda en jsonRespuesta.
+                jsonRespuesta = ex.Message & " " & LeerError(ex)
+                mensajeRespuesta = "Hacienda no recibió el documento"
                 Exit Sub
             End Try
         End Using
@@ -62,6 +64,11 @@ Public Class Comunicacion
             If xmlRespuesta IsNot Nothing OrElse estadoFactura = "" Then Exit For
             Threading.Thread.Sleep(1000)
         Next
+        ' Enviado pero sin estado de la consulta: Hacienda ya lo tiene recibido.
+        If estadoFactura = "" Then
+            estadoFactura = "recibido"
+            mensajeRespuesta = PREFIJO_ESTADO & estadoFactura
+        End If
     End Sub
 
     ''' <summary>
@@ -76,8 +83,8 @@ Public Class Comunicacion
             Try
                 jsonRespuesta = wc.DownloadString(VariablesClases.Hac.ApiRecepcion.Trim.TrimEnd("/"c) & "/" & clave)
             Catch ex As WebException
-                jsonRespuesta = LeerError(ex)
-                mensajeRespuesta = "Error al consultar el documento en Hacienda: " & ex.Message & " " & jsonRespuesta
+                jsonRespuesta = ex.Message & " " & LeerError(ex)
+                mensajeRespuesta = "Hacienda no respondió la consulta"
                 Exit Sub
             End Try
         End Using

@@ -67,7 +67,7 @@ Module EnvioHacienda
             File.WriteAllText(RUTA & NOMBRECOMPROBANTE & "_04_jsonRespuesta.txt", cx.jsonRespuesta)
             If cx.estadoFactura = "" Then
                 ' Hacienda no recibio el documento.
-                Form1.lblMsgError.Text = cx.mensajeRespuesta
+                Form1.lblMsgError.Text = cx.mensajeRespuesta & ": " & cx.jsonRespuesta
                 Exit Sub
             End If
             If Not IsNothing(cx.xmlRespuesta) Then
@@ -105,7 +105,7 @@ Module EnvioHacienda
             Dim cx As New Comunicacion
             cx.ConsultaEstado(th.accessToken, clave)
             If IsNothing(cx.xmlRespuesta) Then
-                Form1.lblMsgError.Text = cx.mensajeRespuesta
+                Form1.lblMsgError.Text = cx.mensajeRespuesta & " " & clave
                 Exit Sub
             End If
             Directory.CreateDirectory(Application.StartupPath & "\Respaldos")
