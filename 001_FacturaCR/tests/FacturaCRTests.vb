@@ -88,4 +88,92 @@ Public Class FacturaCRTests
         Assert.True(File.Exists(pdf), Principal.lblMsgError.Text)
         Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(File.ReadAllBytes(pdf), 0, 4))
     End Sub
+
+    <Fact>
+    Public Sub EnviarCorreoCliente_DocumentoAceptado_LlegaAlClienteConSusTresArchivos()
+        SinDocumentos()
+        Dim id = NuevoDocumento(1)
+        Dim consecutivo = GenerarPendiente()
+        ComoFirmado(consecutivo)
+        File.WriteAllText(Path.Combine(Carpeta("Respaldos"), consecutivo & "_05_RESP.xml"), "<MensajeHacienda><Mensaje>1</Mensaje></MensajeHacienda>")
+        Using d As New Dialogs()
+            CreaDocumentoPDF()
+        End Using
+        Copiar_Archivos()
+        ' Lo que deja la respuesta de Hacienda (issue 10).
+        Ejecutar("UPDATE facturaelectronica SET EnviadoHacienda=@p0, EstadoEnvio=@p1, RespuestaHacienda=@p1", "Correcto", "Aceptado")
+        Dim clave = CStr(Valor("SELECT ClaveHacienda FROM facturaelectronica"))
+        Dim enviados = CarpetaEnviados()
+        Dim antes = Directory.GetFiles(enviados)
+        ' Confía en el certificado del sustituto de smtp.gmail.com aunque el almacén de Mono no lo tenga.
+        Dim certificado = New Security.Cryptography.X509Certificates.X509Certificate2("/etc/ssl/mail-standin/mail.crt")
+        Net.ServicePointManager.ServerCertificateValidationCallback = Function(o, c, cadena, errores) c.GetCertHashString() = certificado.GetCertHashString()
+
+        RevisarDocumentoSinEmailAlCliente()
+        Assert.True(Variables.DocumentoSinCorreo)
+        Try
+            EnviarCorreoCliente()
+        Finally
+            Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
+        End Try
+
+        Assert.Equal("Se ha Enviado el Email", Principal.lblMsgError.Text)
+        Assert.Equal(3, CInt(Valor("SELECT EnvioCorreo FROM facturaelectronica")))
+        Dim correo = File.ReadAllText(Directory.GetFiles(enviados).Except(antes).Single())
+        Assert.Contains("To: cliente@correo.cr", correo)
+        Assert.Contains("Subject: =?utf-8?", correo.Replace("UTF-8", "utf-8"))
+        For Each adjunto In {clave & ".xml", clave & "_respuesta.xml", clave & ".pdf"}
+            Assert.Contains("name=" & adjunto, correo.Replace("""", ""))
+        Next
+    End Sub
+
+    ' Los correos que recibe el sustituto de smtp.gmail.com (stubs/servers/start-mail.sh).
+    Private Shared Function CarpetaEnviados() As String
+        Return Path.Combine(If(Environment.GetEnvironmentVariable("MAIL_ROOT"), "/var/mail-standin"), "sent")
+    End Function
+
+    <Fact>
+    Public Sub EnviarCorreoCliente_SinRespuestaDeHacienda_NoEnviaYMarcaDos()
+        SinDocumentos()
+        Dim clave = "50615122600310112345600100001010000009999100000000"
+        Ejecutar("INSERT INTO facturaelectronica (ConsecutivoInterno, TipoDocumento, ConsecutivoHacienda, ClaveHacienda, EnviadoHacienda, EstadoEnvio, RespuestaHacienda, EnvioCorreo) VALUES (9999, 1, @p0, @p1, @p2, @p3, @p3, 1)",
+                 "00100001010000009999", clave, "Correcto", "Aceptado")
+        File.Delete(Path.Combine(Carpeta("Atv"), clave & "_respuesta.xml"))
+        Dim antes = Directory.GetFiles(CarpetaEnviados()).Length
+
+        RevisarDocumentoSinEmailAlCliente()
+        EnviarCorreoCliente()
+
+        Assert.Equal(2, CInt(Valor("SELECT EnvioCorreo FROM facturaelectronica")))
+        Assert.Equal(antes, Directory.GetFiles(CarpetaEnviados()).Length)
+    End Sub
+
+    <Fact>
+    Public Sub RevisarDocumentoSinEnviarHacienda_SaltaLosYaEnviados()
+        SinDocumentos()
+        Dim enviado = NuevoDocumento(1)
+        Ejecutar("UPDATE facturaelectronica SET EnviadoHacienda=@p0, EstadoEnvio=@p1", "Correcto", "Procesando")
+        Dim pendiente = NuevoDocumento(4)
+
+        RevisarDocumentoSinEnviarHacienda()
+
+        Assert.True(Variables.DocumentoSinEnviar)
+        Assert.Equal(pendiente.ToString(), Variables.ConsecutivoInterno)
+        Assert.Equal("4", Variables.TipoDocumento)
+    End Sub
+
+    <Fact>
+    Public Sub CargarGenerarXML44_ConClaveGuardada_LaReusaSinCrearOtra()
+        SinDocumentos()
+        NuevoDocumento(1)
+        Dim clave = "50615122600310112345600100001010000000555123456789"
+        Ejecutar("UPDATE facturaelectronica SET ConsecutivoHacienda=@p0, ClaveHacienda=@p1", "00100001010000000555", clave)
+
+        Dim consecutivo = GenerarPendiente()
+
+        Assert.Equal("00100001010000000555", consecutivo)
+        Assert.Equal(clave, Valor("SELECT ClaveHacienda FROM facturaelectronica"))
+        Dim xml = XDocument.Load(Path.Combine(CarpetaDelPrograma("DocXmls"), consecutivo & ".xml"))
+        Assert.Equal(clave, xml.Root.Element(Ns("facturaElectronica") + "Clave").Value)
+    End Sub
 End Class
