@@ -124,6 +124,21 @@ Public Class HaciendaTests
     End Sub
 
     <Fact>
+    Public Sub Recepcion_SinTokenValidoNoDejaEstado()
+        Dim r As New FacturaCR.Recepcion With {.clave = ClaveDoc, .fecha = "2026-12-15T10:00:00-06:00",
+            .emisor = New FacturaCR.Emisor With {.TipoIdentificacion = "02", .numeroIdentificacion = "3101123456"},
+            .comprobanteXml = FacturaCR.Funciones.EncodeStrToBase64(Firmar(Comprobante()))}
+
+        Dim cx As New FacturaCR.Comunicacion()
+        cx.EnvioDatosRespuesta("token-vencido", r)
+
+        ' Sin estado (Mid desde 45 vacío) ConsultaDeCompras deja volver a enviar el mensaje.
+        Assert.Equal("", Mid(cx.mensajeRespuesta, 45))
+        Assert.Null(cx.xmlRespuesta)
+        Assert.Contains("401", cx.jsonRespuesta)
+    End Sub
+
+    <Fact>
     Public Sub CicloForm1_FacturaPendienteQuedaAceptadaConPdf()
         BaseDePrueba.SinDocumentos()
         Directory.CreateDirectory(Path.Combine(FacturaCR.My.MyProject.Application.Info.DirectoryPath, "DocXmls"))
