@@ -176,4 +176,38 @@ Public Class FacturaCRTests
         Dim xml = XDocument.Load(Path.Combine(CarpetaDelPrograma("DocXmls"), consecutivo & ".xml"))
         Assert.Equal(clave, xml.Root.Element(Ns("facturaElectronica") + "Clave").Value)
     End Sub
+
+    <Fact>
+    Public Sub DescargarEmail_BajaLosAdjuntosDelBuzonAEmail()
+        BaseDePrueba.Preparar()
+        Dim adjunto = "proveedor-" & Guid.NewGuid().ToString("N") & ".xml"
+        Dim buzon = Path.Combine(If(Environment.GetEnvironmentVariable("MAIL_ROOT"), "/var/mail-standin"), "pop", "recepcion@gmail.com", "new")
+        Dim mensaje = Path.Combine(buzon, adjunto & ".eml")
+        File.WriteAllText(mensaje, "From: proveedor@correo.cr" & vbCrLf & "To: recepcion@gmail.com" & vbCrLf & "Subject: Factura proveedor" & vbCrLf &
+            "Date: Tue, 15 Dec 2026 10:00:00 -0600" & vbCrLf & "MIME-Version: 1.0" & vbCrLf & "Content-Type: multipart/mixed; boundary=""b1""" & vbCrLf & vbCrLf &
+            "--b1" & vbCrLf & "Content-Type: text/plain" & vbCrLf & vbCrLf & "Adjunto" & vbCrLf &
+            "--b1" & vbCrLf & "Content-Type: text/xml; name=""" & adjunto & """" & vbCrLf & "Content-Disposition: attachment; filename=""" & adjunto & """" & vbCrLf & vbCrLf &
+            "<FacturaElectronica/>" & vbCrLf & "--b1--" & vbCrLf)
+        Dim antes = Directory.GetFiles(Carpeta("Email"))
+        Dim certificado = New Security.Cryptography.X509Certificates.X509Certificate2("/etc/ssl/mail-standin/mail.crt")
+        Net.ServicePointManager.ServerCertificateValidationCallback = Function(o, c, cadena, errores) c.GetCertHashString() = certificado.GetCertHashString()
+        Try
+            Using f As New DescargarEmail()
+                f.Show()
+                Assert.Equal("recepcion@gmail.com", f.txtUsuario.Text)
+                f.cmdMessage.PerformClick()
+                Assert.Equal("", f.LblErrorMS.Text)
+                Assert.True(f.gvMail.RowCount > 0)
+            End Using
+        Finally
+            Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
+            For Each archivo In Directory.GetFiles(Path.GetDirectoryName(buzon), adjunto & "*", SearchOption.AllDirectories)
+                File.Delete(archivo)
+            Next
+        End Try
+        Assert.Equal("<FacturaElectronica/>", File.ReadAllText(Path.Combine(Carpeta("Email"), adjunto)).Trim())
+        For Each bajado In Directory.GetFiles(Carpeta("Email")).Except(antes)
+            File.Delete(bajado)
+        Next
+    End Sub
 End Class
