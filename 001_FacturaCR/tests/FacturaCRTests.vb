@@ -210,4 +210,20 @@ Public Class FacturaCRTests
             File.Delete(bajado)
         Next
     End Sub
+
+    <Fact>
+    Public Sub DatosAPI_GuardaLaFilaHaciendaYRecargaHac()
+        BaseDePrueba.Preparar()
+        Dim salida = "/tmp/salida-" & Guid.NewGuid().ToString("N")
+        Using d As New Dialogs(), f As New DatosAPI()
+            f.Show()
+            Assert.Equal("recepcion@gmail.com", f.txtCorreoRecepcion.Text)
+            f.txtFolderSalida.Text = salida
+            f.btnModificar.PerformClick()
+            Assert.Contains("Actualización de registro exitosa !", d.Textos)
+        End Using
+        Assert.Equal(salida, Valor("SELECT FolderSalida FROM hacienda WHERE Id=1"))
+        Assert.Equal("recepcion@gmail.com", Valor("SELECT CorreoElectronicoRecepcion FROM hacienda WHERE Id=1"))
+        Assert.Equal(salida, VariablesClases.Hac.FolderSalida)
+    End Sub
 End Class
