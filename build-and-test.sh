@@ -6,6 +6,7 @@ cd "$(dirname "$0")"
 export MONO_IOMAP=all
 # The test projects, one per part; each builds its program (and the stand-ins in stubs/) through its references.
 TESTS=(
+  001_FacturaCR/tests/FacturaCR.Tests.vbproj
   002_DownloadGmail/tests/DownloadGmail.Tests.csproj
   003_Execute/tests/Execute.Tests.vbproj
   004_BackupUtility/tests/BackupUtility.Tests.vbproj

@@ -11,10 +11,11 @@ certdir=/etc/ssl/mail-standin
 
 if ! command -v dovecot >/dev/null || ! command -v python3 >/dev/null || ! command -v cert-sync >/dev/null; then
   apt-get update -qq
-  DEBIAN_FRONTEND=noninteractive apt-get install -y -qq --no-install-recommends dovecot-pop3d python3 openssl ca-certificates-mono >/dev/null
+  DEBIAN_FRONTEND=noninteractive apt-get install -y -qq --no-install-recommends dovecot-pop3d python3 openssl ca-certificates ca-certificates-mono >/dev/null
 fi
 
-# Certificate for both host names, trusted by Mono's machine store.
+# Certificate for both host names, trusted by the system store and Mono's machine store (the system bundle,
+# which holds the other stand-ins' certificates too: cert-sync keeps only what the bundle holds).
 if [ ! -f "$certdir/mail.crt" ]; then
   mkdir -p "$certdir"
   openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -keyout "$certdir/mail.key" -out "$certdir/mail.crt" \
@@ -22,7 +23,11 @@ if [ ! -f "$certdir/mail.crt" ]; then
     -addext "basicConstraints=critical,CA:TRUE" 2>/dev/null
   chmod 644 "$certdir/mail.key"
 fi
-cert-sync --quiet "$certdir/mail.crt" >/dev/null
+if ! cmp -s "$certdir/mail.crt" /usr/local/share/ca-certificates/mail-standin.crt; then
+  cp "$certdir/mail.crt" /usr/local/share/ca-certificates/mail-standin.crt
+  update-ca-certificates >/dev/null 2>&1
+fi
+cert-sync --quiet /etc/ssl/certs/ca-certificates.crt >/dev/null
 
 # Host names of the code pointed at this machine.
 for nombre in pop.gmail.com smtp.gmail.com; do

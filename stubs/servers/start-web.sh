@@ -16,7 +16,8 @@ if ! command -v python3 >/dev/null || ! command -v cert-sync >/dev/null || ! com
   DEBIAN_FRONTEND=noninteractive apt-get install -y -qq --no-install-recommends python3 openssl ca-certificates ca-certificates-mono >/dev/null
 fi
 
-# One certificate for every name, trusted by Mono's machine store and by the system store (curl).
+# One certificate for every name, trusted by the system store (curl) and Mono's machine store (the system bundle,
+# which holds the other stand-ins' certificates too: cert-sync keeps only what the bundle holds).
 if [ ! -f "$certdir/web.crt" ]; then
   mkdir -p "$certdir"
   san=$(printf 'DNS:%s,' $nombres)
@@ -29,7 +30,7 @@ if ! cmp -s "$certdir/web.crt" /usr/local/share/ca-certificates/web-standin.crt;
   cp "$certdir/web.crt" /usr/local/share/ca-certificates/web-standin.crt
   update-ca-certificates >/dev/null 2>&1
 fi
-cert-sync --quiet "$certdir/web.crt" >/dev/null
+cert-sync --quiet /etc/ssl/certs/ca-certificates.crt >/dev/null
 
 # Host names of the code pointed at this machine.
 for nombre in $nombres; do
