@@ -1,4 +1,4 @@
-' Test helper: answers the message boxes (Yes/OK) and file dialogs (with Archivo) that the forms open,
+' Test helper shared by the parts' test projects: answers the message boxes (Yes/OK) and file dialogs (with Archivo)
 ' so a test can run a form's own code unattended. It reaches into Mono's dialog forms by reflection.
 Imports System.Reflection
 
