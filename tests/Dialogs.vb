@@ -6,6 +6,7 @@ Public Class Dialogs
     Implements IDisposable
     Public ReadOnly Textos As New List(Of String)
     Public Archivo As String
+    Private clicando As Boolean
     Private ReadOnly reloj As New Timer With {.Interval = 50}
     Private Const Privado = BindingFlags.Instance Or BindingFlags.NonPublic
 
@@ -24,7 +25,16 @@ Public Class Dialogs
                 Dim dialogo = f.GetType().GetField("owner", Privado).GetValue(f)
                 Dim tipo = GetType(FileDialog)
                 CType(tipo.GetField("fileNameComboBox", Privado).GetValue(dialogo), ComboBox).Text = Archivo
-                CType(tipo.GetField("openSaveButton", Privado).GetValue(dialogo), Button).PerformClick()
+                ' Clicked after this tick returns, once at a time: a message box that the click opens (the dialog
+                ' refusing the name) is then answered by a later tick, and the next tick clicks again.
+                Dim abrir = CType(tipo.GetField("openSaveButton", Privado).GetValue(dialogo), Button)
+                If Not clicando Then
+                    clicando = True
+                    f.BeginInvoke(New Action(Sub()
+                                                 abrir.PerformClick()
+                                                 clicando = False
+                                             End Sub))
+                End If
             End If
         Next
     End Sub
