@@ -22,6 +22,8 @@ for proj in "${TESTS[@]}"; do
   dir=$(dirname "$proj")/bin/Debug/net48
   dll=$dir/$(basename "${proj%.*}").dll
   echo "== test $dll"
+  # Mono's file dialogs remember the last folder in ~/.mono/mwf_config; one since deleted makes the next dialog hang.
+  rm -f ~/.mono/mwf_config
   out=$(cd "$dir" && timeout 1200 mono "$XUNIT" "$(basename "$dll")" -parallel none -noshadow 2>&1); rc=$?
   echo "$out"
   t=$(echo "$out" | sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\).*/\1 \2 \3/p' | tail -1)
