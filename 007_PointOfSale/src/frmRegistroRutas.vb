@@ -108,7 +108,9 @@ Public Class frmRegistroRutas
         'Desconectando
         Desconectar()
         'Formatando grilla
-        FormataGrilla()
+        If dvgDatos.RowCount > 0 Then
+            FormataGrilla()
+        End If
     End Sub
 
     Private Sub FormataGrilla()

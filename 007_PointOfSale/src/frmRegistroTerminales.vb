@@ -182,7 +182,9 @@ Public Class frmRegistroTerminales
         cargarGrid("Terminales", "*", "order by Id", dvgDatos)
 
         Desconectar()
-        FormataGrilla()
+        If dvgDatos.RowCount > 0 Then
+            FormataGrilla()
+        End If
     End Sub
 
     Private Sub FormataGrilla()

@@ -134,8 +134,6 @@ Public Class LoginTests
             prop.SetValue(u, True)
         Next
         VariablesClases.Usuario = u
-        ' frmRegistroRutas arma su grilla solo si hay filas.
-        If CInt(Escalar("SELECT COUNT(*) FROM rutas")) = 0 Then Ejecutar("INSERT INTO rutas (Nombre) VALUES ('T12 RUTA')")
         Dim esperado As New Dictionary(Of String, String) From {
             {"btnAperturaCaja", "frmAperturaDeCaja"}, {"btnCompras", "frmCompraManual"}, {"btnInventario", "frmMenuInventario"},
             {"btnExportarProductos", "frmExportarProductos"}, {"btnImportarProductos", "frmImportarProductos"},
@@ -165,5 +163,40 @@ Public Class LoginTests
             Assert.Equal("7", Global.PointOfSale.My.MyProject.Forms.frmImprimirDocumentoVenta.txtIdFactura.Text)
             m.Dispose()
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Menu_TerminalesYRutas_ConTablaVacia_AbrenYGuardanLaPrimeraFila()
+        VariablesClases.Usuario = New clsUsuario With {.Nombre = "T12CAJA", .Parametros = True}
+        ' Como en una base nueva: ambas tablas vacías; sus filas vuelven al final.
+        Ejecutar("DROP TABLE IF EXISTS t19terminales, t19rutas; CREATE TABLE t19terminales SELECT * FROM terminales; CREATE TABLE t19rutas SELECT * FROM rutas; DELETE FROM terminales; DELETE FROM rutas")
+        Try
+            Using d As New Dialogs
+                Dim m As New frmMenuPrincipal
+                m.Show()
+                m.btnTerminales.PerformClick()
+                Dim t = Global.PointOfSale.My.MyProject.Forms.frmRegistroTerminales
+                t.btnNuevo.PerformClick()
+                t.txtNombre.Text = "CAJA T19"
+                t.txtDispositivo.Text = "EQUIPO T19"
+                t.txtImpresora.Text = "PDF"
+                t.GetType().GetMethod("cmbBodega_SelectionChangeCommitted", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(t, {t.cmbBodega, EventArgs.Empty})
+                t.btnGuardar.PerformClick()
+                Assert.Equal("Nombre", t.dvgDatos.Columns(1).HeaderText)
+                Assert.Equal("CAJA T19", t.dvgDatos.Item(1, 0).Value)
+
+                m.btnRutas.PerformClick()
+                Dim r = Global.PointOfSale.My.MyProject.Forms.frmRegistroRutas
+                r.txtNombre.Text = "RUTA T19"
+                r.btnGuardar.PerformClick()
+                Assert.Equal("RUTA T19", r.dvgDatos.Item(1, 0).Value)
+                Assert.Equal({"Registro con éxito. Cierre el programa y vuelva a abrirlo para que los cambios tengan efecto..!"}, d.Textos)
+                m.Dispose()
+            End Using
+            Assert.Equal("PDF", Escalar("SELECT Impresora FROM terminales WHERE Nombre = 'CAJA T19' AND IdBodega = 1"))
+            Assert.Equal(1L, CLng(Escalar("SELECT COUNT(*) FROM rutas WHERE Nombre = 'RUTA T19'")))
+        Finally
+            Ejecutar("DELETE FROM terminales; INSERT INTO terminales SELECT * FROM t19terminales; DELETE FROM rutas; INSERT INTO rutas SELECT * FROM t19rutas; DROP TABLE t19terminales, t19rutas")
+        End Try
     End Sub
 End Class
