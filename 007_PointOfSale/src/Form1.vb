@@ -13,6 +13,11 @@ Public Class Form1
 
     Private _enabledCerrar As Boolean = False
 
+    Shared Sub New()
+        ' Fuentes para los PDF (PDFsharp no las puede leer del sistema bajo Mono).
+        PdfSharp.Fonts.GlobalFontSettings.FontResolver = New ResolverFuentes()
+    End Sub
+
     <ComponentModel.DefaultValue(False)>
     <ComponentModel.Description("Define si se habilita el botón cerrar en el formulario")>
     Public Property EnabledCerrar As Boolean

@@ -318,6 +318,35 @@ Public Class BackOfficeTests
     End Sub
 
     <Fact>
+    Public Sub Estimados_Email_EnviaElEstimadoEnPdf()
+        Preparar("1")
+        ConsultasSQL.CargarDatosEmisor() ' la empresa, como la carga el login
+        Dim id = Insertar("INSERT INTO estimado (IdCliente, Fecha, Hora, Estado, IdCaja, IdCajero, SubTotal, ImpVenta, Total) VALUES (1, NOW(), '10:00:00', 'Pendiente', 914, 1, 1000, 130, 1130)")
+        Ejecutar("INSERT INTO estimadodetalle (IdProducto, IdEstimado, Cantidad, Precio, Impuesto, TotalLinea) VALUES ('T13-P1', @p0, 1, 1000, 13, 1130)", id)
+        ' Lo que guarda el sustituto de smtp.gmail.com (stubs/servers/start-mail.sh).
+        Dim enviados = Path.Combine(If(Environment.GetEnvironmentVariable("MAIL_ROOT"), "/var/mail-standin"), "sent")
+        Dim antes = Directory.GetFiles(enviados)
+        File.Delete(Path.Combine(Application.StartupPath, "Estimado.pdf"))
+        Using d As New Dialogs
+            Dim menu = Mostrar(CType(Forms.frmMenuEstimados, frmMenuEstimados))
+            Elegir(menu.dvgDatos, id)
+            menu.cmdEmail.PerformClick()
+            Dim c As frmCorreosDocumentos = Forms.frmCorreosDocumentos
+            c.txtUsuario.Text = "recepcion@gmail.com" ' la cuenta de stubs/servers/mail.conf
+            c.txtPassword.Text = "clave-recepcion"
+            c.txtDestinatario.Text = "estimado" & id & "@correo.cr"
+            c.txtSubject.Text = "Estimado"
+            c.txtBody.Text = "Adjunto el estimado."
+            c.btnEnviar.PerformClick()
+            Assert.Equal({"Correo enviado exitosamente."}, d.Textos)
+        End Using
+        Dim correo = Directory.GetFiles(enviados).Except(antes).Select(Function(a) File.ReadAllText(a)).Single(Function(t) t.Contains("estimado" & id & "@correo.cr"))
+        Assert.Contains("name=Estimado.pdf", correo.Replace("""", ""))
+        Ejecutar("DELETE FROM estimadodetalle WHERE IdEstimado = @p0", id)
+        Ejecutar("DELETE FROM estimado WHERE Id = @p0", id)
+    End Sub
+
+    <Fact>
     Public Sub RespaldoDatos_CreaLaCopia_YLaRestaura()
         Preparar("1")
         Dim bd = "pos_t14respaldo"
