@@ -15,7 +15,8 @@ Module EnvioHacienda
     ''' Firma DocXmls\&lt;xmlArchivo&gt;.xml, lo envia a Hacienda y deja Respaldos\&lt;xmlArchivo&gt;_01_SF.xml,
     ''' _02_Firmado.xml, _03_jsonEnvio.txt, _04_jsonRespuesta.txt y _05_RESP.xml (o
     ''' _05_RESP_SinRespuesta.txt). Enviado el documento: EnviadoHacienda "Correcto", EstadoEnvio
-    ''' "Procesando". Si algo falla el documento queda "Pendiente" y se reintenta en otro ciclo.
+    ''' "Procesando". Si algo falla el documento queda "Pendiente" y se reintenta en otro ciclo; DocumentoSinEnviar
+    ''' queda en False: el ciclo no hace su PDF ni sus copias ni borra Respaldos\*.txt.
     ''' </summary>
     Public Sub FirmarEnviarDocumentoHacienda()
         Dim RUTA As String = Application.StartupPath & "\Respaldos\"
@@ -25,6 +26,7 @@ Module EnvioHacienda
         Try
             If Not File.Exists(origen) Then
                 Form1.lblMsgError.Text = "No existe el XML del documento: " & origen
+                Variables.DocumentoSinEnviar = False
                 Exit Sub
             End If
             Directory.CreateDirectory(RUTA)
@@ -68,6 +70,7 @@ Module EnvioHacienda
             If cx.estadoFactura = "" Then
                 ' Hacienda no recibio el documento.
                 Form1.lblMsgError.Text = cx.mensajeRespuesta & ": " & cx.jsonRespuesta
+                Variables.DocumentoSinEnviar = False
                 Exit Sub
             End If
             If Not IsNothing(cx.xmlRespuesta) Then
@@ -86,6 +89,7 @@ Module EnvioHacienda
             Form1.lblMsgError.Text = "Documento " & NOMBRECOMPROBANTE & " enviado a Hacienda"
         Catch ex As Exception
             Form1.lblMsgError.Text = "Error al firmar o enviar " & NOMBRECOMPROBANTE & ": " & ex.Message
+            Variables.DocumentoSinEnviar = False
         Finally
             If ConexionBD.oConexion IsNot Nothing Then ConexionBD.Desconectar()
         End Try

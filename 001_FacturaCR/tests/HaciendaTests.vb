@@ -160,6 +160,36 @@ Public Class HaciendaTests
     End Sub
 
     <Fact>
+    Public Sub CicloForm1_ClaveApiIncorrecta_QuedaPendienteSinPdfYElSiguienteLoEnvia()
+        BaseDePrueba.SinDocumentos()
+        Directory.CreateDirectory(Path.Combine(FacturaCR.My.MyProject.Application.Info.DirectoryPath, "DocXmls"))
+        Dim pdf = Path.Combine(BaseDePrueba.Carpeta("Respaldos"), "0010000101" & BaseDePrueba.NuevoDocumento(1).ToString().PadLeft(10, "0"c) & ".pdf")
+        File.Delete(pdf)
+        BaseDePrueba.Ejecutar("UPDATE facturaelectronica SET EnvioCorreo=0")
+        Dim principal = FacturaCR.My.MyProject.Forms.Form1
+        BaseDePrueba.Ejecutar("UPDATE hacienda SET ClaveUsuario=@p0 WHERE Id=1", "otra-clave")
+        Try
+            FacturaCR.ConsultasSQL.CargarDatosHacienda()
+            Using d As New Dialogs()
+                principal.ProcesarDocumentos()
+            End Using
+        Finally
+            BaseDePrueba.Ejecutar("UPDATE hacienda SET ClaveUsuario=@p0 WHERE Id=1", HaciendaDePrueba.Clave)
+            FacturaCR.ConsultasSQL.CargarDatosHacienda()
+        End Try
+
+        Assert.Equal("Pendiente|Pendiente", BaseDePrueba.Valor("SELECT CONCAT(EnviadoHacienda,'|',EstadoEnvio) FROM facturaelectronica"))
+        Assert.Contains("(401)", principal.lblMsgError.Text)
+        Assert.False(File.Exists(pdf))
+        Assert.False(File.Exists(Path.Combine(BaseDePrueba.Carpeta("Atv"), CStr(BaseDePrueba.Valor("SELECT ClaveHacienda FROM facturaelectronica")) & ".xml")))
+        Using d As New Dialogs()
+            principal.ProcesarDocumentos()
+        End Using
+        Assert.Equal("Correcto|Aceptado", BaseDePrueba.Valor("SELECT CONCAT(EnviadoHacienda,'|',EstadoEnvio) FROM facturaelectronica"))
+        Assert.True(File.Exists(pdf))
+    End Sub
+
+    <Fact>
     Public Sub ConsultaDeCompras_AceptarFacturaDeProveedor()
         BaseDePrueba.Ejecutar("DELETE FROM respuestas")
         Dim email = BaseDePrueba.Carpeta("Email"), respEmail = BaseDePrueba.Carpeta("RespEmail")
