@@ -68,14 +68,14 @@ Public Class Form1
         If Variables.DocumentoSinEnviar = True Then
             CargarGenerarXML_44()
 
-            ' FIRMAR Y ENVIAR A HACIENDA (issue 10): firma DocXmls\<xmlArchivo>.xml, lo envía y
+            ' FIRMAR Y ENVIAR A HACIENDA: firma DocXmls\<xmlArchivo>.xml, lo envía y
             ' deja Respaldos\<xmlArchivo>_02_Firmado.xml y los estados en FacturaElectronica.
             FirmarEnviarDocumentoHacienda()
         End If
 
         RevisarDocumentoSinRespuestaHacienda()
         If Variables.DocumentoSinRespuesta = True Then
-            ' CONSULTAR RESPUESTA DE HACIENDA (issue 10): RespuestaHacienda "Aceptado"/"Rechazado".
+            ' CONSULTAR RESPUESTA DE HACIENDA: RespuestaHacienda "Aceptado"/"Rechazado".
             ConsultarRespuestaHacienda()
         End If
 

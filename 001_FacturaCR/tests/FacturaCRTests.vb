@@ -24,7 +24,7 @@ Public Class FacturaCRTests
         Return Variables.xmlArchivo
     End Function
 
-    ' La firma es del issue 10: aquí el XML generado hace de _02_Firmado para los pasos siguientes.
+    ' La firma: aquí el XML generado hace de _02_Firmado para los pasos siguientes.
     Private Shared Sub ComoFirmado(consecutivo As String)
         File.Copy(Path.Combine(CarpetaDelPrograma("DocXmls"), consecutivo & ".xml"), Path.Combine(Carpeta("Respaldos"), consecutivo & "_02_Firmado.xml"), True)
     End Sub
@@ -100,7 +100,7 @@ Public Class FacturaCRTests
             CreaDocumentoPDF()
         End Using
         Copiar_Archivos()
-        ' Lo que deja la respuesta de Hacienda (issue 10).
+        ' Lo que deja la respuesta de Hacienda.
         Ejecutar("UPDATE facturaelectronica SET EnviadoHacienda=@p0, EstadoEnvio=@p1, RespuestaHacienda=@p1", "Correcto", "Aceptado")
         Dim clave = CStr(Valor("SELECT ClaveHacienda FROM facturaelectronica"))
         Dim enviados = CarpetaEnviados()

@@ -1,7 +1,7 @@
 Imports MySql.Data.MySqlClient
 Imports PointOfSale
 
-' Pantallas de administración (issue 14) abiertas desde sus llamadoras, detrás del login (Pos.Preparar fija la sesión).
+' Pantallas de administración abiertas desde sus llamadoras, detrás del login (Pos.Preparar fija la sesión).
 ' Base de datos: `pos`; cada prueba usa códigos T14 y borra lo que inserta.
 Public Class BackOfficeTests
     Implements IDisposable

@@ -1,6 +1,6 @@
 Imports PointOfSale
 
-' Login detrás de la licencia, selección de cajero y menú principal (issue 12).
+' Login detrás de la licencia, selección de cajero y menú principal.
 Public Class LoginTests
     Implements IDisposable
 

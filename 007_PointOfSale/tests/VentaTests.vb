@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports MySql.Data.MySqlClient
 Imports PointOfSale
 
-' Formas de venta (issue 13) probadas por sus pantallas llamadoras. Base de datos: `pos` (POS_TEST_DB cambia el nombre).
+' Formas de venta probadas por sus pantallas llamadoras. Base de datos: `pos` (POS_TEST_DB cambia el nombre).
 Public Module Pos
     Public ReadOnly BaseDatos As String = If(Environment.GetEnvironmentVariable("POS_TEST_DB"), "pos")
     ' "Server=...;Database" para que Funciones.ExtraerServidor halle el servidor al que hace ping el cobro.
