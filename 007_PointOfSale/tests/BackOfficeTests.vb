@@ -386,4 +386,56 @@ Public Class BackOfficeTests
             Call New MySqlCommand("DROP DATABASE " & bd, cn).ExecuteNonQuery()
         End Using
     End Sub
+    ' Filas (fecha, total) de la tabla en 2001, año que solo usan las pruebas de los gráficos; antes borra las que haya.
+    Private Shared Sub Filas2001(tabla As String, ParamArray filas() As Object)
+        Ejecutar("DELETE FROM " & tabla & " WHERE YEAR(Fecha) = 2001")
+        For i = 0 To filas.Length - 1 Step 2
+            Ejecutar("INSERT INTO " & tabla & " (Fecha, Total) VALUES (@p0, @p1)", filas(i), filas(i + 1))
+        Next
+    End Sub
+
+    ' Del 30-01-2001 (martes) al 06-02-2001 elige Día, Semana y Mes, pulsa Filtrar y da las columnas de cada vista.
+    Private Shared Function Columnas(f As Form, serie As String) As String()
+        Dim c = Function(nombre As String) As Object
+                    Return f.Controls.Find(nombre, True)(0)
+                End Function
+        c("dtpDesde").Value = #2001-01-30#
+        c("dtpHasta").Value = #2001-02-06#
+        Return Enumerable.Range(0, 3).Select(Function(i)
+                                                 c("cmbAgruparPor").SelectedIndex = i
+                                                 c("btnFiltrar").PerformClick()
+                                                 Dim grafico As DataVisualization.Charting.Chart = c("Chart" & serie)
+                                                 Return String.Join(" ", grafico.Series(serie).Points.Select(Function(p) p.AxisLabel & "=" & p.YValues(0)))
+                                             End Function).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub GraficoVentas_DesdeMenuReportesVentas_SumaFacturasYTiquetesPorDiaSemanaYMes()
+        Preparar("1")
+        Filas2001("factura", #2001-01-29 23:59:59#, 888, #2001-01-30 10:00#, 100, #2001-02-06 23:00#, 40, #2001-02-07#, 999)
+        Filas2001("tiquete", #2001-01-30 10:00#, 100, #2001-02-01 12:00#, 25)
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesVentas).btnGraficoVentas.PerformClick()
+            Dim f As frmGraficoVentasXfecha = Forms.frmGraficoVentasXfecha
+            Assert.Equal({"30-01-2001=200 01-02-2001=25 06-02-2001=40", "2001-W04=225 2001-W05=40", "2001-01=200 2001-02=65"},
+                         Columnas(f, "Ventas"))
+            Assert.Empty(d.Textos)
+        End Using
+        Filas2001("factura")
+        Filas2001("tiquete")
+    End Sub
+
+    <Fact>
+    Public Sub GraficoCompras_DesdeMenuReportesCompras_SumaComprasPorDiaSemanaYMes()
+        Preparar("1")
+        Filas2001("compra", #2001-01-29 23:00#, 888, #2001-01-30 09:00#, 300, #2001-01-30 15:00#, 200, #2001-02-01#, 50, #2001-02-06 23:30#, 70, #2001-02-07#, 999)
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesCompras).btnGraficoCompras.PerformClick()
+            Dim f As frmGraficoComprasXfecha = Forms.frmGraficoComprasXfecha
+            Assert.Equal({"30-01-2001=500 01-02-2001=50 06-02-2001=70", "2001-W04=550 2001-W05=70", "2001-01=500 2001-02=120"},
+                         Columnas(f, "Compras"))
+            Assert.Empty(d.Textos)
+        End Using
+        Filas2001("compra")
+    End Sub
 End Class
