@@ -13,7 +13,7 @@ Partial Public Class frmFactura
     Private Sub GuardarAbonoFactura()
         Variables.PartError = "Guardar Abono Factura"
 
-        If Variables.TablaFactura = "Factura" AndAlso VariablesClases.Factura.Estado = "Pendiente" Then
+        If Variables.TablaFactura = "factura" AndAlso VariablesClases.Factura.Estado = "Pendiente" Then
             Try
                 VariablesClases.Abono = New clsAbonoFactura With {
             .IdFactura = VariablesClases.Factura.Consecutivo,

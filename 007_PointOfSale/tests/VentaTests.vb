@@ -392,4 +392,42 @@ Public Class VentaTests
         Assert.True(id > antes)
         Assert.Equal(1130.0, CDbl(Escalar("SELECT Total FROM tiquete WHERE Id = @p0", id)))
     End Sub
+
+    ' Vende en frmFactura una factura electrónica de un T13-P1 al cliente y acepta el cambio; devuelve su Id.
+    Private Shared Function VenderFactura(idCliente As Integer) As Integer
+        Dim f = Global.PointOfSale.My.MyProject.Forms.frmFactura
+        f.Show()
+        Variables.PasaCodigo = idCliente
+        f.CargarCliente()
+        f.cmbDocumento.SelectedIndex = 0
+        Variables.PasaCodigo = "T13-P1"
+        f.CargarProducto()
+        f.txtCantidad.Text = "1"
+        f.AgregarLineaDetalle()
+        f.btnCobro.PerformClick()
+        Global.PointOfSale.My.MyProject.Forms.frmCobro.cmdGuardar.PerformClick()
+        Global.PointOfSale.My.MyProject.Forms.frmCambio.btnAceptar.PerformClick()
+        Return CInt(Escalar("SELECT MAX(Id) FROM factura WHERE IdCliente = @p0", idCliente))
+    End Function
+
+    <Fact>
+    Public Sub Factura_ACredito_SaleEnLaListaDeFacturasDeCredito()
+        Preparar("1")
+        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio, Plazo, CreditoMaximo) VALUES ('CLIENTE T19 CREDITO', 'Crédito', 'Precio 1', '30', 100000)")
+        Dim idCliente = CInt(Escalar("SELECT MAX(Id) FROM clientes"))
+        Using d As New Dialogs
+            Dim id = VenderFactura(idCliente)
+            Assert.Equal("Pendiente", Escalar("SELECT Estado FROM factura WHERE Id = @p0", id))
+            Dim menu = Global.PointOfSale.My.MyProject.Forms.frmMenuCuentasXcobrar
+            menu.Show()
+            menu.cmdAbonos.PerformClick()
+            ' Lo que hace frmListaClientes al elegir el cliente.
+            Variables.PasaCodigo = idCliente
+            Dim lista = Global.PointOfSale.My.MyProject.Forms.frmListaFacturasCredito
+            lista.CargarCliente()
+            Assert.Equal({CStr(id)}, lista.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            Assert.Equal("1,130.00", lista.ListView1.Items(0).SubItems(5).Text)
+            Assert.Empty(d.Textos)
+        End Using
+    End Sub
 End Class
