@@ -60,7 +60,9 @@ Public Class frmMenuPrincipal
         End If
         PasaCodigo = Factura.Consecutivo
         PasaTipoDocumento = Val(Factura.TipoDocumento).ToString()
-        If Cliente IsNot Nothing Then NombreCliente = Cliente.NombreComercial
+        Conectar()
+        NombreCliente = Convert.ToString(valor("Clientes", "NombreComercial", "WHERE Id = @0", Factura.IdCliente))
+        Desconectar()
         Return True
     End Function
 

@@ -430,4 +430,19 @@ Public Class VentaTests
             Assert.Empty(d.Textos)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ReimprimirVenta_NombraAlClienteDelDocumento()
+        Preparar("1")
+        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE T19 REIMPRIMIR', 'Contado', 'Precio 1')")
+        VariablesClases.Usuario.Facturacion = True
+        Using d As New Dialogs
+            VenderFactura(CInt(Escalar("SELECT MAX(Id) FROM clientes")))
+            Dim menu = Global.PointOfSale.My.MyProject.Forms.frmMenuPrincipal
+            menu.Show()
+            menu.btnReimprimirVenta.PerformClick()
+            Assert.Equal("CLIENTE T19 REIMPRIMIR", Global.PointOfSale.My.MyProject.Forms.frmImprimirDocumentoVenta.txtNombreCliente.Text)
+            Assert.Empty(d.Textos)
+        End Using
+    End Sub
 End Class
