@@ -164,9 +164,9 @@ Public Class frmRegistroProveedores
     Private Sub btnBorrar_Click(sender As Object, e As EventArgs) Handles btnBorrar.Click
 
         ' IdRegistrado reads TablaFactura and IdDetalle, so both must be set before each call;
-        ' IdDetalle stays "IdProvedor" for all four tables.
+        ' IdDetalle stays "IdProveedor" for all four tables.
         TablaFactura = "Compra"
-        IdDetalle = "IdProvedor"
+        IdDetalle = "IdProveedor"
         If IdRegistrado(txtCodigo.Text) Then
             MsgBox("El id está registrada en facturas no se puede eliminar")
             Exit Sub

@@ -438,4 +438,27 @@ Public Class BackOfficeTests
         End Using
         Filas2001("compra")
     End Sub
+
+    <Fact>
+    Public Sub RegistroProveedores_Borrar_RechazaAlProveedorConCompras_YBorraAlQueNoLasTiene()
+        Preparar("1")
+        Dim conCompra = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T19 PROVEEDOR CON COMPRA')")
+        Dim sinCompra = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T19 PROVEEDOR SIN COMPRA')")
+        Dim idCompra = Insertar("INSERT INTO compra (IdProveedor, Fecha, Total) VALUES (@p0, NOW(), 100)", conCompra)
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuProveedores).cmdProductos.PerformClick()
+            Dim f As frmRegistroProveedores = Forms.frmRegistroProveedores
+            For Each id In {conCompra, sinCompra}
+                f.btnLista.PerformClick()
+                Dim lista As frmListaProveedores = Forms.frmListaProveedores
+                Elegir(lista.dvgDatos, id)
+                lista.btnAceptar.PerformClick()
+                f.btnBorrar.PerformClick()
+            Next
+            Assert.Equal({"El id está registrada en facturas no se puede eliminar", "Proveedor Eliminado con éxito."}, d.Textos)
+        End Using
+        Assert.Equal(conCompra, CInt(Escalar("SELECT Id FROM proveedores WHERE Id IN (@p0, @p1)", conCompra, sinCompra)))
+        Ejecutar("DELETE FROM compra WHERE Id = @p0", idCompra)
+        Ejecutar("DELETE FROM proveedores WHERE Id = @p0", conCompra)
+    End Sub
 End Class
