@@ -343,6 +343,7 @@ Public Class frmListaFacturaElectronica
             ' the internal Id from column 0 into it. Its meaning depends on which button set it
             ' last.
             Variables.PasaCodigo = Convert.ToString(dgvLista.CurrentRow.Cells(6).Value)
+            frmVerXmlVenta.Tipos = {RadioButton1, RadioButton2, RadioButton3}
             frmVerXmlVenta.MdiParent = Form1
             frmVerXmlVenta.Show()
         End If

@@ -193,6 +193,7 @@ Public Class frmReporteFacturaElectronica
 
             ' Column 6 is ConsecutivoHacienda; it reaches the XML screen through PasaCodigo.
             PasaCodigo = Convert.ToString(dgvLista.CurrentRow.Cells(6).Value)
+            frmVerXmlVenta.Tipos = {RadioButton1, RadioButton2, RadioButton3}
             frmVerXmlVenta.MdiParent = Form1
             frmVerXmlVenta.Show()
         End If

@@ -11,6 +11,11 @@ Public Class frmVerXmlVenta
     Private folder As String
     Private Dni As String
     Private rutaArchivo As String
+    ''' <summary>
+    ''' The Facturas, Nota Credito and Tiquetes options of the list that opens this screen; the
+    ''' checked one gives the document type.
+    ''' </summary>
+    Public Tipos As RadioButton()
 
     Private Declare Function GetSystemMenu Lib "USER32" (ByVal hwnd As Integer, ByVal bRevert As Integer) As Integer
     Private Declare Function RemoveMenu Lib "USER32" (ByVal hMenu As Integer, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
@@ -59,11 +64,11 @@ Public Class frmVerXmlVenta
         Dim tipoComprobante As String = ""
         ' If no option is checked, tipoComprobante stays "". The line lookup further down then
         ' finds no root element and throws into the Catch.
-        If frmListaFacturaElectronica.RadioButton1.Checked Then
+        If Tipos(0).Checked Then
             tipoComprobante = "FacturaElectronica"
-        ElseIf frmListaFacturaElectronica.RadioButton2.Checked Then
+        ElseIf Tipos(1).Checked Then
             tipoComprobante = "NotaCreditoElectronica"
-        ElseIf frmListaFacturaElectronica.RadioButton3.Checked Then
+        ElseIf Tipos(2).Checked Then
             tipoComprobante = "TiqueteElectronico"
         End If
 
