@@ -38,11 +38,12 @@ Public Class frmImprimirDocumentoCompra
         txtTipoDocumento.Text = PasaTipoDocumento
     End Sub
     ''' <summary>
-    ''' The Ticket button only loads the document into the grid. Printing the receipt goes through
+    ''' The Ticket button loads the document into the grid and prints the receipt through
     ''' PrintTiquete.
     ''' </summary>
     Private Sub btnTicket_Click(sender As Object, e As EventArgs) Handles btnTicket.Click
         BuscarFactura()
+        PrintTiquete()
     End Sub
 
     ''' <summary>

@@ -488,4 +488,25 @@ Public Class BackOfficeTests
         Ejecutar("DELETE FROM facturaelectronica WHERE ConsecutivoInterno = @p0 AND TipoDocumento = 1", id)
         Ejecutar("DELETE FROM factura WHERE Id = @p0", id)
     End Sub
+
+    <Fact>
+    Public Sub ReimprimirCompra_Ticket_ImprimeLaCompraEnLaImpresoraDeLaTerminal()
+        Preparar("1")
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T19 PROVEEDOR TICKET')")
+        Dim idCompra = Insertar("INSERT INTO compra (IdProveedor, Fecha, Total) VALUES (@p0, NOW(), 1130)", idProv)
+        Ejecutar("INSERT INTO compradetalle (IdCompra, IdProducto, Cantidad, Precio, TotalLinea) VALUES (@p0, 'T13-P1', 1, 1000, 1130)", idCompra)
+        VariablesClases.Factura = New clsFactura With {.Consecutivo = CStr(idCompra), .TipoDocumento = "01"}
+        VariablesClases.Usuario.Compras = True
+        Dim antes = LibreriasTests.PdfsAntes()
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuPrincipal).btnReimprimirCompra.PerformClick()
+            Dim r As frmImprimirDocumentoCompra = Forms.frmImprimirDocumentoCompra
+            r.btnTicket.PerformClick()
+            Assert.Empty(d.Textos)
+        End Using
+        Assert.NotNull(LibreriasTests.TextoImpreso(antes, "T19 PROVEEDOR TICKET"))
+        Ejecutar("DELETE FROM compradetalle WHERE IdCompra = @p0", idCompra)
+        Ejecutar("DELETE FROM compra WHERE Id = @p0", idCompra)
+        Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
+    End Sub
 End Class

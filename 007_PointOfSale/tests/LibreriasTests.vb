@@ -108,7 +108,7 @@ Public Class LibreriasTests
         Return Nothing
     End Function
 
-    Private Shared Function TextoImpreso(antes As HashSet(Of String), contiene As String) As String
+    Friend Shared Function TextoImpreso(antes As HashSet(Of String), contiene As String) As String
         Dim texto As String = Nothing
         Return If(PdfImpreso(antes, contiene, texto) Is Nothing, Nothing, texto)
     End Function
@@ -124,7 +124,7 @@ Public Class LibreriasTests
         End Using
     End Function
 
-    Private Shared Function PdfsAntes() As HashSet(Of String)
+    Friend Shared Function PdfsAntes() As HashSet(Of String)
         Return New HashSet(Of String)(If(Directory.Exists(CarpetaPdf), Directory.GetFiles(CarpetaPdf, "*.pdf"), {}))
     End Function
 
