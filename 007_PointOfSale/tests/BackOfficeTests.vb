@@ -386,6 +386,7 @@ Public Class BackOfficeTests
             Call New MySqlCommand("DROP DATABASE " & bd, cn).ExecuteNonQuery()
         End Using
     End Sub
+
     ' Filas (fecha, total) de la tabla en 2001, año que solo usan las pruebas de los gráficos; antes borra las que haya.
     Private Shared Sub Filas2001(tabla As String, ParamArray filas() As Object)
         Ejecutar("DELETE FROM " & tabla & " WHERE YEAR(Fecha) = 2001")
