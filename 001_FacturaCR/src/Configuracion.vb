@@ -19,11 +19,12 @@ Public Class Configuracion
         Try
             Conectar()
 
-            ' Only the location codes, branch, terminal, activity code and systems provider are
-            ' written here. Name, cedula, representative, address, phone and email are not in this
-            ' statement.
+            ' Only the cedula type, location codes, branch, terminal, activity code and systems
+            ' provider are written here. Name, cedula, representative, address, phone and email are
+            ' not in this statement.
             Dim query As String =
                 "UPDATE Empresa SET " &
+                "TipoCedula=@TipoCedula, " &
                 "CodigoBarrio=@CodigoBarrio, " &
                 "Barrio=@Barrio, " &
                 "CodigoDistrito=@CodigoDistrito, " &
@@ -41,6 +42,7 @@ Public Class Configuracion
             Using cmdUpdateEmpresa As New MySqlCommand(query, oConexion)
 
                 cmdUpdateEmpresa.Parameters.Clear()
+                cmdUpdateEmpresa.Parameters.AddWithValue("@TipoCedula", txtTipoCedula.Text)
                 cmdUpdateEmpresa.Parameters.AddWithValue("@CodigoBarrio", txtCodigoBarrio.Text)
                 cmdUpdateEmpresa.Parameters.AddWithValue("@Barrio", txtBarrio.Text)
                 cmdUpdateEmpresa.Parameters.AddWithValue("@CodigoDistrito", txtCodigoDistrito.Text)
