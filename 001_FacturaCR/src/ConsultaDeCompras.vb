@@ -51,6 +51,7 @@ Public Class ConsultaDeCompras
     Dim Consecutivo As String
     Dim FechaRespuesta As Date
     Dim FolderSalidaRespuesta As String
+    Dim ItemSeleccionado As ListViewItem
 
 
     Private Sub ConsultaDeCompras_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -98,6 +99,7 @@ Public Class ConsultaDeCompras
         ' Subitem positions 1 to 10 follow the order LeerFacturasXML adds them in. LimpiaDatos
         ' runs first so nothing from the previous document is kept.
         NombreDeFactura = LvAcuse.FocusedItem.Text
+        ItemSeleccionado = LvAcuse.FocusedItem
 
         txtClave.Text = LvAcuse.FocusedItem.SubItems(1).Text.Trim()
         txtNombreEmisor.Text = LvAcuse.FocusedItem.SubItems(2).Text.Trim()
@@ -323,6 +325,8 @@ Public Class ConsultaDeCompras
             ConexionBD.Desconectar()
         Catch myerror As MySqlException
             lblMsgError.Text = myerror.Message
+            CompraEnviada = True
+            EstadoEnvio = "error"
         Finally
             ConexionBD.Desconectar()
             cmd = Nothing
@@ -345,6 +349,7 @@ Public Class ConsultaDeCompras
         ElseIf TipoDoc = "03" Then
             NombreDeXml = "Nota Credito Electronica"
         End If
+        NumeroConsecutivo = ""
         Try
             ConexionBD.Conectar()
             ' The row is inserted before the consecutive exists. Consecutivo gets whatever
@@ -386,7 +391,7 @@ Public Class ConsultaDeCompras
                                                   "@CondicionImpuesto)", ConexionBD.oConexion)
             comm.Parameters.AddWithValue("@Clave", txtClave.Text.Trim)
             comm.Parameters.AddWithValue("@Consecutivo", txtNumeroConsecutivo.Text.Trim)
-            comm.Parameters.AddWithValue("@FechaFactura", Date.Now.ToString("yyyy/MM/dd HH:mm:ss"))
+            comm.Parameters.AddWithValue("@FechaFactura", DateTimeOffset.Parse(txtFechaEmision.Text.Trim).ToString("yyyy/MM/dd HH:mm:ss"))
             comm.Parameters.AddWithValue("@TipoDocumento", NombreDeXml.Trim)
             comm.Parameters.AddWithValue("@NombreEmisor", txtNombreEmisor.Text.Trim)
             comm.Parameters.AddWithValue("@MontoImpuestos", txtTotalImpuesto.Text.Trim)
@@ -396,7 +401,7 @@ Public Class ConsultaDeCompras
             comm.Parameters.AddWithValue("@FechaRespuesta", Date.Now.ToString("yyyy/MM/dd HH:mm:ss"))
             comm.Parameters.AddWithValue("@RespuestaHacienda", EstadoCompraRespuesta_DGT & " ")
             comm.Parameters.AddWithValue("@URLRespuesta", URLRespuesta.Trim)
-            comm.Parameters.AddWithValue("@CedulaEmisor", txtCedulaReceptor.Text.Trim)
+            comm.Parameters.AddWithValue("@CedulaEmisor", txtCedulaEmisor.Text.Trim)
             comm.Parameters.AddWithValue("@EstadoEnvio", EstadoEnvioCompra_DGT)
             comm.Parameters.AddWithValue("@CodigoMoneda", CodigoMoneda.Trim)
             comm.Parameters.AddWithValue("@CodigoActividad", txtActividad.Text.Trim)
@@ -440,8 +445,8 @@ Public Class ConsultaDeCompras
 
         'PROCESO QUE GENERA EL NUMERO DE CONSECUTIVO
         Try
-            ' If building the number fails, the message box is shown and NumeroConsecutivo keeps
-            ' its previous value, and the caller goes on with it.
+            ' If building the number fails, the message box is shown and NumeroConsecutivo stays
+            ' empty, so the caller stops.
             NumeroConsecutivo = CreaNumeroConsecutivo(VariablesClases.Emp.CasaMatriz, VariablesClases.Emp.Terminal, TipoDocumento, Consecutivo)
         Catch myerror As Exception
             MsgBox(myerror.Message)
@@ -789,11 +794,11 @@ Public Class ConsultaDeCompras
         ' is already there, then deleted from Email, and nothing is sent.
         If EstadoEnvio.Trim = "aceptado" And CompraEnviada = True Then
             MsgBox("YA ESTA ENVIADO Y  ECEPTADO EN  HACIENDA.......")
-            Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml"
+            Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
             If Not System.IO.File.Exists(NombreDeCopiada) Then
-                My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml")
+                My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml")
             End If
-            Dim ArchivoS As String = Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml"
+            Dim ArchivoS As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
             If File.Exists(ArchivoS) Then File.Delete(ArchivoS)
             Exit Sub
         End If
@@ -811,6 +816,7 @@ Public Class ConsultaDeCompras
                 ' CargarXmlMensajeReceptor loads that file into txtXMLSinFirma and fills the
                 ' fields Procesa reads. ProcesarDocumento stops when txtXMLSinFirma is empty.
                 InsertDocumento()
+                If NumeroConsecutivo = "" Then Exit Sub
 
                 GenerarXmlMensajeReceptor4_3()
 
@@ -821,15 +827,15 @@ Public Class ConsultaDeCompras
                 ' Only an "aceptado" result moves the e-mail file to RespEmail and drops the row.
                 ' Otherwise the file stays in Email so the document can be sent again.
                 If EstadoEnvioCompra_DGT = "aceptado" Then
-                    If LvAcuse.SelectedItems.Count > 0 Then
+                    If ItemSeleccionado IsNot Nothing Then
 
-                        Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml"
+                        Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
                         If Not System.IO.File.Exists(NombreDeCopiada) Then
-                            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml")
+                            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml")
                         End If
-                        Dim ArchivoE As String = Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml"
+                        Dim ArchivoE As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
                         If File.Exists(ArchivoE) Then File.Delete(ArchivoE)
-                        LvAcuse.Items.Remove(LvAcuse.FocusedItem)
+                        LvAcuse.Items.Remove(ItemSeleccionado)
                     End If
                 End If
 
@@ -880,11 +886,11 @@ Public Class ConsultaDeCompras
         RevizarDocumentoEnviadoHacienda()
         If EstadoEnvio.Trim = "aceptado" And CompraEnviada = True Then
             MsgBox("YA ESTA ENVIADO Y  ECEPTADO EN  HACIENDA.......")
-            Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml"
+            Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
             If Not System.IO.File.Exists(NombreDeCopiada) Then
-                My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml")
+                My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml")
             End If
-            Dim ArchivoS As String = Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml"
+            Dim ArchivoS As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
             If File.Exists(ArchivoS) Then File.Delete(ArchivoS)
             Exit Sub
         End If
@@ -894,6 +900,7 @@ Public Class ConsultaDeCompras
             If EstadoEnvio.Trim = "" And CompraEnviada = False Then
 
                 InsertDocumento()
+                If NumeroConsecutivo = "" Then Exit Sub
 
                 GenerarXmlMensajeReceptor4_3()
 
@@ -902,15 +909,15 @@ Public Class ConsultaDeCompras
                 ProcesarDocumento()
 
                 If EstadoEnvioCompra_DGT = "aceptado" Then
-                    If LvAcuse.SelectedItems.Count > 0 Then
+                    If ItemSeleccionado IsNot Nothing Then
 
-                        Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml"
+                        Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
                         If Not System.IO.File.Exists(NombreDeCopiada) Then
-                            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml")
+                            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml")
                         End If
-                        Dim ArchivoE As String = Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml"
+                        Dim ArchivoE As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
                         If File.Exists(ArchivoE) Then File.Delete(ArchivoE)
-                        LvAcuse.Items.Remove(LvAcuse.FocusedItem)
+                        LvAcuse.Items.Remove(ItemSeleccionado)
                     End If
                 End If
 
@@ -960,11 +967,11 @@ Public Class ConsultaDeCompras
         RevizarDocumentoEnviadoHacienda()
         If EstadoEnvio.Trim = "aceptado" And CompraEnviada = True Then
             MsgBox("YA ESTA ENVIADO Y  ECEPTADO EN  HACIENDA.......")
-            Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml"
+            Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
             If Not System.IO.File.Exists(NombreDeCopiada) Then
-                My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml")
+                My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml")
             End If
-            Dim ArchivoS As String = Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml"
+            Dim ArchivoS As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
             If File.Exists(ArchivoS) Then File.Delete(ArchivoS)
             Exit Sub
         End If
@@ -980,6 +987,7 @@ Public Class ConsultaDeCompras
             If EstadoEnvio.Trim = "" And CompraEnviada = False Then
 
                 InsertDocumento()
+                If NumeroConsecutivo = "" Then Exit Sub
 
                 GenerarXmlMensajeReceptor4_3()
 
@@ -988,14 +996,14 @@ Public Class ConsultaDeCompras
                 ProcesarDocumento()
 
                 If EstadoEnvioCompra_DGT = "aceptado" Then
-                    If LvAcuse.SelectedItems.Count > 0 Then
-                        Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml"
+                    If ItemSeleccionado IsNot Nothing Then
+                        Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
                         If Not System.IO.File.Exists(NombreDeCopiada) Then
-                            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml")
+                            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml")
                         End If
-                        Dim ArchivoE As String = Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml"
+                        Dim ArchivoE As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
                         If File.Exists(ArchivoE) Then File.Delete(ArchivoE)
-                        LvAcuse.Items.Remove(LvAcuse.FocusedItem)
+                        LvAcuse.Items.Remove(ItemSeleccionado)
                     End If
                 End If
 
