@@ -468,6 +468,13 @@ Module CreaDocumentosPDF
             gfx.DrawString("=============================================================================", font, XBrushes.Black, New XPoint(x, y))
             y += 15
 
+            ' Pasar a una nueva página si los totales y el pie no caben sobre el margen inferior
+            If (y + 12 * 15) > margenInferior Then
+                page = document.AddPage()
+                gfx = XGraphics.FromPdfPage(page)
+                y = 50
+            End If
+
             ' Crear el QRcode
             QRGenerator.GenerarQR(textoQR, nombreArchivoQR, 80)
             ' Cargar el código QR si existe
@@ -569,6 +576,7 @@ Module CreaDocumentosPDF
             xmlDoc.Load(xmlPath)
         Catch ex As Exception
             Form1.lblMsgError.Text = "El archivo no existe : " & Variables.xmlArchivo.ToString & " Seccion Crear PDF"
+            Return
         End Try
 
         Dim document As New PdfSharp.Pdf.PdfDocument()
@@ -913,10 +921,10 @@ Module CreaDocumentosPDF
 
             ' Validar si el nodo "MontoDescuento" existe
             If element.GetElementsByTagName("MontoDescuento").Count > 0 Then
-                ' Same conversion and formatting as the tax rate, using the first MontoDescuento
+                ' Same conversion as the tax rate, without group separators, using the first MontoDescuento
                 ' under the line. A line without one prints 0.00.
                 DescuentoLin = xmlMontoDescuento(0).InnerText
-                DescuentoLinForm = Format(DescuentoLin, "###,##0.00")
+                DescuentoLinForm = Format(DescuentoLin, "0.00")
             Else
                 DescuentoLin = 0.0
                 DescuentoLinForm = Format(DescuentoLin, "###,##0.00")
@@ -1123,7 +1131,6 @@ Module CreaDocumentosPDF
 
         'FECHA
         rectangulo = New PdfSharp.Drawing.XRect(460, 50, 700, 20) '(x,y,ancho,alto)
-        textFormatter.DrawString(xmlDoc.GetElementsByTagName("FechaEmision")(0).InnerText, font, PdfSharp.Drawing.XBrushes.Black, rectangulo)
         Dim textElement As String = xmlDoc.GetElementsByTagName("FechaEmision")(0).InnerText
         Dim dateValue As DateTime = DateTime.Parse(textElement)
         Dim formattedDate As String = dateValue.ToString("dd/MM/yyyy")
@@ -1192,9 +1199,9 @@ Module CreaDocumentosPDF
         rectangulo = New PdfSharp.Drawing.XRect(400, 110, 700, 20) '(x,y,ancho,alto)
         textFormatter.DrawString("MEDIO DE PAGO  : ", font, PdfSharp.Drawing.XBrushes.Black, rectangulo)
 
-        ' Reads the first MedioPago element in the file. Only "01" and "02" get a description;
-        ' anything else prints nothing.
-        MedioPagoCodigo = xmlDoc.GetElementsByTagName("MedioPago")(0).InnerText
+        ' Reads the first TipoMedioPago element, or the first MedioPago when there is none. Only
+        ' "01" and "02" get a description; anything else prints nothing.
+        MedioPagoCodigo = If(xmlDoc.GetElementsByTagName("TipoMedioPago").Count > 0, xmlDoc.GetElementsByTagName("TipoMedioPago")(0).InnerText, xmlDoc.GetElementsByTagName("MedioPago")(0).InnerText)
         'Determina la descripcion del metodo de pago
         If MedioPagoCodigo = "01" Then
             MedioPagoDescripcion = "EFECTIVO"
@@ -1307,7 +1314,7 @@ Module CreaDocumentosPDF
             ' Validar si el nodo "MontoDescuento" existe
             If element.GetElementsByTagName("MontoDescuento").Count > 0 Then
                 DescuentoLin = xmlMontoDescuento(0).InnerText
-                DescuentoLinForm = Format(DescuentoLin, "###,##0.00")
+                DescuentoLinForm = Format(DescuentoLin, "0.00")
             Else
                 DescuentoLin = 0.0
                 DescuentoLinForm = Format(DescuentoLin, "###,##0.00")
@@ -1416,6 +1423,7 @@ Module CreaDocumentosPDF
             xmlDoc.Load(xmlPath)
         Catch ex As Exception
             MessageBox.Show("Error al cargar el archivo XML: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
         End Try
 
         Dim document As New PdfSharp.Pdf.PdfDocument()
@@ -1556,6 +1564,8 @@ Module CreaDocumentosPDF
             textFormatter.Alignment = PdfSharp.Drawing.Layout.XParagraphAlignment.Justify
             rectangulo = New PdfSharp.Drawing.XRect(400, 100, 700, 20) '(x,y,ancho,alto)
         End If
+        rectangulo = New PdfSharp.Drawing.XRect(400, 100, 700, 20) '(x,y,ancho,alto)
+        textFormatter.DrawString("CONDICION VENTA  : ", font, PdfSharp.Drawing.XBrushes.Black, rectangulo)
 
         ' Buscar el nodo CondicionVenta
         Dim xmlCondicionVenta As XmlNodeList = xmlDoc.GetElementsByTagName("CondicionVenta")
@@ -1719,7 +1729,7 @@ Module CreaDocumentosPDF
             DescuentoLinForm = "0.00"
             If xmlMontoDescuento.Count > 0 Then
                 Double.TryParse(xmlMontoDescuento(0).InnerText, DescuentoLin)
-                DescuentoLinForm = Format(DescuentoLin, "###,##0.00")
+                DescuentoLinForm = Format(DescuentoLin, "0.00")
             End If
             gfx.DrawString(Replace(DescuentoLinForm, ",", "."), font, PdfSharp.Drawing.XBrushes.Black, 500, linea, formato)
 
@@ -1831,10 +1841,10 @@ Module CreaDocumentosPDF
         Dim nombreComercialNode As XmlNode
         Dim rootElement As XmlElement = xmlDoc.DocumentElement
         ' An XPath name with no prefix only matches elements that are in no namespace.
-        ' GetElementsByTagName matches the element's qualified name whatever its namespace. If the
-        ' file puts its elements in a default namespace, this test finds nothing and the
-        ' commercial name is drawn as an empty string.
-        nombreComercialNode = rootElement.SelectSingleNode("//Emisor/NombreComercial")
+        ' GetElementsByTagName matches the element's qualified name whatever its namespace. This
+        ' test compares local names, so it also finds the node when the file puts its elements in
+        ' a default namespace.
+        nombreComercialNode = rootElement.SelectSingleNode("//*[local-name()='Emisor']/*[local-name()='NombreComercial']")
         If nombreComercialNode Is Nothing Then
             gfx.DrawString("", fontm, PdfSharp.Drawing.XBrushes.Black, rectangulo, PdfSharp.Drawing.XStringFormat.Center) ' Si el tag no existe, dibuja una cadena vacía
         Else
@@ -1932,7 +1942,7 @@ Module CreaDocumentosPDF
         textFormatter.DrawString("CLIENTE  :", font, PdfSharp.Drawing.XBrushes.Black, rectangulo)
         rectangulo = New PdfSharp.Drawing.XRect(460, 60, 700, 20) '(x,y,ancho,alto)
         ' Verificar si el tag "NombreComercial" existe antes de acceder a su valor
-        nombreComercialNode = rootElement.SelectSingleNode("//Receptor/NombreComercial")
+        nombreComercialNode = rootElement.SelectSingleNode("//*[local-name()='Receptor']/*[local-name()='NombreComercial']")
         If nombreComercialNode Is Nothing Then
             textFormatter.DrawString("", font, PdfSharp.Drawing.XBrushes.Black, rectangulo)
         Else
@@ -1987,9 +1997,9 @@ Module CreaDocumentosPDF
         rectangulo = New PdfSharp.Drawing.XRect(400, 110, 700, 20) '(x,y,ancho,alto)
         textFormatter.DrawString("MEDIO DE PAGO  : ", font, PdfSharp.Drawing.XBrushes.Black, rectangulo)
 
-        ' Reads the first MedioPago element. Only "01" and "02" are described, and a missing
-        ' element raises.
-        MedioPagoCodigo = xmlDoc.GetElementsByTagName("MedioPago")(0).InnerText
+        ' Reads the first TipoMedioPago element, or the first MedioPago when there is none. Only
+        ' "01" and "02" are described, and a missing element raises.
+        MedioPagoCodigo = If(xmlDoc.GetElementsByTagName("TipoMedioPago").Count > 0, xmlDoc.GetElementsByTagName("TipoMedioPago")(0).InnerText, xmlDoc.GetElementsByTagName("MedioPago")(0).InnerText)
         'Determina la descripcion del metodo de pago
         If MedioPagoCodigo = "01" Then
             MedioPagoDescripcion = "EFECTIVO"
@@ -2101,7 +2111,7 @@ Module CreaDocumentosPDF
             ' Validar si el nodo "MontoDescuento" existe
             If element.GetElementsByTagName("MontoDescuento").Count > 0 Then
                 DescuentoLin = xmlMontoDescuento(0).InnerText
-                DescuentoLinForm = Format(DescuentoLin, "###,##0.00")
+                DescuentoLinForm = Format(DescuentoLin, "0.00")
             Else
                 DescuentoLin = 0.0
                 DescuentoLinForm = Format(DescuentoLin, "###,##0.00")
