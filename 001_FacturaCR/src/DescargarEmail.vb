@@ -24,7 +24,7 @@ Public Class DescargarEmail
     End Sub
 
     Private Sub cmdMessage_Click(sender As Object, e As EventArgs) Handles cmdMessage.Click
-        Dim pop3Client As Pop3.Pop3Client
+        Dim pop3Client As Pop3.Pop3Client = Nothing
 
         Try
             pop3Client = New Pop3.Pop3Client()
@@ -65,6 +65,7 @@ Public Class DescargarEmail
         Catch ex As Exception
             LblErrorMS.Visible = True
             LblErrorMS.Text = "Error 0 al conectar con Pop3Client acceso a Abiertos " & ex.Message.ToString
+            If pop3Client IsNot Nothing Then pop3Client.Dispose()
             Exit Sub
         End Try
 
