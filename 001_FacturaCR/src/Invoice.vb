@@ -40,8 +40,11 @@ Module Invoice
             cmdTest.Parameters.AddWithValue("@ConsecutivoHacienda", VariablesClases.Fact.ConsecutivoHacienda)
             cmdTest.Parameters.AddWithValue("@ClaveHacienda", VariablesClases.Fact.ClaveHacienda)
             cmdTest.Parameters.AddWithValue("@Id", VariablesClases.Fact.IdFacturaElectronica)
-            cmdTest.ExecuteNonQuery()
-            ConexionBD.Desconectar()
+            Try
+                cmdTest.ExecuteNonQuery()
+            Finally
+                ConexionBD.Desconectar()
+            End Try
 
         End If
 
@@ -99,6 +102,7 @@ Module Invoice
 
 
         Respuesta = False
+        Dim oLeer As MySqlDataReader = Nothing
         Try
             ConexionBD.Conectar()
             cmd = New MySqlCommand(sSql, ConexionBD.oConexion)
@@ -106,7 +110,7 @@ Module Invoice
             ' facturaelectronica.ConsecutivoInterno, so the internal number must equal the
             ' document's Id.
             cmd.Parameters.AddWithValue("@ConsecutivoInterno", ConsecutivoInterno.Trim)
-            Dim oLeer As MySqlDataReader = cmd.ExecuteReader
+            oLeer = cmd.ExecuteReader
             ' If several rows match, each overwrites the previous, so the values of the last row
             ' read are kept.
             While oLeer.Read
@@ -177,9 +181,11 @@ Module Invoice
 
             End If
 
-            ConexionBD.Desconectar()
         Catch ex As MySqlException
             Form1.lblMsgError.Text = ex.Message
+        Finally
+            If oLeer IsNot Nothing Then oLeer.Close()
+            ConexionBD.Desconectar()
         End Try
     End Sub
     ''' <summary>
@@ -193,6 +199,7 @@ Module Invoice
         End If
 
         Dim sql As String = "SELECT TipoDocumento, RespuestaHacienda, ClaveHacienda FROM facturaelectronica WHERE ClaveHacienda = @ClaveHacienda"
+        RespuestaH = String.Empty
 
         ConexionBD.Conectar()
         Try
@@ -200,8 +207,7 @@ Module Invoice
             cmd.Parameters.AddWithValue("@ClaveHacienda", VariablesClases.Fact.ClaveReferencia)
             Dim oLeer As MySqlDataReader = cmd.ExecuteReader()
 
-            ' RespuestaH is assigned only when a row matches. With no match it keeps whatever
-            ' value it held before this call.
+            ' RespuestaH is assigned only when a row matches. With no match it stays empty.
             While oLeer.Read()
                 RespuestaH = oLeer("RespuestaHacienda").ToString().Trim()
             End While
@@ -262,7 +268,7 @@ Module Invoice
         ' The suffix is appended on every call, so FechaXML must be freshly set by
         ' CargarDatosFactura before each generation.
         VariablesClases.Fact.FechaXML = VariablesClases.Fact.FechaXML & "-06:00"
-        Dim xmls As XmlTextWriter
+        Dim xmls As XmlTextWriter = Nothing
         Dim TotalDescuentos As Double = 0
         Dim Impuesto1 As Double = 0
 
@@ -641,6 +647,8 @@ Module Invoice
             xmls.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
+            ' The half-written file is closed and removed, so it is not signed and sent.
+            If xmls IsNot Nothing Then xmls.Close() : IO.File.Delete(Fact.file_path)
         Finally
 
         End Try
@@ -686,9 +694,10 @@ Module Invoice
         ' FechaEmisionEX also gets the suffix appended on every call, so it must be freshly loaded
         ' before each generation.
         VariablesClases.Fact.FechaEmisionEX = VariablesClases.Fact.FechaEmisionEX & "-06:00"
+        Dim xmls As XmlTextWriter = Nothing
         Try
             Fact.file_path = My.Application.Info.DirectoryPath & "\DocXmls\" & Fact.ConsecutivoHacienda.Trim & ".xml"
-            Dim xmls As New XmlTextWriter(Fact.file_path, System.Text.Encoding.UTF8)
+            xmls = New XmlTextWriter(Fact.file_path, System.Text.Encoding.UTF8)
 
             xmls.Formatting = Formatting.Indented
 
@@ -786,6 +795,14 @@ Module Invoice
 
             For Each DataRow As DataRow In dtDetalle.Rows
                 Conta_i += 1
+                ServGravados = 0
+                ServExentos = 0
+                MercanciasGravadas = 0
+                MercanciasExentas = 0
+                ServExonerados = 0
+                ServNoSujetos = 0
+                MercanciaExonerada = 0
+                MercanciaNoSujeta = 0
                 Dim Cabys As String = DataRow("Cabys")
                 Dim Codigo As String = DataRow("IdProducto")
                 Dim Codigops As String = DataRow("CodigoPs")
@@ -846,18 +863,18 @@ Module Invoice
                         ElseIf Impuesto > 0 Then
                             If {"Sp", "Spe", "St"}.Contains(UndMedida) Then
 
-                                ' The exonerated share of the base is PorcentajeEX / Impuesto.
-                                ' Example: 1900 × 4 / 13 ≈ 584.61538 exonerated and 1315.38462
+                                ' The exonerated share of the gross amount is PorcentajeEX / Impuesto.
+                                ' Example: 2000 × 4 / 13 ≈ 615.38462 exonerated and 1384.61538
                                 ' taxed. Impuesto > 0 here, so the division is defined.
-                                Dim ServGravadosMonto As Double = Fact.SubTotal * (Fact.PorcentajeEX / Impuesto)
-                                Dim ServGravadosFinal As Double = Fact.SubTotal - ServGravadosMonto
+                                Dim ServGravadosMonto As Double = MontoTotalLinea * (Fact.PorcentajeEX / Impuesto)
+                                Dim ServGravadosFinal As Double = MontoTotalLinea - ServGravadosMonto
                                 ServGravados = ServGravadosFinal
                                 ServExonerados = ServGravadosMonto
 
                             Else
 
-                                Dim MercanciasGravadasMonto As Double = Fact.SubTotal * (Fact.PorcentajeEX / Impuesto)
-                                Dim MercanciasGravadasFinal As Double = Fact.SubTotal - MercanciasGravadasMonto
+                                Dim MercanciasGravadasMonto As Double = MontoTotalLinea * (Fact.PorcentajeEX / Impuesto)
+                                Dim MercanciasGravadasFinal As Double = MontoTotalLinea - MercanciasGravadasMonto
                                 MercanciasGravadas = MercanciasGravadasFinal
                                 MercanciaExonerada = MercanciasGravadasMonto
                             End If
@@ -866,14 +883,14 @@ Module Invoice
                         TotalImpuesto += Fact.ImpuestoNeto
                         Fact.TotalServGravados += ServGravados
                         Fact.TotalServExentos += ServExentos
-                        Fact.TotalServExonerado = (Fact.TarifaExonerada * Fact.TotalServGravados)
+                        Fact.TotalServExonerado += ServExonerados
                         Fact.TotalMercanciasGravadas += MercanciasGravadas
                         Fact.TotalMercanciasExentas += MercanciasExentas
                         Fact.TotalMercExonerada += MercanciaExonerada
                         Fact.TotalGravado = Val(Fact.TotalServGravados) + Val(Fact.TotalMercanciasGravadas)
                         Fact.TotalExento = Val(Fact.TotalServExentos) + Val(Fact.TotalMercanciasExentas)
                         Fact.TotalExonerado = Val(Fact.TotalServExonerado) + Val(Fact.TotalMercExonerada)
-                        Fact.TotalVenta = Val(Fact.TotalExonerado) + Val(Fact.TotalGravado)
+                        Fact.TotalVenta = Val(Fact.TotalExonerado) + Val(Fact.TotalGravado) + Val(Fact.TotalExento)
                         Fact.TotalDescuentos = TotalDescuentos
                         Fact.TotalVentaNeta = Fact.TotalVenta - Fact.TotalDescuentos
                         Fact.TotalImpuesto = TotalImpuesto
@@ -1041,7 +1058,7 @@ Module Invoice
 
                         Fact.TotalServGravados += ServGravados
                         Fact.TotalServExentos += ServExentos
-                        Fact.TotalServExonerado = (Fact.TarifaExonerada * Fact.TotalServGravados)
+                        Fact.TotalServExonerado += ServExonerados
 
                         Fact.TotalMercanciasGravadas += MercanciasGravadas
                         Fact.TotalMercanciasExentas += MercanciasExentas
@@ -1050,7 +1067,7 @@ Module Invoice
                         Fact.TotalGravado = Val(Fact.TotalServGravados) + Val(Fact.TotalMercanciasGravadas)
                         Fact.TotalExento = Val(Fact.TotalServExentos) + Val(Fact.TotalMercanciasExentas)
                         Fact.TotalExonerado = Val(Fact.TotalServExonerado) + Val(Fact.TotalMercExonerada)
-                        Fact.TotalVenta = Val(Fact.TotalExonerado) + Val(Fact.TotalGravado)
+                        Fact.TotalVenta = Val(Fact.TotalExonerado) + Val(Fact.TotalGravado) + Val(Fact.TotalExento)
                         Fact.TotalDescuentos = TotalDescuentos
                         Fact.TotalVentaNeta = Fact.TotalVenta - Fact.TotalDescuentos
 
@@ -1256,6 +1273,8 @@ Module Invoice
             xmls.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
+            ' The half-written file is closed and removed, so it is not signed and sent.
+            If xmls IsNot Nothing Then xmls.Close() : IO.File.Delete(Fact.file_path)
         Finally
 
         End Try
