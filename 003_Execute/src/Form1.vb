@@ -11,6 +11,9 @@ Public Class Form1
         Timer1.Interval = 1000
         Timer1.Start()
     End Sub
+    Private Sub Form1_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        Me.Hide()
+    End Sub
     Private Sub VerificarProceso()
         Try
             Dim Procesos() As Process
@@ -43,6 +46,8 @@ Public Class Form1
 
             ListBox1.Items.Add("Error al iniciar FacturaCR.exe: " & ex.Message)
 
+        Finally
+            proceso.Dispose()
         End Try
 
     End Sub
@@ -81,9 +86,11 @@ Public Class Form1
     End Sub
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
-        ' Closing only hides the window; the program keeps running.
-        e.Cancel = True
-        Me.Hide()
-        Me.ShowInTaskbar = False
+        ' Closing by the user only hides the window; the program keeps running.
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+            Me.ShowInTaskbar = False
+        End If
     End Sub
 End Class
