@@ -51,11 +51,12 @@ Public Class Form2
     Private Sub CargaFolderSalida1()
         Try
             Dim fol As New FolderBrowserDialog
-            fol.ShowDialog()
+            If fol.ShowDialog() <> DialogResult.OK Then
+                Exit Sub
+            End If
             txtRuta.Text = fol.SelectedPath()
             ' The trailing backslash lets a file name be appended straight to the path. If the
-            ' dialog is cancelled, SelectedPath is empty and the box ends up holding just a
-            ' backslash.
+            ' dialog is cancelled, the box keeps its current path.
             If (Not txtRuta.Text.EndsWith("\")) Then
                 txtRuta.Text &= "\"
             End If
@@ -66,7 +67,9 @@ Public Class Form2
     Private Sub CargaFolderSalida2()
         Try
             Dim fol As New FolderBrowserDialog
-            fol.ShowDialog()
+            If fol.ShowDialog() <> DialogResult.OK Then
+                Exit Sub
+            End If
             txtRutaXML.Text = fol.SelectedPath()
             If (Not txtRutaXML.Text.EndsWith("\")) Then
                 txtRutaXML.Text &= "\"
@@ -78,7 +81,9 @@ Public Class Form2
     Private Sub CargaFolderSalida3()
         Try
             Dim fol As New FolderBrowserDialog
-            fol.ShowDialog()
+            If fol.ShowDialog() <> DialogResult.OK Then
+                Exit Sub
+            End If
             txtRutaXMLR.Text = fol.SelectedPath()
             If (Not txtRutaXMLR.Text.EndsWith("\")) Then
                 txtRutaXMLR.Text &= "\"
@@ -90,7 +95,9 @@ Public Class Form2
     Private Sub CargaFolderSalida4()
         Try
             Dim fol As New FolderBrowserDialog
-            fol.ShowDialog()
+            If fol.ShowDialog() <> DialogResult.OK Then
+                Exit Sub
+            End If
             txtRutaDump.Text = fol.SelectedPath()
             If (Not txtRutaDump.Text.EndsWith("\")) Then
                 txtRutaDump.Text &= "\"
@@ -168,7 +175,7 @@ Public Class Form2
                     Try
                         ' The connection uses the values held in modFunciones, not the boxes, so
                         ' edits take effect only after Guardar.
-                        NuevaCadena = "server=" & modFunciones.Server & ";User Id=" & modFunciones.User & ";Pwd=" & modFunciones.Pass & ";Persist Security Info=True;database=" & modFunciones.Bd
+                        NuevaCadena = "server=" & modFunciones.Server & ";Port=" & modFunciones.Port & ";User Id=" & modFunciones.User & ";Pwd=" & modFunciones.Pass & ";Persist Security Info=True;database=" & modFunciones.Bd
                         Dim ArchivoRes As String
                         ArchivoRes = open.FileName
                         Dim mb As MySqlBackup = New MySqlBackup(NuevaCadena)
