@@ -268,8 +268,7 @@ Module ConexionDB
             Next
 
             While Lector.Read
-                grid.Rows.Add()
-                fila = grid.Rows(grid.Rows.Count - 1)
+                fila = grid.Rows(grid.Rows.Add())
                 For ff As Integer = 0 To Lector.FieldCount - 1
                     fila.Cells(ff).Value = Lector.Item(ff)
                 Next
@@ -295,6 +294,7 @@ Module ConexionDB
 
         Lector = buscar(Tabla, Campos, Orden)
         If hayDatos(Lector) Then
+            Combo.DataSource = Nothing
             Combo.Items.Clear()
             While Lector.Read
                 'Se necesita especificar los parametros del comboboxitem aunque pase una fila de la tabla
