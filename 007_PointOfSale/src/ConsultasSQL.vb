@@ -726,7 +726,7 @@ Module ConsultasSQL
         Return Retorno
     End Function
     ''' <summary>
-    ''' Any exception is swallowed without a message, leaving EnvioXml unchanged.
+    ''' Reads the EnvioXml flag as text; on any error EnvioXml is left unchanged and a message is shown.
     ''' </summary>
     Public Sub BuscaEnvioXML_old()
         Try
@@ -743,7 +743,9 @@ Module ConsultasSQL
             Desconectar()
 
         Catch ex As Exception
-
+            MessageBox.Show("Registro no existe Envio Xml...." & ex.Message)
+        Finally
+            Desconectar()
         End Try
 
 
@@ -773,6 +775,8 @@ Module ConsultasSQL
         Catch ex As Exception
 
             MessageBox.Show("Registro no existe Envio Xml...." & ex.Message)
+        Finally
+            Desconectar()
         End Try
     End Sub
     ''' <summary>
