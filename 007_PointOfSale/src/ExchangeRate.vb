@@ -15,10 +15,12 @@ Module ExchangeRate
         Try
             Dim gometa As String = "https://apis.gometa.org/tdc/tdc.json"
             Dim objeto As System.Net.WebRequest = System.Net.WebRequest.Create(gometa)
-            Dim objrespuesta As System.Net.WebResponse = objeto.GetResponse()
-
-            Dim sr As New System.IO.StreamReader(objrespuesta.GetResponseStream())
-            Dim result As String = sr.ReadToEnd()
+            Dim result As String
+            Using objrespuesta As System.Net.WebResponse = objeto.GetResponse()
+                Using sr As New System.IO.StreamReader(objrespuesta.GetResponseStream())
+                    result = sr.ReadToEnd()
+                End Using
+            End Using
 
             Resultado = result.Trim()
             Dim tiposCambio As gometa = JsonConvert.DeserializeObject(Of gometa)(Resultado)
