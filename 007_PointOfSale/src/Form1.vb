@@ -61,7 +61,7 @@ Public Class Form1
         Application.CurrentCulture = Config
         CentrarPictureBox()
         Funciones.LeerArchivoConfiguracion()
-        ProbarConexionAsync()
+        ProbarConexion()
 
         If resp Then
             If Funciones.CompruebaConexionInternet() Then
@@ -87,6 +87,8 @@ Public Class Form1
             End Using
         Catch ex As MySqlException
             resp = False
+        Catch ex As Exception
+            resp = False
         End Try
     End Sub
 
@@ -99,6 +101,8 @@ Public Class Form1
                 pictloading.Visible = False
             End Using
         Catch ex As MySqlException
+            resp = False
+        Catch ex As Exception
             resp = False
         End Try
     End Sub
