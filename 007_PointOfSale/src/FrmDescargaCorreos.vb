@@ -9,9 +9,9 @@ Public Class frmDescargaCorreos
         Dim lRetValue As Integer
 
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' &H400 is MF_BYPOSITION, so this removes the second item of the window's system menu by
-        ' position.
-        lRetValue = RemoveMenu(hMenu, 1, &H400)
+        ' &H0 is MF_BYCOMMAND, so this removes the Close item (SC_CLOSE, &HF060) of the window's
+        ' system menu by command id.
+        lRetValue = RemoveMenu(hMenu, &HF060, &H0)
         CentrarPictureBox()
         lblIdCaja.Text = VariablesClases.Terminal.Id
         lblNombreCaja.Text = VariablesClases.Terminal.Nombre
@@ -77,9 +77,8 @@ Public Class frmDescargaCorreos
                 NombreExt = fileInfo.Extension.ToString
 
 
-                ' The comparison is case-sensitive, so only lowercase .xml and .pdf extensions are
-                ' kept.
-                If NombreExt <> ".xml" And NombreExt <> ".pdf" Then
+                ' The comparison ignores case, so .xml and .pdf extensions are kept in any case.
+                If Not String.Equals(NombreExt, ".xml", StringComparison.OrdinalIgnoreCase) And Not String.Equals(NombreExt, ".pdf", StringComparison.OrdinalIgnoreCase) Then
 
                     Dim file As String = Ruta + "\" + NombreArchivo.Trim
 
@@ -132,10 +131,16 @@ Public Class frmDescargaCorreos
         Try
 
             pop3Client = New Pop3Client
-            Await Task.Run(Sub() pop3Client.Connect(txtServidor.Text.Trim, Integer.Parse(txtPuerto.Text.Trim), ChecSsl.Checked))
-            Await Task.Run(Sub() pop3Client.Authenticate(txtUsuario.Text.Trim, txtContracena.Text.Trim))
+            Dim servidor As String = txtServidor.Text.Trim
+            Dim puerto As Integer = Integer.Parse(txtPuerto.Text.Trim)
+            Dim usaSsl As Boolean = ChecSsl.Checked
+            Dim usuario As String = txtUsuario.Text.Trim
+            Dim clave As String = txtContracena.Text.Trim
+            Await Task.Run(Sub() pop3Client.Connect(servidor, puerto, usaSsl))
+            Await Task.Run(Sub() pop3Client.Authenticate(usuario, clave))
 
         Catch ex As Exception
+            pictloading.Visible = False
             LblErrorMS.Visible = True
             LblErrorMS.Text = "Las credenciales no son correctas = " & ex.Message
             If pop3Client IsNot Nothing Then pop3Client.Disconnect()
@@ -144,8 +149,8 @@ Public Class frmDescargaCorreos
 
         Dim CountEmail As Integer
         'get count of all emails in the inbox 
+        Dim emailItems As System.Data.DataTable = Nothing
         Try
-            Dim emailItems As System.Data.DataTable
             CountEmail = Await Task.Run(Function() pop3Client.GetMessageCount())
             Label5.Text = "Total Emails : " & CountEmail.ToString
 
@@ -201,6 +206,12 @@ Public Class frmDescargaCorreos
             Me.gvMail.DataSource = emailItems
 
         Catch ex As Exception
+            pictloading.Visible = False
+            If emailItems IsNot Nothing Then
+                Me.gvMail.DataSource = emailItems
+                FormatoGrilla()
+            End If
+            BorrarArchivos()
             LblErrorMS.Visible = True
             LblErrorMS.Text = "Error 0 al conectar con Pop3Client acceso a Abiertos = " & ex.Message
             If pop3Client IsNot Nothing Then pop3Client.Disconnect()
