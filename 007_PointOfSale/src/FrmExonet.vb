@@ -24,11 +24,12 @@ Public Class frmExonet
                 ' Sets the protocol for the whole process, not just this request, so every later
                 ' connection made by the application is limited to TLS 1.2.
                 System.Net.ServicePointManager.SecurityProtocol = Net.SecurityProtocolType.Tls12
-                Dim client As New WebClient()
-                client.Headers(HttpRequestHeader.ContentType) = "application/json"
+                Using client As New WebClient()
+                    client.Headers(HttpRequestHeader.ContentType) = "application/json"
 
-                Dim u As String = "https://api.hacienda.go.cr/fe/ex?autorizacion=" & lblDocumento.Text.Trim
-                jsonResponse = client.DownloadString(u)
+                    Dim u As String = "https://api.hacienda.go.cr/fe/ex?autorizacion=" & lblDocumento.Text.Trim
+                    jsonResponse = client.DownloadString(u)
+                End Using
 
                 ' Llamar a la función para ver los detalles del documento
                 VerDetalles()
@@ -63,14 +64,14 @@ Public Class frmExonet
             txtFechaVencimiento.Text = datos.fechaVencimiento
             txtAno.Text = datos.ano.ToString()
             chkExoneracion.Checked = datos.exoneracion
-            txtTipoDocCodigo.Text = datos.tipoDocumento.codigo
-            txtTipoDocDescripcion.Text = datos.tipoDocumento.descripcion
+            txtTipoDocCodigo.Text = datos.tipoDocumento?.codigo
+            txtTipoDocDescripcion.Text = datos.tipoDocumento?.descripcion
             txtCodigoInstitucion.Text = datos.CodigoInstitucion
             txtNombreInstitucion.Text = datos.nombreInstitucion
             chkPoseeCabys.Checked = datos.poseeCabys
-            ' A null cabys or tipoDocumento throws partway through, leaving the boxes above filled
-            ' with the new data and those below with the previous data.
-            rtbCabys.Lines = datos.cabys.ToArray()
+            ' A null cabys or tipoDocumento leaves the matching boxes empty, so every box shows
+            ' the new data.
+            rtbCabys.Lines = If(datos.cabys?.ToArray(), New String() {})
         Catch ex As Exception
             MessageBox.Show("Error al procesar JSON: " & ex.Message)
         End Try
