@@ -12,7 +12,7 @@ Public Class frmReporteInventarioUtilidad
         Dim hMenu As Integer
         Dim X As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        X = RemoveMenu(hMenu, 1, &H400)
+        X = RemoveMenu(hMenu, &HF060, 0)
     End Sub
 
     Private Sub cmdBuscar_Click(sender As Object, e As EventArgs) Handles cmdBuscar.Click
@@ -137,6 +137,11 @@ Public Class frmReporteInventarioUtilidad
     Private Sub btnVer_Click(sender As Object, e As EventArgs) Handles btnVer.Click
         PrintPreview()
     End Sub
+
+    Private Sub PrintReporte_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintReporte.BeginPrint
+        Contador = 0
+        printLine = 0
+    End Sub
     Private Sub btnSalir_Click(sender As Object, e As EventArgs) Handles btnSalir.Click
         Me.Close()
     End Sub
@@ -158,10 +163,12 @@ Public Class frmReporteInventarioUtilidad
             scute.Alignment = StringAlignment.Near
 
             Dim FontHead As New Font("Arial", 15, FontStyle.Bold)
+            FontHead.Dispose()
             FontHead = New Font("Arial", 14, FontStyle.Bold)
 
             e.Graphics.DrawString(Empresa.NombreComercial, FontHead, Brushes.Black, 0, 85)
 
+            FontHead.Dispose()
             FontHead = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(Empresa.Representante, FontHead, Brushes.Black, 0, 105)
             e.Graphics.DrawString(Empresa.Cedula, FontHead, Brushes.Black, 0, 120)
@@ -173,6 +180,7 @@ Public Class frmReporteInventarioUtilidad
             e.Graphics.DrawString(Empresa.Direccion2, FontHead, Brushes.Black, 0, 165)
             e.Graphics.DrawString(Empresa.CorreoElectronico, FontHead, Brushes.Black, 0, 180)
 
+            FontHead.Dispose()
             FontHead = New Font("Arial", 8, FontStyle.Regular)
 
             e.Graphics.DrawString("==========================================================================================================================", FontHead, Brushes.Black, 0, 200)
@@ -258,6 +266,11 @@ Public Class frmReporteInventarioUtilidad
                 Z = Z + 15
 
             End If
+
+            FontHead.Dispose()
+            sf.Dispose()
+            sffactura.Dispose()
+            scute.Dispose()
         Catch ex As Exception
             MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
