@@ -39,6 +39,7 @@ Module Funciones
 
         For I = 0 To addresses.Length - 1
             HostIP = addresses(I).ToString()
+            If addresses(I).AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork Then Exit For
         Next I
         HostName = myHost
     End Sub
