@@ -23,6 +23,7 @@ Module QRGenerator
             Console.WriteLine("QR generado exitosamente en: ")
         Catch ex As Exception
             Console.WriteLine("Error al generar QR: " & ex.Message)
+            Throw
         End Try
 
     End Sub
