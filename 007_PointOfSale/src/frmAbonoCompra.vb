@@ -19,9 +19,9 @@ Public Class frmAbonoCompra
     Private Sub frmAbonoCompra_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
 
-        ' &H400 removes the system menu entry by position, so entry 1 is counted from zero.
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE), not a position.
         Dim hMenu As Int32 = GetSystemMenu(Me.Handle, 0)
-        Dim retval As Int32 = RemoveMenu(hMenu, 1, &H400)
+        Dim retval As Int32 = RemoveMenu(hMenu, &HF060, 0)
 
 
         CargarPagos()
@@ -42,8 +42,13 @@ Public Class frmAbonoCompra
         TotalSaldo = 0
         TotalFactura = 0
 
-        TotalFactura = CDbl(lblTotal.Text)
-        TotalAbono = CDbl(txtAbono.Text)
+        Try
+            TotalFactura = CDbl(lblTotal.Text)
+            TotalAbono = CDbl(txtAbono.Text)
+        Catch ex As InvalidCastException
+            MessageBox.Show("MONTO NO VALIDO: " & ex.Message)
+            Exit Sub
+        End Try
         TotalSaldo = Val(TotalFactura) - Val(TotalAbono)
 
         ' The balance is shown before validation, so a rejected payment still updates lblSaldo.
@@ -163,10 +168,12 @@ Public Class frmAbonoCompra
 
             Dim Fuente As New Font("Arial", 15, FontStyle.Bold)
 
+            Fuente.Dispose()
             Fuente = New Font("Arial", 14, FontStyle.Bold)
 
             e.Graphics.DrawString(Empresa.NombreComercial, Fuente, Brushes.Black, 0, 85)
 
+            Fuente.Dispose()
             Fuente = New Font("Arial", 8, FontStyle.Regular)
 
             e.Graphics.DrawString(Empresa.Representante, Fuente, Brushes.Black, 0, 105)
@@ -179,6 +186,7 @@ Public Class frmAbonoCompra
 
 
             '=======================================================================================================================
+            Fuente.Dispose()
             Fuente = New Font("Arial", 8, FontStyle.Regular)
 
             e.Graphics.DrawString("========================================", Fuente, Brushes.Black, 0, 200)
@@ -235,6 +243,7 @@ Public Class frmAbonoCompra
             e.Graphics.DrawString(Format(TotalAbono, "###,##0.00"), Fuente, Brushes.Black, p3, y, p)
 
             e.HasMorePages = False
+            Fuente.Dispose()
         Catch ex As Exception
             MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
