@@ -33,8 +33,8 @@ Public Class frmAbonoFactura
     Private Sub frmAbonoFactura_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)  '// The X button 
-        ' The value &H400 makes 1 a menu position, not a command id.
-        Dim result As Integer = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE), not a position.
+        Dim result As Integer = RemoveMenu(hMenu, &HF060, 0)
 
         CargarPagos()
         Abono = New clsAbonoFactura
@@ -50,8 +50,10 @@ Public Class frmAbonoFactura
         TotalFactura = 0.0
 
 
-        TotalFactura = lblTotal.Text
-        TotalAbono = txtAbono.Text
+        If Not Double.TryParse(lblTotal.Text, TotalFactura) OrElse Not Double.TryParse(txtAbono.Text, TotalAbono) Then
+            MessageBox.Show("ABONO NO VALIDO: ")
+            Exit Sub
+        End If
         ' For example, total 100.00 and abono 40.00 give saldo 60.00, shown with two decimals.
         TotalSaldo = Val(TotalFactura) - Val(TotalAbono)
         lblSaldo.Text = TotalSaldo.ToString("0.00")
@@ -113,7 +115,7 @@ Public Class frmAbonoFactura
 
             MessageBox.Show("Proceso realizado con exito : ")
 
-        Catch ex As OleDb.OleDbException
+        Catch ex As MySqlException
             MessageBox.Show("Error de Conexión a la Base de Datos: " & ex.Message)
         Finally
             ConexionDB.Desconectar()
@@ -145,9 +147,11 @@ Public Class frmAbonoFactura
 
             Dim fuente As New Drawing.Font("Arial", 15, FontStyle.Bold)
 
+            fuente.Dispose()
             fuente = New Drawing.Font("Arial", 14, FontStyle.Bold)
             e.Graphics.DrawString(Empresa.NombreComercial, fuente, Brushes.Black, 0, 85)
 
+            fuente.Dispose()
             fuente = New Drawing.Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(Empresa.Representante, fuente, Brushes.Black, 0, 105)
             e.Graphics.DrawString(Empresa.Cedula, fuente, Brushes.Black, 0, 120)
@@ -156,6 +160,7 @@ Public Class frmAbonoFactura
             e.Graphics.DrawString(Empresa.Direccion1, fuente, Brushes.Black, 0, 165)
             e.Graphics.DrawString(Empresa.CorreoElectronico, fuente, Brushes.Black, 0, 180)
 
+            fuente.Dispose()
             fuente = New Drawing.Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString("========================================", fuente, Brushes.Black, 0, 200)
 
@@ -197,6 +202,11 @@ Public Class frmAbonoFactura
             PosY = PosY + 15
             e.Graphics.DrawString("TOTAL PAGADO", fuente, Brushes.Black, Pos, PosY)
             e.Graphics.DrawString(Format(TotalAbono, "###,##0.00"), fuente, Brushes.Black, PosFin, PosY, strFormat)
+
+            fuente.Dispose()
+            strFormat.Dispose()
+            drawFormat.Dispose()
+            NearFormat.Dispose()
 
             ' The ticket is always a single page.
             e.HasMorePages = False
