@@ -7,10 +7,10 @@ Public Class frmAbrirCajon
     Protected CurrRow As Integer = 0
 
     Private Sub frmAbrirCajon_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Position 1 with flag 1024 (MF_BYPOSITION) removes the second entry of the window's
-        ' system menu, counted by position rather than by command ID.
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, False)
-        Dim n As Integer = RemoveMenu(hMenu, 1, 1024)
+        Dim n As Integer = RemoveMenu(hMenu, &HF060, 0)
         cmbDetalle.Items.Clear()
         With cmbDetalle
             .Items.Add("CAMBIO DE MONEDA")
@@ -60,6 +60,8 @@ Public Class frmAbrirCajon
         e.Graphics.DrawString(" ", MyPrintFontSmall, Brushes.Black, 120, 190)
         e.Graphics.DrawString(" ", MyPrintFontSmall, Brushes.Black, 120, 210)
         ' Final de la impresion
+        MyPrintFont.Dispose()
+        MyPrintFontSmall.Dispose()
         e.HasMorePages = False
     End Sub
 
