@@ -58,11 +58,9 @@ Public Class frmActividades
                     ' Mostrar los datos obtenidos
                     Me.txtNombre.Text = apiResponse.nombre
                     Me.txtTipoIdentificacion.Text = apiResponse.tipoIdentificacion
-                    ' A response without situacion or regimen throws here and lands in the Catch,
-                    ' with txtNombre and txtTipoIdentificacion already overwritten by the new
-                    ' lookup.
-                    Me.txtEstado.Text = apiResponse.situacion.estado
-                    Me.txtRegimen.Text = apiResponse.regimen.descripcion
+                    ' A response without situacion or regimen leaves estado or regimen blank.
+                    Me.txtEstado.Text = If(apiResponse.situacion Is Nothing, "", apiResponse.situacion.estado)
+                    Me.txtRegimen.Text = If(apiResponse.regimen Is Nothing, "", apiResponse.regimen.descripcion)
                     Me.dgvActividades.DataSource = Nothing
                     Me.dgvActividades.DataSource = apiResponse.actividades
                     If dgvActividades.RowCount > 0 Then
@@ -73,8 +71,7 @@ Public Class frmActividades
                 End Using
             End Using
         Catch ex As Exception
-            ' HTTP error statuses, bad JSON and missing sections all end here with the same
-            ' message.
+            ' HTTP error statuses and bad JSON end here with the same message.
             MessageBox.Show("Número de cédula no está inscrito o no tienes acceso a internet...!" & vbCrLf & ex.Message)
         End Try
     End Sub
