@@ -17,9 +17,9 @@ Public Class frmBuscarXmlCompra
 
     Private Sub frmBuscarXmlCompra_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' 1024 is MF_BYPOSITION, so the 1 is a zero-based position in the system menu (its second
-        ' item), not a command identifier.
-        Dim i = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim i = RemoveMenu(hMenu, &HF060, 0)
 
 
     End Sub
@@ -110,8 +110,9 @@ Public Class frmBuscarXmlCompra
                 lblNombreProveedor.Text = rs("NombreComercial").ToString.Trim
 
             Else
-                ' When no supplier matches, lblCodigoProveedor and lblNombreProveedor keep
-                ' whatever they held before, and the loaders use that value.
+                ' When no supplier matches, lblCodigoProveedor is cleared, so the loaders find no
+                ' links, and lblNombreProveedor keeps whatever it held before.
+                lblCodigoProveedor.Text = ""
                 MessageBox.Show("Proveedor o número de cédula no existe....!!!!", "Adelante...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
 
@@ -237,7 +238,7 @@ Public Class frmBuscarXmlCompra
                 ' In this loader the second Codigo element of the line is the supplier's product
                 ' code, and the first is shown as Cabys. GetElementsByTagName also matches nested
                 ' elements, so both lookups count Codigo at any depth within the line.
-                numeroCabys = codigo(1).InnerText
+                numeroCabys = If(codigo.Count > 1, codigo(1).InnerText, "")
 
                 Sql = "SELECT * 
                                 FROM codigoproveedor 
@@ -268,7 +269,7 @@ Public Class frmBuscarXmlCompra
 
                 ' Crear un nuevo DataRow y añadirlo a la tabla temporal
                 Dim row As DataRow = dtDatosXml.NewRow()
-                row("Codigo") = codigo(1).InnerText
+                row("Codigo") = numeroCabys
                 row("Cabys") = codigo(0).InnerText
                 row("Detalle") = detalleProducto(0).InnerText
                 row("Cantidad") = cantidad(0).InnerText
@@ -625,6 +626,7 @@ Public Class frmBuscarXmlCompra
 
             Respuesta = False
             For Each detalle As XmlElement In detalles
+                numeroCabys = ""
                 Dim codigoComercial As XmlNodeList = detalle.GetElementsByTagName("CodigoComercial")
 
                 If codigoComercial.Count > 0 Then
@@ -670,6 +672,7 @@ Public Class frmBuscarXmlCompra
 
             Desconectar()
         Catch ex As Exception
+            Respuesta = False
             MessageBox.Show("Ha ocurrido un error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Desconectar()
