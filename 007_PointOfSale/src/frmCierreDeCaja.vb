@@ -49,15 +49,16 @@ Public Class frmCierreDeCaja
     Private ParametroDeFecha As Date
     Private FechaInicioCierre As String
     Private FechaFinalCierre As String
+    Private ErrorEnDocumentos As Boolean
 
     Private Sub frmCierreDeCaja_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hmenu As Integer
         Dim resultado As Integer
         ' bRevert 0 returns the window's own menu, so the change applies to this form only.
         hmenu = GetSystemMenu(Me.Handle, 0)
-        ' &H400 is MF_BYPOSITION, so 1 is a zero-based position in the system menu, not a command
-        ' id.
-        resultado = RemoveMenu(hmenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        resultado = RemoveMenu(hmenu, &HF060, 0)
         ' Guardar stays disabled until btnSumar is clicked. Pressing Enter in the boxes sums but
         ' does not enable it.
         btnGuardar.Enabled = False
@@ -128,6 +129,7 @@ Public Class frmCierreDeCaja
             End If
         Catch ex As Exception
             ' Maneja la excepción aquí
+            VariablesClases.Arqueo.EstadoCaja = String.Empty
             MessageBox.Show("Error al buscar el último cierre abierto: " & ex.Message)
         Finally
             ConexionDB.Desconectar()
@@ -202,6 +204,7 @@ Public Class frmCierreDeCaja
             Loop
 
         Catch ex As MySqlException
+            ErrorEnDocumentos = True
             MsgBox("Error en la consulta de facturas: " & ex.Message)
         Finally
             ConexionDB.Desconectar()
@@ -268,6 +271,7 @@ Public Class frmCierreDeCaja
             Loop
 
         Catch ex As MySqlException
+            ErrorEnDocumentos = True
             MsgBox("Error en la consulta de notas de crédito: " & ex.Message)
         Finally
             ConexionDB.Desconectar()
@@ -335,6 +339,7 @@ Public Class frmCierreDeCaja
             Loop
 
         Catch ex As MySqlException
+            ErrorEnDocumentos = True
             MsgBox("Error en la consulta de tiquetes: " & ex.Message)
         Finally
             ConexionDB.Desconectar()
@@ -391,10 +396,18 @@ Public Class frmCierreDeCaja
         ' Both buttons stay disabled after this handler returns, whatever the outcome.
         btnGuardar.Enabled = False
         BuscarUltimoCierreAbierto()
+        If VariablesClases.Arqueo.EstadoCaja <> "ABIERTA" Then
+            MessageBox.Show("No se encontró una caja abierta para esta terminal.")
+            Exit Sub
+        End If
 
+        ErrorEnDocumentos = False
         BuscarFacturasCobradas()
         BuscarTiquetesCobradas()
         BuscarNotaCreditoCobradas()
+        If ErrorEnDocumentos Then
+            Exit Sub
+        End If
         Dim estadoCierre As String = "CERRADA"
         ' FechaCierre holds the full date and time. HoraCierre is the culture's short time on its
         ' own.
@@ -444,10 +457,10 @@ Public Class frmCierreDeCaja
                 ArqueoDeCaja.Parameters.AddWithValue("@Id", VariablesClases.Arqueo.Id)
                 ArqueoDeCaja.ExecuteNonQuery()
                 MessageBox.Show("Datos incluidos con éxito")
-                ' This call is reached only when ExecuteNonQuery did not throw.
-                ConexionDB.Desconectar()
             Catch ex As Exception
                 MessageBox.Show("Error al guardar los datos: " & ex.Message)
+            Finally
+                ConexionDB.Desconectar()
             End Try
         Else
             MessageBox.Show("Existen campos básicos en blanco o el monto es inválido.")
