@@ -5,15 +5,17 @@ Public Class frmCobro
     Dim Valor1 As Double
     Dim Valor2 As Double
     Dim Valor3 As Double
-    Dim Resp As Boolean = False
+    ' True until a payment entered with Enter is refused; saving with no payment entered stays allowed
+    ' (credit sales and credit notes take none).
+    Dim Resp As Boolean = True
 
     Private Sub frmCobro_Load(sender As Object, e As EventArgs) Handles Me.Load
         'para desabilitar X de cerrar
 
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' The flag 1024 makes RemoveMenu take 1 as a position in the system menu, not a command
-        ' id, so the entry at index 1 is removed.
-        Dim Resultado As Integer = RemoveMenu(hMenu, 1, 1024)
+        ' The flag 0 makes RemoveMenu take &HF060 as the Close command id, not a position in the
+        ' system menu, so the Close entry is removed.
+        Dim Resultado As Integer = RemoveMenu(hMenu, &HF060, 0)
 
         lblTotal.Text = Format(MontoFactura, "###,##0.00")
 
@@ -33,6 +35,7 @@ Public Class frmCobro
         MontoFactura = 0
         MontoRecibido = 0
         MontoVuelto = 0
+        Resp = False
 
         If Not IsNumeric(txtPago.Text) Then
             MessageBox.Show("Monto no es valido...!!!", "Atención", MessageBoxButtons.OK)
@@ -64,13 +67,20 @@ Public Class frmCobro
 
     End Sub
     Private Sub cmdGuardar_Click(sender As Object, e As EventArgs) Handles cmdGuardar.Click
-        ' Both buttons are disabled before anything else so a second F9 or F10 press cannot start
+        If Not Resp Then
+            MessageBox.Show("Monto no es valido...!!!", "Atención", MessageBoxButtons.OK)
+            txtPago.Focus()
+            Exit Sub
+        End If
+        ' Both buttons are disabled before saving so a second F9 or F10 press cannot start
         ' another save.
         cmdGuardar.Enabled = False
         cmdImprimir.Enabled = False
         VerificarConexionServidor()
         If StateStr = "TimedOut" Then
             MessageBox.Show("Error de conexion al servidor Forms Cobro  : ", "Atención", MessageBoxButtons.OK)
+            cmdGuardar.Enabled = True
+            cmdImprimir.Enabled = True
             Exit Sub
         End If
         Try
@@ -85,6 +95,8 @@ Public Class frmCobro
 
         Catch ex As Exception
             MessageBox.Show("Se produjo un error Forms Cobro : " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            cmdGuardar.Enabled = True
+            cmdImprimir.Enabled = True
         End Try
 
 
@@ -100,11 +112,18 @@ Public Class frmCobro
         End Try
     End Sub
     Private Sub cmdImprimir_Click(sender As Object, e As EventArgs) Handles cmdImprimir.Click
+        If Not Resp Then
+            MessageBox.Show("Monto no es valido...!!!", "Atención", MessageBoxButtons.OK)
+            txtPago.Focus()
+            Exit Sub
+        End If
         cmdImprimir.Enabled = False
         cmdGuardar.Enabled = False
         VerificarConexionServidor()
         If StateStr = "TimedOut" Then
             MessageBox.Show("Error de conexión al servidor Forms Cobro : ", "Atención", MessageBoxButtons.OK)
+            cmdImprimir.Enabled = True
+            cmdGuardar.Enabled = True
             Exit Sub
         End If
 
@@ -121,6 +140,8 @@ Public Class frmCobro
 
         Catch ex As Exception
             MessageBox.Show("Se produjo un error Forms Cobro : " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            cmdImprimir.Enabled = True
+            cmdGuardar.Enabled = True
         End Try
     End Sub
 
