@@ -26,10 +26,10 @@ Public Class frmCompraXml
         Dim sm As Integer
         Dim smX As Integer
 
-        ' MF_BYPOSITION is 1024, so RemoveMenu deletes the entry at index 1, the second one, of
-        ' this window's system menu.
+        ' MF_BYCOMMAND is 0, so RemoveMenu deletes the Close entry (SC_CLOSE, &HF060) of this
+        ' window's system menu.
         sm = GetSystemMenu(Me.Handle, 0&)
-        smX = RemoveMenu(sm, 1, 1024)
+        smX = RemoveMenu(sm, &HF060, 0)
 
         CargarImpresoras()
         rutaArchivo = ""
@@ -280,10 +280,11 @@ Public Class frmCompraXml
                                 CostoDb = CDbl(dr("Costo"))
                                 TarifaDb = CDbl(dr("Tarifa"))
                             Else
-                                lblMensaje.Text = "El dato de uno o varios productos no existe....!!"
+                                lblMensaje.Text = "Error"
+                                MessageBox.Show("El dato de uno o varios productos no existe....!!", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 dt.Clear()
                                 dvgLista.Columns.Clear()
-                                Continue For ' Continuar con el siguiente producto en el XML
+                                Exit Sub ' Detener la carga; la factura queda incompleta
                             End If
                         End Using
                     End Using
@@ -673,7 +674,7 @@ Public Class frmCompraXml
         Dim subtotal As Double
         Dim r As Integer
         Dim s As Integer
-        ' "Error" is set when a 4.4 line has no matching product, or when an edited line's product
+        ' "Error" is set when a loaded line has no matching product, or when an edited line's product
         ' is not found in productos. It is the text this check compares against to refuse saving.
         If lblMensaje.Text = "Error" Then
             MessageBox.Show("Esta factura no está completa, faltan líneas de detalle....!!!!", "Aviso...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -736,6 +737,8 @@ Public Class frmCompraXml
         If ConexionDB.hayDatos(dr) Then
             dr.Read()
             MessageBox.Show("Este número de factura ya existe....!!!!", "Aviso...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            dr.Close()
+            ConexionDB.Desconectar()
             Exit Sub
         End If
         ConexionDB.Desconectar()
@@ -792,10 +795,11 @@ Public Class frmCompraXml
             ' Conexión a la base de datos
             Using conn As New MySqlConnection(ConexionDB.CadenaConexion)
                 conn.Open()
+                Dim tx As MySqlTransaction = conn.BeginTransaction()
 
 
                 Dim cmd As New MySqlCommand("INSERT INTO compra(IdProveedor, MedioPago, Fecha, Hora, Condicion, Estado, IdCaja, IdCajero, SubTotal, DescTotal, Exento, Gravado, ImpVenta, Total, CodigoReferencia, ClaveReferencia, CodigoMoneda, CodigoPago, Plazo, Nota) 
-                                                                 VALUES (@IdProveedor, @MedioPago, @Fecha, @Hora, @Condicion, @Estado, @IdCaja, @IdCajero, @SubTotal, @DescTotal, @Exento, @Gravado, @Impuesto, @TotalFactura, @CodigoReferencia, @ClaveReferencia, @CodigoMoneda, @CodigoPago, @Plazo, @Nota)", conn)
+                                                                 VALUES (@IdProveedor, @MedioPago, @Fecha, @Hora, @Condicion, @Estado, @IdCaja, @IdCajero, @SubTotal, @DescTotal, @Exento, @Gravado, @Impuesto, @TotalFactura, @CodigoReferencia, @ClaveReferencia, @CodigoMoneda, @CodigoPago, @Plazo, @Nota)", conn, tx)
 
                 With cmd.Parameters
                     .AddWithValue("@IdProveedor", Factura.IdProveedor)
@@ -822,7 +826,7 @@ Public Class frmCompraXml
                 cmd.ExecuteNonQuery()
                 ' Inserta detalles de la factura
 
-                Factura.Consecutivo = CInt(New MySqlCommand("SELECT LAST_INSERT_ID()", conn).ExecuteScalar())
+                Factura.Consecutivo = CInt(New MySqlCommand("SELECT LAST_INSERT_ID()", conn, tx).ExecuteScalar())
 
                 For Each row As DataGridViewRow In dvgLista.Rows
 
@@ -839,7 +843,7 @@ Public Class frmCompraXml
 
 
                     Dim cmd1 As New MySqlCommand("INSERT INTO compradetalle(IdCompra, IdProducto, Cantidad, Precio, Impuesto, Descuento, MontoDescuento, TotalLinea) 
-                                                  VALUES(@IdCompra, @IdProducto, @Cantidad, @Precio, @Impuesto, @Descuento, @MontoDescuento, @TotalLinea)", conn)
+                                                  VALUES(@IdCompra, @IdProducto, @Cantidad, @Precio, @Impuesto, @Descuento, @MontoDescuento, @TotalLinea)", conn, tx)
                     With cmd1.Parameters
                         .AddWithValue("@IdCompra", Factura.Consecutivo)
                         .AddWithValue("@IdProducto", Factura.IdProducto)
@@ -867,7 +871,7 @@ Public Class frmCompraXml
                     Factura.Precio2 = Convert.ToDouble(row.Cells(5).Value)
                     Factura.Precio3 = Convert.ToDouble(row.Cells(6).Value)
 
-                    Dim cmd2 As New MySqlCommand("UPDATE productos SET Existencia = Existencia + @Cantidad, Costo = @Costo, Precio1 = @Precio1, Precio2 = @Precio2, Precio3 = @Precio3, Pvp = @Pvp  WHERE Codigo = @Codigo", conn)
+                    Dim cmd2 As New MySqlCommand("UPDATE productos SET Existencia = Existencia + @Cantidad, Costo = @Costo, Precio1 = @Precio1, Precio2 = @Precio2, Precio3 = @Precio3, Pvp = @Pvp  WHERE Codigo = @Codigo", conn, tx)
 
                     With cmd2.Parameters
                         .AddWithValue("@Cantidad", Factura.Cantidad)
@@ -909,7 +913,7 @@ Public Class frmCompraXml
                     Factura.TotalLinea = Convert.ToDouble(row.Cells(9).Value) ' Total de la línea
 
                     Dim cmd4 As New MySqlCommand("INSERT INTO kardex(Fecha, IdTransaccion, IdFactura, Doc, IdProducto, Cantidad, Costo, Venta, Total, Nota) 
-                                                  VALUES(@Fecha, @IdTransaccion, @IdFactura, @Doc, @IdProducto, @Cantidad, @Costo, @Venta, @Total, @Nota)", conn)
+                                                  VALUES(@Fecha, @IdTransaccion, @IdFactura, @Doc, @IdProducto, @Cantidad, @Costo, @Venta, @Total, @Nota)", conn, tx)
 
                     With cmd4.Parameters
                         .AddWithValue("@Fecha", Kardex.Fecha)
@@ -930,7 +934,7 @@ Public Class frmCompraXml
                 ' counts as already saved only once this insert has run, after the compra, detail,
                 ' stock and kardex statements.
                 Dim cmd5 As New MySqlCommand("INSERT INTO compraxml(IdCompra, Fecha, ClaveCompra, NombreArchivo) 
-                                              VALUES(@IdCompra, @Fecha, @ClaveCompra, @NombreArchivo)", conn)
+                                              VALUES(@IdCompra, @Fecha, @ClaveCompra, @NombreArchivo)", conn, tx)
 
                 cmd5.Parameters.AddWithValue("@IdCompra", Factura.Consecutivo)
                 cmd5.Parameters.AddWithValue("@Fecha", Factura.Fecha)
@@ -956,7 +960,7 @@ Public Class frmCompraXml
                     Abono.MedioPago = Factura.MedioPago
                     ConexionDB.Conectar()
                     ' Inserta el abono en la base de datos
-                    Dim cmd3 As New MySqlCommand("INSERT INTO abonocompra(IdCompra, Fecha, TipoDocumento, IdProveedor, IdCaja, IdCajero, Abono, Saldo, MedioPago) VALUES (@IdCompra, @Fecha, @TipoDocumento, @IdProveedor, @IdCaja, @IdCajero, @Abono, @Saldo, @MedioPago)", conn)
+                    Dim cmd3 As New MySqlCommand("INSERT INTO abonocompra(IdCompra, Fecha, TipoDocumento, IdProveedor, IdCaja, IdCajero, Abono, Saldo, MedioPago) VALUES (@IdCompra, @Fecha, @TipoDocumento, @IdProveedor, @IdCaja, @IdCajero, @Abono, @Saldo, @MedioPago)", conn, tx)
                     With cmd3.Parameters
                         .AddWithValue("@IdCompra", Abono.IdFactura)
                         .AddWithValue("@Fecha", Abono.Fecha)
@@ -972,6 +976,7 @@ Public Class frmCompraXml
 
                 End If
 
+                tx.Commit()
                 MessageBox.Show("Factura guardada con éxito", "Éxito", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ' Keeps this form from saving the same invoice twice; the Clave check covers later
                 ' sessions.
@@ -984,6 +989,8 @@ Public Class frmCompraXml
             MessageBox.Show("Error en la base de datos: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch ex As Exception
             MessageBox.Show("Error inesperado: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            ConexionDB.Desconectar()
         End Try
 
     End Sub
@@ -1040,16 +1047,16 @@ Public Class frmCompraXml
     Private Sub print_PrintPage(sender As Object, e As Drawing.Printing.PrintPageEventArgs) Handles print.PrintPage
         ' define the starting point 
         Dim x As Single = e.MarginBounds.Left
-        Dim a As New System.Drawing.Font("Arial", 14, FontStyle.Bold)
-        Dim b As New System.Drawing.Font("Arial", 28, FontStyle.Bold)
-        ' start printing
+        Using a As New System.Drawing.Font("Arial", 14, FontStyle.Bold), b As New System.Drawing.Font("Arial", 28, FontStyle.Bold)
+            ' start printing
 
-        e.Graphics.DrawString(Empresa.NombreComercial, a, Brushes.Black, 0, 100)
-        e.Graphics.DrawString(_Codigo, a, Brushes.Black, 0, 120)
-        e.Graphics.DrawString(_Descripcion, a, Brushes.Black, 0, 140)
+            e.Graphics.DrawString(Empresa.NombreComercial, a, Brushes.Black, 0, 100)
+            e.Graphics.DrawString(_Codigo, a, Brushes.Black, 0, 120)
+            e.Graphics.DrawString(_Descripcion, a, Brushes.Black, 0, 140)
 
-        e.Graphics.DrawString("PRECIO :", a, Brushes.Black, 0, 160)
-        e.Graphics.DrawString(_PrecioVenta, b, Brushes.Black, 120, 170)
+            e.Graphics.DrawString("PRECIO :", a, Brushes.Black, 0, 160)
+            e.Graphics.DrawString(_PrecioVenta, b, Brushes.Black, 120, 170)
+        End Using
 
         e.HasMorePages = False
     End Sub
