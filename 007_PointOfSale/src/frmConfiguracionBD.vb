@@ -11,9 +11,9 @@ Public Class frmConfiguracionBD
     Private Sub frmConfiguracionBD_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' Removes the item at zero-based position 1 of this window's system menu; MF_BYPOSITION
-        ' makes 1 a position, not a command ID.
-        Dim retval = RemoveMenu(hMenu, 1, MF_BYPOSITION)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim retval = RemoveMenu(hMenu, &HF060, 0)
         LeerArchivo()
         Funciones.GettingIpaddress()
         txtNombreEquipo.Text = HostName.ToString
@@ -56,6 +56,8 @@ Public Class frmConfiguracionBD
             Catch ex As Exception
                 MsgBox("Se presento un problema al escribir en el archivo: " & ex.Message,
                    MsgBoxStyle.Critical, ":::Point Of Sale:::")
+            Finally
+                arrData.Dispose()
             End Try
         End If
     End Sub
