@@ -11,6 +11,7 @@ Public Class frmCorreosDocumentos
     Dim Resp As Boolean = False
     Private dtEstimado As New DataTable
     Private dtDetalle As New DataTable
+    Private DatosCargados As Boolean = False
     Dim rutaArchivo As String = ""
     Private ValorExonerado As Integer
     Dim FormatoDerecha As New StringFormat
@@ -25,15 +26,20 @@ Public Class frmCorreosDocumentos
         Dim Ret As Integer
 
         SysMenu = GetSystemMenu(Me.Handle, 0)
-        ' &H400 is MF_BYPOSITION, so 1 is the zero-based position of the entry removed from this
-        ' window's system menu, not a command id.
-        Ret = RemoveMenu(SysMenu, 1, &H400)
+        ' &H0 is MF_BYCOMMAND, so &HF060 is the command id of the entry removed from this
+        ' window's system menu (SC_CLOSE), not a position.
+        Ret = RemoveMenu(SysMenu, &HF060, &H0)
 
         IdFactura = PasaCodigo
         TipoDoc = PasaTipoDocumento
         ' The trimmed code is converted to Integer on this call, so PasaCodigo must be numeric
         ' text.
         LlenarDatosFactura(PasaCodigo.Trim)
+        If Not DatosCargados Then
+            ' No PDF is built for this document, so an earlier one must not be sent.
+            btnEnviar.Enabled = False
+            Exit Sub
+        End If
         ' On an unknown type this exits before the PDF is built and before the sender account is
         ' loaded, so the mail fields stay empty.
         Select Case TipoDoc
@@ -61,6 +67,7 @@ Public Class frmCorreosDocumentos
     Public Sub LlenarDatosFactura(ByVal numeroFactura As Integer)
         Dim strSQL As String = ""
         Dim strSQL1 As String = ""
+        DatosCargados = False
 
         If Conectar() = True Then
             Try
@@ -91,6 +98,7 @@ Public Class frmCorreosDocumentos
                         sqlDat.Fill(dtDetalle)
                     End Using
                 End Using
+                DatosCargados = True
 
             Catch ex As Exception
                 MsgBox("Error al obtener los datos de la factura: " & ex.Message)
@@ -255,7 +263,10 @@ Public Class frmCorreosDocumentos
         Dim strSQL As String = "SELECT CorreoElectronicoRecepcion,ClaveCorreo FROM hacienda 
                              WHERE Id = 1"
 
-        Conectar()
+        If Conectar() = False Then
+            MsgBox("No se pudo establecer conexión con la base de datos.")
+            Exit Sub
+        End If
 
         Using cmd As New MySqlCommand(strSQL, Conexion)
             Try
@@ -367,14 +378,15 @@ Public Class frmCorreosDocumentos
             Next
 
             ' On port 587 with EnableSsl, SmtpClient upgrades the connection with STARTTLS.
-            Dim smtp As New SmtpClient("smtp.gmail.com", 587)
-            ' The credentials are taken from the text boxes as currently edited, not reread from
-            ' the database.
-            smtp.Credentials = New System.Net.NetworkCredential(txtUsuario.Text, txtPassword.Text)
-            smtp.EnableSsl = True
+            Using smtp As New SmtpClient("smtp.gmail.com", 587)
+                ' The credentials are taken from the text boxes as currently edited, not reread from
+                ' the database.
+                smtp.Credentials = New System.Net.NetworkCredential(txtUsuario.Text, txtPassword.Text)
+                smtp.EnableSsl = True
 
-            ' Send is synchronous, so the form does not respond until the server answers.
-            smtp.Send(mail)
+                ' Send is synchronous, so the form does not respond until the server answers.
+                smtp.Send(mail)
+            End Using
             MessageBox.Show("Correo enviado exitosamente.", "Éxito", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             ' Disposing the message also disposes its attachments, which releases the handle on
