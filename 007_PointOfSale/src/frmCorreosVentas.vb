@@ -16,9 +16,9 @@ Public Class frmCorreosVentas
         Dim hMenu As Integer
         Dim lngStatus As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' &H400 is MF_BYPOSITION, so the item at zero-based position 1 of the window's system menu
-        ' is removed by position, not by command id.
-        lngStatus = RemoveMenu(hMenu, 1, &H400)
+        ' &H0 is MF_BYCOMMAND, so the Close item (SC_CLOSE, &HF060) of the window's system menu
+        ' is removed by command id, not by position.
+        lngStatus = RemoveMenu(hMenu, &HF060, &H0)
         ' IdFactura and TipoDoc must be set in Variables before the form loads, because
         ' CrearTicket and BuscarFactura read them during Load.
         IdFactura = Variables.PasaCodigo
@@ -264,19 +264,21 @@ Public Class frmCorreosVentas
                     mensaje.Attachments.Add(New Attachment(archivo))
                 Else
                     MessageBox.Show("No se encontró el archivo: " & archivo, "Archivo faltante", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    mensaje.Dispose()
                     Exit Sub
                 End If
             Next
 
             ' Configurar el servidor SMTP de Gmail
-            Dim clienteSmtp As New SmtpClient("smtp.gmail.com", 587)
-            ' The login is the same address used as From.
-            clienteSmtp.Credentials = New Net.NetworkCredential(txtUsuario.Text, txtPassword.Text)
-            ' On port 587, EnableSsl makes SmtpClient upgrade the connection with STARTTLS.
-            clienteSmtp.EnableSsl = True ' Habilitar SSL
+            Using clienteSmtp As New SmtpClient("smtp.gmail.com", 587)
+                ' The login is the same address used as From.
+                clienteSmtp.Credentials = New Net.NetworkCredential(txtUsuario.Text, txtPassword.Text)
+                ' On port 587, EnableSsl makes SmtpClient upgrade the connection with STARTTLS.
+                clienteSmtp.EnableSsl = True ' Habilitar SSL
 
-            ' Enviar el correo
-            clienteSmtp.Send(mensaje)
+                ' Enviar el correo
+                clienteSmtp.Send(mensaje)
+            End Using
 
             ' Mensaje de éxito
             MessageBox.Show("Correo enviado exitosamente.", "Éxito", MessageBoxButtons.OK, MessageBoxIcon.Information)
