@@ -7,6 +7,8 @@ Imports System.Data.OleDb
 
 Public Class frmEditarLineaCompraXml
 
+    Private blnLineaValida As Boolean = False
+
     Private Declare Function GetSystemMenu Lib "USER32" _
                 (ByVal hwnd As Integer, _
                 ByVal bRevert As Integer) As Integer
@@ -15,21 +17,24 @@ Public Class frmEditarLineaCompraXml
                 ByVal nPosition As Integer, _
                 ByVal wFlags As Integer) As Integer
     ''' <summary>
-    ''' Removes the window-menu item at index 1. The &amp;H400 flag makes that index a position in
-    ''' the menu, not a command id.
+    ''' Removes the Close item (SC_CLOSE, &amp;HF060) of the window menu. The &amp;H0 flag makes
+    ''' that value a command id, not a position in the menu.
     ''' </summary>
     Private Sub frmEditarLineaCompraXml_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer
         Dim iReturn As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        iReturn = RemoveMenu(hMenu, 1, &H400)
+        iReturn = RemoveMenu(hMenu, &HF060, &H0)
     End Sub
     Private Sub txtCantidad_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCantidad.KeyPress
         If e.KeyChar = ChrW(13) Then
             e.Handled = True
             Dim d As Double
-            ' Text that cannot convert to Double throws here, before the IsNumeric check below
-            ' runs.
+            ' Text that cannot convert to Double is reported here, before the conversion.
+            If Not IsNumeric(txtCantidad.Text.Trim) Then
+                MsgBox("La cantidad no es numerico .....")
+                Exit Sub
+            End If
             d = txtCantidad.Text.Trim
             ' Rewrites the box to three decimals with group separators. EditarLinea reads this
             ' text back with the same culture, so the format must stay convertible to Double.
@@ -53,6 +58,10 @@ Public Class frmEditarLineaCompraXml
         If e.KeyChar = ChrW(13) Then
             e.Handled = True
             Dim d As Double
+            If Not IsNumeric(txtPrecioCosto.Text.Trim) Then
+                MsgBox("El precio de costo no es numerico .....")
+                Exit Sub
+            End If
             d = txtPrecioCosto.Text.Trim
             txtPrecioCosto.Text = Format(d, "#,###,##0.000")
             Dim Result As Boolean
@@ -144,14 +153,18 @@ Public Class frmEditarLineaCompraXml
             dblUtilidad2 = txtUtilidad2.Text
             dblUtilidad3 = txtUtilidad3.Text
         Catch ex As Exception
+            blnLineaValida = False
             MsgBox("Por favor, ingrese valores válidos.", MsgBoxStyle.Critical, "Error de entrada")
             Exit Sub
         End Try
+        blnLineaValida = True
 
         ' Cálculo del costo descontado
-        dblPrecioCostoDividido = dblDescuento / dblCantidad
-        ' With a quantity of zero, Double division yields Infinity, or NaN when the discount is
-        ' also zero. No exception is raised, so those values flow into the prices.
+        If dblCantidad <> 0 Then
+            dblPrecioCostoDividido = dblDescuento / dblCantidad
+        End If
+        ' With a quantity of zero, the per-unit discount stays at zero so the prices remain
+        ' finite.
         dblCostoDescontado = dblPrecioCosto - dblPrecioCostoDividido
 
         ' Cálculo de los precios de venta
@@ -183,10 +196,11 @@ Public Class frmEditarLineaCompraXml
         Result = IsNumeric(txtCantidad.Text)
         Result2 = IsNumeric(txtPrecioCosto.Text)
 
-        ' EditarLinea reports bad input itself but returns normally, so the form still closes
-        ' after its message.
+        ' EditarLinea reports bad input itself; the form stays open when it could not
+        ' recalculate.
         If Result = True And Result2 = True Then
             EditarLinea()
+            If Not blnLineaValida Then Exit Sub
         Else
             MsgBox("La cantidad no es numerico .....")
             Exit Sub
