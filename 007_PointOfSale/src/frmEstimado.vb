@@ -10,10 +10,10 @@ Public Class frmEstimado
     Private Declare Function RemoveMenu Lib "USER32" (ByVal hMenu As Integer, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
 
     Private Sub frmEstimado_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' A bRevert of 0 returns the window's own system menu for editing. The &H400 flag makes
-        ' the position a zero-based index, so the item at index 1 is removed.
+        ' A bRevert of 0 returns the window's own system menu for editing. The flag 0 is
+        ' MF_BYCOMMAND, so &HF060 (SC_CLOSE) removes the Close entry.
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        Dim result As Integer = RemoveMenu(hMenu, 1, &H400)
+        Dim result As Integer = RemoveMenu(hMenu, &HF060, 0)
 
         PasaCodigo = "1"
         CargarPagos()
@@ -167,7 +167,7 @@ Public Class frmEstimado
         ' The fraction test looks for a period in the Double's text. A quantity of 2 prints as "2"
         ' and passes. A quantity of 1.5 prints as "1.5" and is refused for items measured in
         ' "Unid".
-        fraccion = Detalle.Cantidad.ToString.Contains(".")
+        fraccion = Detalle.Cantidad.ToString(System.Globalization.CultureInfo.InvariantCulture).Contains(".")
 
         Try
 
@@ -331,9 +331,9 @@ Public Class frmEstimado
 
         Catch ex As Exception
             ' PartError names the last step reached, so the message shows which assignment failed.
-            ' Returning here leaves the database untouched.
+            ' Throwing here stops the caller before anything reaches the database.
             MessageBox.Show("Ocurrió un error al guardar la factura:  " & PartError & "  " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Return
+            Throw
         End Try
 
         Try
@@ -356,6 +356,7 @@ Public Class frmEstimado
 
         Catch ex As Exception
             MsgBox(PartError & "  " & ex.Message)
+            Throw
         Finally
             Desconectar()
         End Try
@@ -524,7 +525,7 @@ Public Class frmEstimado
                     If Cliente.Exoneracion Then
                         Dim exonera As Double = Convert.ToDouble(Cliente.TarifaExonerada)
 
-                        If exonera = 13 Or exonera = 0 Then
+                        If exonera = 13 Or exonera = 0 Or exonera > tarifa Then
                             tarifa = 0
                         ElseIf exonera > 0 Then
                             If tarifa >= exonera Then
@@ -782,6 +783,8 @@ Public Class frmEstimado
                 CY = CY + 30
                 ' The whole ticket is drawn on a single page.
                 e.HasMorePages = False
+                Fuente.Dispose() : Fuente7.Dispose() : Fuente6.Dispose()
+                formatDerecha.Dispose() : formatCenter.Dispose() : formatIzquierda.Dispose()
 
             Catch ex As Exception
 
@@ -933,6 +936,8 @@ Public Class frmEstimado
 
                 CY = CY + 30
                 e.HasMorePages = False
+                Fuente.Dispose() : Fuente7.Dispose() : Fuente6.Dispose()
+                formatDerecha.Dispose() : formatCenter.Dispose() : formatIzquierda.Dispose()
 
             Catch ex As Exception
 
@@ -1008,12 +1013,13 @@ Public Class frmEstimado
             dgvDatos.Rows(e.RowIndex).Cells(5).Value = EditarLinea.txtTarifa.Text
             dgvDatos.Rows(e.RowIndex).Cells(6).Value = EditarLinea.txtMontoDescuento.Text
             dgvDatos.Rows(e.RowIndex).Cells(7).Value = EditarLinea.txtImporte.Text
+            EditarLinea.Dispose()
 
 
             SumarTotales()
             txtCodigo.Focus()
         Catch ex As Exception
-            Return
+            MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
