@@ -14,9 +14,9 @@ Public Class frmEtiquetaXproducto
     Private Sub frmEtiquetaXproducto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim hMenu, x As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' Removes the entry at zero-based position 1 of the window's system menu; 1024 is the
-        ' Win32 MF_BYPOSITION flag, so the 1 is a position, not a command ID.
-        x = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        x = RemoveMenu(hMenu, &HF060, 0)
         CargarImpresoras()
         CargarCmbLetra()
         PoblarComboBox()
@@ -160,7 +160,7 @@ Public Class frmEtiquetaXproducto
 
         Dim AlturaBarras As Integer
         If txtAlturaCodBar.Text = String.Empty Then
-            AlturaBarras = CInt(Convert.ToSingle(AlturaCodBarRas))
+            AlturaBarras = 50
         Else
             AlturaBarras = Convert.ToInt32(txtAlturaCodBar.Text)
         End If
