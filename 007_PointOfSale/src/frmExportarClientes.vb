@@ -7,9 +7,9 @@ Public Class frmExportarClientes
     Dim dv As New DataView
     Private Sub frmExportarClientes_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, False)
-        ' &H400 makes the position zero-based, so this removes the second item of the window's
-        ' system menu.
-        Dim nReturn As Integer = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim nReturn As Integer = RemoveMenu(hMenu, &HF060, 0)
         Try
             Conectar()
             Dim DA As MySqlDataAdapter
@@ -25,6 +25,7 @@ Public Class frmExportarClientes
             Desconectar()
         Catch ex As Exception
             Desconectar()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al cargar clientes")
         End Try
     End Sub
     Public Sub ExportarReporteExell()
@@ -38,7 +39,7 @@ Public Class frmExportarClientes
             oBook = oExcel.Workbooks.Add
 
             'Add data to cells of the first worksheet in the new workbook.
-            oSheet = oBook.Worksheets("Hoja1")
+            oSheet = oBook.Worksheets(1)
 
             Dim cantidadcolumnas As Integer
             Dim cantidadfilas As Integer
@@ -59,7 +60,7 @@ Public Class frmExportarClientes
                     ' (2, 1).
                     oSheet.Cells(filas + 2, columnas + 1) = DGVReport.Rows(filas).Cells(columnas).Value
 
-                    lblRowCount.Text = filas
+                    lblRowCount.Text = filas + 1
                 Next
             Next
 
@@ -77,6 +78,11 @@ Public Class frmExportarClientes
             oExcel = Nothing
 
         Catch ex As Exception
+            If oExcel IsNot Nothing Then
+                oExcel.DisplayAlerts = False
+                oExcel.Quit()
+                oExcel = Nothing
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al exportar a Excel")
         End Try
     End Sub
