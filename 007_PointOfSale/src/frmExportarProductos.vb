@@ -9,8 +9,8 @@ Public Class frmExportarProductos
         Dim ID As Integer
         Dim i As Integer
         ID = GetSystemMenu(CInt(Me.Handle), 0)
-        ' Flag 1024 makes 1 a zero-based menu position, not a command id.
-        i = RemoveMenu(ID, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE), not a position.
+        i = RemoveMenu(ID, &HF060, 0)
 
         Try
             Conectar()
@@ -26,6 +26,7 @@ Public Class frmExportarProductos
             Desconectar()
         Catch ex As Exception
             Desconectar()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al cargar productos")
         End Try
     End Sub
     Public Sub ExportarReporteExell()
@@ -34,7 +35,7 @@ Public Class frmExportarProductos
             Dim libro As Excel.Workbook
             Dim hoja As Excel.Worksheet
             libro = aplication.Workbooks.Add()
-            hoja = libro.Worksheets("Hoja1")
+            hoja = libro.Worksheets(1)
             Dim ColCount As Integer
             Dim RowCount As Integer
             ColCount = DGVReport.ColumnCount
@@ -50,8 +51,8 @@ Public Class frmExportarProductos
                     ' Set before the value so Excel stores it as text, keeping leading zeros.
                     hoja.Cells(k + 2, l + 1).NumberFormat = "@"
                     hoja.Cells(k + 2, l + 1) = DGVReport.Rows(k).Cells(l).Value
-                    ' Overwrites that count with the zero-based index of the row being written.
-                    lblRowCount.Text = k
+                    ' Overwrites that count with the number of rows written so far.
+                    lblRowCount.Text = k + 1
                 Next
             Next
             hoja.Rows(1).Font.Bold = 1
@@ -63,6 +64,11 @@ Public Class frmExportarProductos
             aplication = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al exportar a Excel")
+            If aplication IsNot Nothing Then
+                aplication.DisplayAlerts = False
+                aplication.Quit()
+                aplication = Nothing
+            End If
         End Try
     End Sub
 

@@ -2,8 +2,9 @@
 ' CreateObject("Excel.Application") (late bound). Excel is a host program and is not rebuilt here:
 ' this plain stand-in holds the cells the export screens write and, when the application is made
 ' Visible, saves each sheet as a CSV file beside the program (LibroN.csv) so the export can be seen.
-' Only the members the screens call: Application.Workbooks.Add, .Application, .Visible, .UserControl;
-' Workbook.Worksheets("Hoja1") / .Worksheets.Item("Hoja1"); Worksheet.Cells(r, c), .Rows(1) /
+' Only the members the screens call: Application.Workbooks.Add, .Application, .Visible, .UserControl,
+' .DisplayAlerts, .Quit;
+' Workbook.Worksheets(1) / .Worksheets.Item(1); Worksheet.Cells(r, c), .Rows(1) /
 ' .Rows.Item(1), .Columns; Range default Item, .NumberFormat, .Font.Bold, .HorizontalAlignment, .AutoFit().
 Imports System.Globalization
 Imports System.IO
@@ -47,6 +48,14 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>Whether the user keeps Excel open after the program lets it go; only held.</summary>
         Public Property UserControl As Boolean
+
+        ''' <summary>Whether Excel asks before closing unsaved workbooks; only held.</summary>
+        Public Property DisplayAlerts As Boolean
+
+        ''' <summary>Closes Excel: its workbooks are dropped unsaved.</summary>
+        Public Sub Quit()
+            _Workbooks.Libros.Clear()
+        End Sub
     End Class
 
     Public Class Workbooks
