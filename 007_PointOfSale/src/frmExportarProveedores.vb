@@ -14,9 +14,9 @@ Public Class frmExportarProveedores
         Dim Menu As Integer
         Dim Ret As Integer
         Menu = GetSystemMenu(Me.Handle, False)
-        ' &H400 is MF_BYPOSITION, so this removes the item at zero-based position 1 of the
-        ' window's system menu; the result is not checked.
-        Ret = RemoveMenu(Menu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position; the result is not checked.
+        Ret = RemoveMenu(Menu, &HF060, 0)
 
         Try
             Conectar()
@@ -31,9 +31,10 @@ Public Class frmExportarProveedores
             lblRowCount.Text = DGVReport.RowCount
             Desconectar()
         Catch ex As Exception
-            ' A failed load is not reported; the connection is still closed and the grid stays
+            ' A failed load is reported; the connection is still closed and the grid stays
             ' empty.
             Desconectar()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al cargar proveedores")
         End Try
     End Sub
 
@@ -43,9 +44,8 @@ Public Class frmExportarProveedores
         Try
 
             Dim oBook As Excel.Workbook = oApp.Workbooks.Add()
-            ' The sheet is looked up by Excel's default name, so an Excel whose first sheet has
-            ' another name throws here and the catch reports it.
-            Dim oSheet As Excel.Worksheet = oBook.Worksheets("Hoja1")
+            ' The first sheet is taken by position, so Excel in any language finds it.
+            Dim oSheet As Excel.Worksheet = oBook.Worksheets(1)
 
             Dim intNumCols As Integer = DGVReport.ColumnCount 'Numero de columnas
             Dim intNumRows As Integer = DGVReport.RowCount 'Numero de filas
@@ -66,7 +66,7 @@ Public Class frmExportarProveedores
                     ' typed text rather than converting it to a number or date.
                     oSheet.Cells(Fila + 2, Columna + 1).NumberFormat = "@"
                     oSheet.Cells(Fila + 2, Columna + 1) = DGVReport.Rows(Fila).Cells(Columna).Value
-                    lblRowCount.Text = Fila
+                    lblRowCount.Text = Fila + 1
                 Next
 
             Next
@@ -86,6 +86,9 @@ Public Class frmExportarProveedores
             oApp = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al exportar a Excel")
+            oApp.DisplayAlerts = False
+            oApp.Quit()
+            oApp = Nothing
         End Try
 
     End Sub
