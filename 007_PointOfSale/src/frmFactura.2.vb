@@ -178,8 +178,8 @@ Partial Public Class frmFactura
             MessageBox.Show("Producto no puede vender sin existencias...!!!", "Atención", MessageBoxButtons.OK)
             Exit Sub
         End If
-        ' A quantity is whole when its text has no '.': 2 gives "2", 2.5 gives "2.5".
-        EsCompleta = Not Factout.Cantidad.ToString.Contains(".")
+        ' A quantity is whole when it has no fractional part: 2 is whole, 2.5 is not.
+        EsCompleta = (Factout.Cantidad = Math.Floor(Factout.Cantidad))
         Try
             If Not EsCompleta Then ' en caso de que No sea Completa
                 ' Only "Unid" blocks fractions; every other unit accepts them.
