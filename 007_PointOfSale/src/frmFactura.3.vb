@@ -42,9 +42,10 @@ Partial Public Class frmFactura
                 cmd.Parameters.AddWithValue("@MedioPago", VariablesClases.Abono.MedioPago)
                 cmd.ExecuteNonQuery()
 
-                ConexionDB.Desconectar()
-            Catch ex As OleDbException
+            Catch ex As MySqlException
                 MsgBox("Error al guardar el abono de la factura: " & ex.Message, vbCritical + vbOKOnly)
+            Finally
+                ConexionDB.Desconectar()
         End Try
         End If
     End Sub
@@ -80,9 +81,10 @@ Partial Public Class frmFactura
                     End Using
                 Next
 
-                ConexionDB.Desconectar()
-            Catch ex As OleDbException
+            Catch ex As MySqlException
                 MsgBox("Error al actualizar la existencia de los productos: " & ex.Message, vbCritical + vbOKOnly)
+            Finally
+                ConexionDB.Desconectar()
             End Try
         End If
 
@@ -132,8 +134,9 @@ Partial Public Class frmFactura
                         cmd.Parameters.AddWithValue("@Codigo", VariablesClases.Kardex.IdProducto)
                         ' The reader must be closed before cmd2 runs, because MySQL Connector/NET
                         ' allows only one open reader per connection. The loop keeps the last
-                        ' Costo returned. When no product matches, Kardex.Costo is not reset and
-                        ' keeps the previous line's value.
+                        ' Costo returned. When no product matches, Kardex.Costo stays at 0 for
+                        ' this line.
+                        VariablesClases.Kardex.Costo = 0
                         Using reader As MySqlDataReader = cmd.ExecuteReader()
                             While reader.Read()
                                 VariablesClases.Kardex.Costo = Convert.ToDouble(reader("Costo"))
@@ -162,9 +165,10 @@ Partial Public Class frmFactura
                             cmd2.ExecuteNonQuery()
                         End Using
                     Next
-                    ConexionDB.Desconectar()
-                Catch ex As OleDbException
+                Catch ex As MySqlException
                     MsgBox("Error al guardar Kardex: " & ex.Message, vbCritical + vbOKOnly)
+                Finally
+                    ConexionDB.Desconectar()
                 End Try
             End If
         End If
@@ -237,7 +241,7 @@ Partial Public Class frmFactura
                     '* Cambia el impuesto si el cliente es Exonerado
                     If VariablesClases.Cliente.Exoneracion = True Then
                         MontoTarifaExonerada = Convert.ToDouble(VariablesClases.Cliente.TarifaExonerada)
-                        If MontoTarifaExonerada = 13 Or MontoTarifaExonerada = 0 Then
+                        If MontoTarifaExonerada = 13 Or MontoTarifaExonerada = 0 Or MontoTarifaExonerada > Porciento Then
                             Porciento = 0
                         ElseIf MontoTarifaExonerada > 0 AndAlso Porciento >= MontoTarifaExonerada Then
                             Porciento -= MontoTarifaExonerada
