@@ -167,6 +167,12 @@ Partial Public Class frmFactura
                 ' A missing QR image makes DrawImage throw, and the catch below shows the message.
                 e.Graphics.DrawImage(picQRCode.Image, 60, nY)
                 e.HasMorePages = False
+                MyFontEncabezado.Dispose()
+                MyFontNormal.Dispose()
+                MyFontPie.Dispose()
+                stringFormatRight.Dispose()
+                stringFormatLeft.Dispose()
+                stringFormatCentro.Dispose()
 
             Catch ex As Exception
 
@@ -330,6 +336,12 @@ Partial Public Class frmFactura
                 nY = nY + 30
                 e.Graphics.DrawImage(picQRCode.Image, 50, nY)
                 e.HasMorePages = False
+                MyFontEncabezado.Dispose()
+                MyFontNormal.Dispose()
+                MyFontPie.Dispose()
+                stringFormatRight.Dispose()
+                stringFormatLeft.Dispose()
+                stringFormatCentro.Dispose()
 
             Catch ex As Exception
 
