@@ -65,7 +65,9 @@ Partial Public Class frmFactura
 
             ConexionDB.Desconectar()
         Catch ex As Exception
+            ConexionDB.Desconectar()
             MsgBox("No se puede abrir la conexión !  " & ex.ToString())
+            Exit Sub
         End Try
 
         ' PasaCodigo held the document Id for the header query and is now reused for the customer
@@ -119,6 +121,7 @@ Partial Public Class frmFactura
                 dgvDatos.Rows.Add(detalle.IdProducto, detalle.Detalle, detalle.Cantidad, detalle.Precio, detalle.Descuento, detalle.Impuesto, detalle.MontoDescuento, detalle.TotalLinea)
             Next
         Catch ex As Exception
+            ConexionDB.Desconectar()
             MsgBox("No se puede abrir la conexión !  " & ex.ToString())
         End Try
         SumarTotales()
@@ -250,8 +253,8 @@ Partial Public Class frmFactura
             vFactura.CodigoMoneda = VariablesClases.Factura.CodigoMoneda
             vFactura.CodigoPago = VariablesClases.Factura.CodigoPago
             vFactura.Plazo = VariablesClases.Factura.Plazo
-            ' Always exported as 0, whatever ImpuestoServicio was loaded.
-            vFactura.ImpServ = 0
+            ' Taken from the ImpuestoServicio read from the row.
+            vFactura.ImpServ = VariablesClases.Factura.ImpuestoServicio
             ''Carga el detalle
             vFactura.DetalleServicio = New Dictionary(Of Integer, Json.FacturaDetalle)
             ' Keys start at 1 and follow the grid order.
