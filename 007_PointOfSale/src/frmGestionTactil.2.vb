@@ -9,9 +9,9 @@ Partial Public Class frmGestionTactil
         'BOTON CERRAR
 
         Dim Cerrar As Integer = GetSystemMenu(Me.Handle, 0)
-        ' The flag 1024 is MF_BYPOSITION, so the 1 is a zero-based position in the system menu
-        ' rather than a command id. Which entry goes depends on the menu's current item order.
-        Dim result As Integer = RemoveMenu(Cerrar, 1, 1024)
+        ' The flag 0 is MF_BYCOMMAND, so &HF060 is the SC_CLOSE command id rather than a
+        ' position. The Close entry goes whatever the menu's current item order.
+        Dim result As Integer = RemoveMenu(Cerrar, &HF060, 0)
 
         'BOTON MAXIMIZAR
         Me.MaximizeBox = False
