@@ -41,17 +41,18 @@ Partial Public Class frmGestionTactil
                         ' load only writes to the console.
                         If (File.Exists(Imag)) Then
                             Try
-                                Dim img As Image = Image.FromFile(Imag)
-                                ' The image is stretched to 150x70 whatever its proportions.
-                                Dim size As New Size(150, 70)
-                                Dim bmp As New Bitmap(size.Width, size.Height)
+                                Using img As Image = Image.FromFile(Imag)
+                                    ' The image is stretched to 150x70 whatever its proportions.
+                                    Dim size As New Size(150, 70)
+                                    Dim bmp As New Bitmap(size.Width, size.Height)
 
-                                Using g As Graphics = Graphics.FromImage(bmp)
-                                    g.InterpolationMode = InterpolationMode.HighQualityBicubic
-                                    g.DrawImage(img, 0, 0, size.Width, size.Height)
+                                    Using g As Graphics = Graphics.FromImage(bmp)
+                                        g.InterpolationMode = InterpolationMode.HighQualityBicubic
+                                        g.DrawImage(img, 0, 0, size.Width, size.Height)
+                                    End Using
+
+                                    btndyn.Image = bmp
                                 End Using
-
-                                btndyn.Image = bmp
 
                             Catch exImagen As Exception
                                 Console.WriteLine("Error al cargar o redimensionar la imagen: " & exImagen.Message)
@@ -115,6 +116,7 @@ Partial Public Class frmGestionTactil
         Dim sql As String
 
         Try
+            LiberarBotones(FlowLayoutPanel3)
             FlowLayoutPanel3.Controls.Clear()
             sql = ""
             sql = "SELECT codigoplus.Codigo, codigoplus.Detalle, codigoplus.Foto, productos.IdCategoria
@@ -155,18 +157,19 @@ Partial Public Class frmGestionTactil
 
                         If (File.Exists(Imag)) Then
                             Try
-                                Dim img As Image = Image.FromFile(Imag)
+                                Using img As Image = Image.FromFile(Imag)
 
-                                ' Product photos are stretched to 80x80.
-                                Dim size As New Size(80, 80)
-                                Dim bmp As New Bitmap(size.Width, size.Height)
+                                    ' Product photos are stretched to 80x80.
+                                    Dim size As New Size(80, 80)
+                                    Dim bmp As New Bitmap(size.Width, size.Height)
 
-                                Using g As Graphics = Graphics.FromImage(bmp)
-                                    g.InterpolationMode = InterpolationMode.HighQualityBicubic
-                                    g.DrawImage(img, 0, 0, size.Width, size.Height)
+                                    Using g As Graphics = Graphics.FromImage(bmp)
+                                        g.InterpolationMode = InterpolationMode.HighQualityBicubic
+                                        g.DrawImage(img, 0, 0, size.Width, size.Height)
+                                    End Using
+
+                                    btndyn.Image = bmp
                                 End Using
-
-                                btndyn.Image = bmp
 
                             Catch exImagen As Exception
                                 Console.WriteLine("Error al cargar o redimensionar la imagen: " & exImagen.Message)
@@ -187,6 +190,18 @@ Partial Public Class frmGestionTactil
         End Try
     End Sub
 
+
+    Private Sub LiberarBotones(ByVal panel As FlowLayoutPanel)
+        For i As Integer = panel.Controls.Count - 1 To 0 Step -1
+            Dim ctl As Control = panel.Controls(i)
+            Dim img As Image = Nothing
+            If TypeOf ctl Is Button Then img = DirectCast(ctl, Button).Image
+            Dim fnt As Font = If(ctl.Font IsNot panel.Font, ctl.Font, Nothing)
+            ctl.Dispose()
+            If img IsNot Nothing Then img.Dispose()
+            If fnt IsNot Nothing Then fnt.Dispose()
+        Next
+    End Sub
 
     Private Sub btn_done_clicked2(sender As Object, e As EventArgs)
         Try
@@ -268,7 +283,7 @@ Partial Public Class frmGestionTactil
 
         ' A quantity counts as whole only if its text has no ".". For example, 2.5 gives "2.5" and
         ' is treated as a fraction, while 3 gives "3".
-        Factorio = Not LineaDetalle.Cantidad.ToString().Contains(".")
+        Factorio = Not LineaDetalle.Cantidad.ToString(System.Globalization.CultureInfo.InvariantCulture).Contains(".")
 
         Try
             If Factorio = False Then
