@@ -23,21 +23,25 @@ Partial Public Class frmGestionTactil
             ' The connection is opened and closed once per row, so rows saved before a failing row
             ' stay in the table.
             Conectar()
+            Try
 
-            ' The table and key column names come from Variables and are spliced into the text,
-            ' because identifiers cannot be passed as parameters.
-            Dim CadVentas As String = "INSERT INTO " & Variables.TablaDetalle & " (" & Variables.IdDetalle & ", IdProducto, Cantidad, Precio, Impuesto, Descuento, MontoDescuento, TotalLinea) VALUES (@Consecutivo, @IdProducto, @Cantidad, @Precio, @Impuesto, @Descuento, @MontoDescuento, @TotalLinea)"
-            Dim cmdGuardarDetalle As New MySqlCommand(CadVentas, Conexion)
-            cmdGuardarDetalle.Parameters.AddWithValue("@Consecutivo", VariablesClases.Factura.Consecutivo)
-            cmdGuardarDetalle.Parameters.AddWithValue("@IdProducto", VariablesClases.Factura.IdProducto)
-            cmdGuardarDetalle.Parameters.AddWithValue("@Cantidad", VariablesClases.Factura.Cantidad)
-            cmdGuardarDetalle.Parameters.AddWithValue("@Precio", VariablesClases.Factura.Precio)
-            cmdGuardarDetalle.Parameters.AddWithValue("@Impuesto", VariablesClases.Factura.Impuesto)
-            cmdGuardarDetalle.Parameters.AddWithValue("@Descuento", VariablesClases.Factura.Descuento)
-            cmdGuardarDetalle.Parameters.AddWithValue("@MontoDescuento", VariablesClases.Factura.MontoDescuento)
-            cmdGuardarDetalle.Parameters.AddWithValue("@TotalLinea", VariablesClases.Factura.TotalLinea)
-            cmdGuardarDetalle.ExecuteNonQuery()
-            Desconectar()
+                ' The table and key column names come from Variables and are spliced into the text,
+                ' because identifiers cannot be passed as parameters.
+                Dim CadVentas As String = "INSERT INTO " & Variables.TablaDetalle & " (" & Variables.IdDetalle & ", IdProducto, Cantidad, Precio, Impuesto, Descuento, MontoDescuento, TotalLinea) VALUES (@Consecutivo, @IdProducto, @Cantidad, @Precio, @Impuesto, @Descuento, @MontoDescuento, @TotalLinea)"
+                Using cmdGuardarDetalle As New MySqlCommand(CadVentas, Conexion)
+                    cmdGuardarDetalle.Parameters.AddWithValue("@Consecutivo", VariablesClases.Factura.Consecutivo)
+                    cmdGuardarDetalle.Parameters.AddWithValue("@IdProducto", VariablesClases.Factura.IdProducto)
+                    cmdGuardarDetalle.Parameters.AddWithValue("@Cantidad", VariablesClases.Factura.Cantidad)
+                    cmdGuardarDetalle.Parameters.AddWithValue("@Precio", VariablesClases.Factura.Precio)
+                    cmdGuardarDetalle.Parameters.AddWithValue("@Impuesto", VariablesClases.Factura.Impuesto)
+                    cmdGuardarDetalle.Parameters.AddWithValue("@Descuento", VariablesClases.Factura.Descuento)
+                    cmdGuardarDetalle.Parameters.AddWithValue("@MontoDescuento", VariablesClases.Factura.MontoDescuento)
+                    cmdGuardarDetalle.Parameters.AddWithValue("@TotalLinea", VariablesClases.Factura.TotalLinea)
+                    cmdGuardarDetalle.ExecuteNonQuery()
+                End Using
+            Finally
+                Desconectar()
+            End Try
         Next
     End Sub
 
@@ -118,7 +122,8 @@ Partial Public Class frmGestionTactil
                 CmdDocPOS.Parameters.AddWithValue("@MedioPago", VariablesClases.Abono.MedioPago)
                 CmdDocPOS.ExecuteNonQuery()
                 Desconectar()
-            Catch ex As OleDb.OleDbException
+            Catch ex As MySqlException
+                Desconectar()
                 MsgBox("Error al guardar el abono de la factura: " & ex.Message, MsgBoxStyle.Critical)
             End Try
         End If
@@ -147,7 +152,8 @@ Partial Public Class frmGestionTactil
                     End Using
                 Next
                 Desconectar()
-            Catch ex As OleDb.OleDbException
+            Catch ex As MySqlException
+                Desconectar()
                 MsgBox("Error al actualizar la existencia de los productos: " & ex.Message, MsgBoxStyle.Critical)
             End Try
         End If
@@ -215,7 +221,8 @@ Partial Public Class frmGestionTactil
                         End Using
                     Next
                     Desconectar()
-                Catch ex As OleDb.OleDbException
+                Catch ex As MySqlException
+                    Desconectar()
                     MsgBox("Error al guardar Kardex: " & ex.Message, MsgBoxStyle.Critical)
                 End Try
             End If
