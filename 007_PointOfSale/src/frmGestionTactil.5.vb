@@ -189,8 +189,8 @@ Partial Public Class frmGestionTactil
             Documento.CodigoMoneda = VariablesClases.Factura.CodigoMoneda
             Documento.CodigoPago = VariablesClases.Factura.CodigoPago
             Documento.Plazo = VariablesClases.Factura.Plazo
-            ' Always written as 0; the ImpuestoServicio read from the row is not copied.
-            Documento.ImpServ = 0
+            ' Taken from the ImpuestoServicio read from the row.
+            Documento.ImpServ = VariablesClases.Factura.ImpuestoServicio
             Documento.DetalleServicio = New Dictionary(Of Integer, Json.FacturaDetalle)
 
             Dim i As New Integer
