@@ -55,19 +55,19 @@ Partial Public Class frmGestionTactil
 
             End Select
 
+            Dim formato As New StringFormat
+            Dim formato1 As New StringFormat
+            Dim formato2 As New StringFormat
+            Dim f As New Font("Arial", 14, FontStyle.Bold)
+            Dim f7 As New Font("Arial", 8, FontStyle.Regular)
+            Dim f6 As New Font("Arial", 7, FontStyle.Regular)
             Try
-                Dim formato As New StringFormat
                 formato.Alignment = StringAlignment.Far
 
-                Dim formato1 As New StringFormat
                 formato1.Alignment = StringAlignment.Center
 
-                Dim formato2 As New StringFormat
                 formato2.Alignment = StringAlignment.Near
 
-                Dim f As New Font("Arial", 14, FontStyle.Bold)
-                Dim f7 As New Font("Arial", 8, FontStyle.Regular)
-                Dim f6 As New Font("Arial", 7, FontStyle.Regular)
                 Dim top As Integer = 40
                 Dim topD As Integer = 365
                 Dim prodDesc As Integer = 45
@@ -183,6 +183,13 @@ Partial Public Class frmGestionTactil
 
             Catch ex As Exception
                 MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                f.Dispose()
+                f7.Dispose()
+                f6.Dispose()
+                formato.Dispose()
+                formato1.Dispose()
+                formato2.Dispose()
             End Try
         End If
 
@@ -225,20 +232,19 @@ Partial Public Class frmGestionTactil
                     NombreFactura = "TIQUETE"
 
             End Select
+            Dim formato As New StringFormat
+            Dim formato1 As New StringFormat
+            Dim formato2 As New StringFormat
+            Dim f As New Font("Arial", 10, FontStyle.Bold)
+            Dim f7 As New Font("Arial", 7, FontStyle.Regular)
+            Dim f6 As New Font("Arial", 6, FontStyle.Regular)
             Try
-                Dim formato As New StringFormat
                 formato.Alignment = StringAlignment.Far
 
-                Dim formato1 As New StringFormat
                 formato1.Alignment = StringAlignment.Center
 
-                Dim formato2 As New StringFormat
                 formato2.Alignment = StringAlignment.Near
 
-
-                Dim f As New Font("Arial", 10, FontStyle.Bold)
-                Dim f7 As New Font("Arial", 7, FontStyle.Regular)
-                Dim f6 As New Font("Arial", 6, FontStyle.Regular)
                 Dim top As Integer = 20
                 Dim topD As Integer = 345
                 Dim prodDesc As Integer = 25
@@ -342,6 +348,13 @@ Partial Public Class frmGestionTactil
                 e.HasMorePages = False
             Catch ex As Exception
                 MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                f.Dispose()
+                f7.Dispose()
+                f6.Dispose()
+                formato.Dispose()
+                formato1.Dispose()
+                formato2.Dispose()
             End Try
         End If
 
@@ -447,48 +460,49 @@ Partial Public Class frmGestionTactil
             Dim index As Integer = dgvDatos.CurrentRow.Index
             ' The public field row keeps the index of the line being edited.
             row = index
-            Dim fEditar As New frmEditarLineaVenta
+            Using fEditar As New frmEditarLineaVenta
 
-            fEditar.txtCodigo.Text = (dgvDatos.Item(0, index).Value.ToString)
-            fEditar.txtDetalle.Text = (dgvDatos.Item(1, index).Value.ToString)
-            ' A new clsFactura is built for each edit, so nothing from an earlier edit carries
-            ' over.
-            VariablesClases.Detalle = New clsFactura
-            VariablesClases.Detalle.Cantidad = CDbl(dgvDatos.Item(2, index).Value)
-            VariablesClases.Detalle.Precio = CDbl(dgvDatos.Item(3, index).Value.ToString)
+                fEditar.txtCodigo.Text = (dgvDatos.Item(0, index).Value.ToString)
+                fEditar.txtDetalle.Text = (dgvDatos.Item(1, index).Value.ToString)
+                ' A new clsFactura is built for each edit, so nothing from an earlier edit carries
+                ' over.
+                VariablesClases.Detalle = New clsFactura
+                VariablesClases.Detalle.Cantidad = CDbl(dgvDatos.Item(2, index).Value)
+                VariablesClases.Detalle.Precio = CDbl(dgvDatos.Item(3, index).Value.ToString)
 
-            VariablesClases.Detalle.Descuento = CDbl(dgvDatos.Item(4, index).Value.ToString)
-            VariablesClases.Detalle.Impuesto = CDbl(dgvDatos.Item(5, index).Value.ToString)
-            VariablesClases.Detalle.MontoDescuento = CDbl(dgvDatos.Item(6, index).Value.ToString)
+                VariablesClases.Detalle.Descuento = CDbl(dgvDatos.Item(4, index).Value.ToString)
+                VariablesClases.Detalle.Impuesto = CDbl(dgvDatos.Item(5, index).Value.ToString)
+                VariablesClases.Detalle.MontoDescuento = CDbl(dgvDatos.Item(6, index).Value.ToString)
 
-            VariablesClases.Detalle.TotalLinea = CDbl(dgvDatos.Item(7, index).Value.ToString)
+                VariablesClases.Detalle.TotalLinea = CDbl(dgvDatos.Item(7, index).Value.ToString)
 
 
-            fEditar.txtCantidad.Text = VariablesClases.Detalle.Cantidad.ToString("0.00")
-            fEditar.txtPrecio.Text = VariablesClases.Detalle.Precio.ToString("0.00")
-            fEditar.txtDescuento.Text = VariablesClases.Detalle.Descuento.ToString("0.00")
-            fEditar.txtTarifa.Text = VariablesClases.Detalle.Impuesto.ToString("0.00")
-            fEditar.txtMontoDescuento.Text = VariablesClases.Detalle.MontoDescuento.ToString("0.00")
+                fEditar.txtCantidad.Text = VariablesClases.Detalle.Cantidad.ToString("0.00")
+                fEditar.txtPrecio.Text = VariablesClases.Detalle.Precio.ToString("0.00")
+                fEditar.txtDescuento.Text = VariablesClases.Detalle.Descuento.ToString("0.00")
+                fEditar.txtTarifa.Text = VariablesClases.Detalle.Impuesto.ToString("0.00")
+                fEditar.txtMontoDescuento.Text = VariablesClases.Detalle.MontoDescuento.ToString("0.00")
 
-            fEditar.txtImporte.Text = VariablesClases.Detalle.TotalLinea.ToString("0.00")
-            ' The dialog result is not checked. Whatever the text boxes hold when the dialog
-            ' closes is copied back, including the "0.00" formatted values if nothing was changed.
-            fEditar.ShowDialog()
-            ' From here on the cells hold strings such as "2.00". The print loop reads them with
-            ' Double.TryParse.
-            dgvDatos.Rows(e.RowIndex).Cells(2).Value = (fEditar.txtCantidad.Text)
-            dgvDatos.Rows(e.RowIndex).Cells(3).Value = (fEditar.txtPrecio.Text)
-            dgvDatos.Rows(e.RowIndex).Cells(4).Value = (fEditar.txtDescuento.Text)
-            dgvDatos.Rows(e.RowIndex).Cells(5).Value = (fEditar.txtTarifa.Text)
-            dgvDatos.Rows(e.RowIndex).Cells(6).Value = (fEditar.txtMontoDescuento.Text)
-            dgvDatos.Rows(e.RowIndex).Cells(7).Value = (fEditar.txtImporte.Text)
+                fEditar.txtImporte.Text = VariablesClases.Detalle.TotalLinea.ToString("0.00")
+                ' The dialog result is not checked. Whatever the text boxes hold when the dialog
+                ' closes is copied back, including the "0.00" formatted values if nothing was changed.
+                fEditar.ShowDialog()
+                ' From here on the cells hold strings such as "2.00". The print loop reads them with
+                ' Double.TryParse.
+                dgvDatos.Rows(e.RowIndex).Cells(2).Value = (fEditar.txtCantidad.Text)
+                dgvDatos.Rows(e.RowIndex).Cells(3).Value = (fEditar.txtPrecio.Text)
+                dgvDatos.Rows(e.RowIndex).Cells(4).Value = (fEditar.txtDescuento.Text)
+                dgvDatos.Rows(e.RowIndex).Cells(5).Value = (fEditar.txtTarifa.Text)
+                dgvDatos.Rows(e.RowIndex).Cells(6).Value = (fEditar.txtMontoDescuento.Text)
+                dgvDatos.Rows(e.RowIndex).Cells(7).Value = (fEditar.txtImporte.Text)
+            End Using
 
             ' Totals are recomputed only after all six edited cells are written.
             SumarTotales()
             txtCodigo.Focus()
 
         Catch ex As Exception
-
+            MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -522,6 +536,7 @@ Partial Public Class frmGestionTactil
         ' box only after it closes.
         Dim fAbrirCajon As New frmAbrirCajon
         fAbrirCajon.ShowDialog()
+        fAbrirCajon.Dispose()
         txtCodigo.Focus()
     End Sub
 
