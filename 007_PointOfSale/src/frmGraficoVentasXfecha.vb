@@ -105,7 +105,7 @@ Public Class frmGraficoVentasXfecha
     Private Sub CargarGraficoVentasPorSemana(fechaDesde As DateTime, fechaHasta As DateTime)
         Try
             Dim sql As String = "
-            SELECT CONCAT(YEAR(Fecha), '-W', LPAD(WEEK(Fecha), 2, '0')) AS Semana, SUM(Total) AS TotalVentas
+            SELECT CONCAT(LEFT(YEARWEEK(Fecha), 4), '-W', RIGHT(YEARWEEK(Fecha), 2)) AS Semana, SUM(Total) AS TotalVentas
             FROM (
                 SELECT Fecha, Total FROM factura WHERE Fecha BETWEEN @desde AND @hasta
                 UNION ALL
