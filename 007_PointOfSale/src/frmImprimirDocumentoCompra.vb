@@ -29,9 +29,9 @@ Public Class frmImprimirDocumentoCompra
     Private Sub frmImprimirDocumentoCompra_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' &H400 is MF_BYPOSITION, so the entry is removed by position. Index 1 is the second item
-        ' of the window's system menu.
-        Dim ret As Integer = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim ret As Integer = RemoveMenu(hMenu, &HF060, 0)
         ' The document Id and type are read only once, at load, so both must be set before the
         ' form is shown.
         txtIdFactura.Text = PasaCodigo
@@ -332,7 +332,9 @@ Public Class frmImprimirDocumentoCompra
 
             ' The totals are drawn only after every grid row has been printed, so they appear on
             ' the last page alone.
-            If Contador >= dgvDatos.Rows.Count() Then
+            If Contador >= dgvDatos.Rows.Count() AndAlso Z > 350 AndAlso Z + 195 > e.MarginBounds.Bottom Then
+                e.HasMorePages = True
+            ElseIf Contador >= dgvDatos.Rows.Count() Then
                 Y = 10
                 e.Graphics.DrawString("=========================================================================================================================", printFont, Brushes.Black, Y, Z)
                 Z = Z + 15
@@ -382,18 +384,17 @@ Public Class frmImprimirDocumentoCompra
     Private Sub prinTicket_PrintPage(sender As Object, e As PrintPageEventArgs) Handles prinTicket.PrintPage
         Dim Cadena As String = ""
         If txtTipoDocumento.Text = "1" Then
-            ' The receipt uses its own title for each document type, different from the full-page
-            ' titles.
-            Cadena = "FACTURA"
+            ' The receipt uses the same title for each document type as the full-page layout.
+            Cadena = "COMPRA"
             BuscarFactura()
         ElseIf txtTipoDocumento.Text = "2" Then
-            Cadena = "NOTA DEBITO"
+            Cadena = "COTIZACION"
             BuscarFactura()
         ElseIf txtTipoDocumento.Text = "3" Then
-            Cadena = "NOTA CREDITO"
+            Cadena = "ENTRADA"
             BuscarFactura()
         ElseIf txtTipoDocumento.Text.Trim() = "4" Then
-            Cadena = "TIQUETE"
+            Cadena = "SALIDA"
             BuscarFactura()
         End If
 
@@ -531,6 +532,10 @@ Public Class frmImprimirDocumentoCompra
         PrintPreviewDialog1.Document = printFactura
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.ShowDialog()
+    End Sub
+    Private Sub printFactura_BeginPrint(sender As Object, e As PrintEventArgs) Handles printFactura.BeginPrint
+        Contador = 0
+        printLine = 0
     End Sub
     Private Sub btnSalir_Click(sender As Object, e As EventArgs) Handles btnSalir.Click
         Me.Close()
