@@ -37,10 +37,14 @@ Public Class frmImprimirDocumentoEstimado
         ' The file name is fixed and sits beside the executable, so each export overwrites the
         ' previous Estimado.pdf.
         rutaArchivo = Path.Combine(Application.StartupPath, "Estimado.pdf")
-        ExportarFacturaAPdf(rutaArchivo)
-        ' Process.Start on a .pdf path opens the file with whatever program Windows associates
-        ' with PDF files.
-        Process.Start(rutaArchivo)
+        Try
+            ExportarFacturaAPdf(rutaArchivo)
+            ' Process.Start on a .pdf path opens the file with whatever program Windows associates
+            ' with PDF files.
+            Process.Start(rutaArchivo)
+        Catch ex As Exception
+            MessageBox.Show("Error al exportar el PDF: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
     Private Sub btnSalir_Click(sender As Object, e As EventArgs) Handles btnSalir.Click
         Me.Close()
@@ -288,6 +292,11 @@ Public Class frmImprimirDocumentoEstimado
         End Try
     End Sub
 
+    Private Sub printFactura_BeginPrint(sender As Object, e As PrintEventArgs) Handles printFactura.BeginPrint
+        Contador = 0
+        printLine = 0
+    End Sub
+
 
     Private Sub prinTicket_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles prinTicket.PrintPage
         ' Each ticket starts from a fresh clsFactura, so values from an earlier print do not carry
@@ -380,7 +389,7 @@ Public Class frmImprimirDocumentoEstimado
                 ' position. The receipt is one page, so Z just grows with the number of lines.
                 Y = 40 : Z = 350 : p = 45 : X = 250
                 For Each row As DataRow In dtDetalle.Rows
-                    VariablesClases.Factura.Detalle = row("ProductoDetalle")
+                    VariablesClases.Factura.Detalle = row("ProductoDetalle").ToString()
                     VariablesClases.Factura.Cantidad = row("Cantidad")
                     VariablesClases.Factura.Impuesto = row("Impuesto")
                     VariablesClases.Factura.TotalLinea = row("TotalLinea")
@@ -500,8 +509,8 @@ Public Class frmImprimirDocumentoEstimado
 
                     e.Graphics.DrawString("CLAVE NUMERICA :", imFontEncabezado, System.Drawing.Brushes.Black, 0, 245)
                     imFontEncabezado = New System.Drawing.Font("Arial", 8, System.Drawing.FontStyle.Regular)
-                    Dim ClaveHacienda1 As String = VariablesClases.Factura.ClaveHacienda
-                    Dim ClaveHacienda2 As String = VariablesClases.Factura.ClaveHacienda
+                    Dim ClaveHacienda1 As String = Mid(VariablesClases.Factura.ClaveHacienda, 1, 25)
+                    Dim ClaveHacienda2 As String = Mid(VariablesClases.Factura.ClaveHacienda, 26, 50)
 
                     e.Graphics.DrawString(ClaveHacienda1, imFontEncabezado, System.Drawing.Brushes.Black, 0, 260)
                     e.Graphics.DrawString(ClaveHacienda2, imFontEncabezado, System.Drawing.Brushes.Black, 0, 275)
@@ -527,7 +536,7 @@ Public Class frmImprimirDocumentoEstimado
                 ' description starts at 25 and is cut to 15 characters, and amounts end at 200.
                 Y = 20 : Z = 425 : p = 25 : X = 200
                 For Each row As DataRow In dtDetalle.Rows
-                    VariablesClases.Factura.Detalle = row("ProductoDetalle")
+                    VariablesClases.Factura.Detalle = row("ProductoDetalle").ToString()
                     VariablesClases.Factura.Cantidad = row("Cantidad")
                     VariablesClases.Factura.Impuesto = row("Impuesto")
                     VariablesClases.Factura.TotalLinea = row("TotalLinea")
@@ -688,8 +697,8 @@ Public Class frmImprimirDocumentoEstimado
             Dim currentY As Integer = 345   ' Inicialmente la primera posición de Y para el detalle
 
             ' printLine and Contador live on the form, so each PrintPage call resumes at the first
-            ' row the previous page did not print. PrintPreview must zero them before the document
-            ' is rendered again, or the next run starts past the last row and prints no lines.
+            ' row the previous page did not print. BeginPrint zeroes them before each rendering,
+            ' so every run starts at the first row.
             While printLine < dtDetalle.Rows.Count
                 ' Si el siguiente texto se sale de los límites de la página, salimos
                 If currentY + 15 > e.MarginBounds.Bottom Then
@@ -732,7 +741,10 @@ Public Class frmImprimirDocumentoEstimado
             End While
 
             ' Si todas las filas han sido procesadas, imprimimos los totales
-            If Contador >= dtDetalle.Rows.Count Then
+            ' (en la página siguiente si no caben en esta)
+            If Contador >= dtDetalle.Rows.Count AndAlso Z > 350 AndAlso Z + 195 > e.MarginBounds.Bottom Then
+                e.HasMorePages = True
+            ElseIf Contador >= dtDetalle.Rows.Count Then
                 Y = 10
                 e.Graphics.DrawString("=========================================================================================================================", imFontEncabezado, System.Drawing.Brushes.Black, Y, Z)
                 Z = Z + 15
