@@ -24,9 +24,9 @@ Public Class frmImprimirDocumentoVenta
     Private Sub frmImprimirDocumentoVenta_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'Evita que lo cierre con Alt + F4
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' 1024 is MF_BYPOSITION, so 1 is a zero-based position in the window's system menu, not a
-        ' command id.
-        Dim q As Integer = RemoveMenu(hMenu, 1, 1024)
+        ' The flag 0 is MF_BYCOMMAND, so &HF060 is the SC_CLOSE command id rather than a
+        ' position. The Close entry goes whatever the menu's current item order.
+        Dim q As Integer = RemoveMenu(hMenu, &HF060, 0)
 
         txtIdFactura.Text = PasaCodigo
         txtTipoDocumento.Text = PasaTipoDocumento
@@ -483,7 +483,7 @@ Public Class frmImprimirDocumentoVenta
                 MsgBox("Esta Factura no tiene los detalles buscar en recuperar factura...")
             End If
             Desconectar()
-        Catch ex As OleDb.OleDbException
+        Catch ex As Exception
             MsgBox(ex.Message)
         Finally
             Desconectar()
@@ -510,9 +510,13 @@ Public Class frmImprimirDocumentoVenta
 
         PrintPreviewDialog1.ShowDialog()
     End Sub
+    Private Sub printFactura_BeginPrint(sender As Object, e As PrintEventArgs) Handles printFactura.BeginPrint
+        Contador = 0
+        printLine = 0
+    End Sub
     ''' <summary>
     ''' Each page of the preview calls this handler again. Only printLine and Contador carry over
-    ''' between pages, and only PrintPreview resets them. Everything else, including the database
+    ''' between pages, and they are reset before each preview and each print. Everything else, including the database
     ''' lookup below, is redone on every page.
     ''' </summary>
     Private Sub printFactura_PrintPage(sender As Object, e As PrintPageEventArgs) Handles printFactura.PrintPage
@@ -549,8 +553,10 @@ Public Class frmImprimirDocumentoVenta
             'encabezado--------------------------------------------------------------------------
 
             Dim drawFont = New System.Drawing.Font("Arial", 15, FontStyle.Bold)
+            drawFont.Dispose()
             drawFont = New System.Drawing.Font("Arial", 14, FontStyle.Bold)
             e.Graphics.DrawString(Empresa.NombreComercial, drawFont, System.Drawing.Brushes.Black, 0, 85)
+            drawFont.Dispose()
             drawFont = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(Empresa.Representante, drawFont, System.Drawing.Brushes.Black, 0, 105)
             e.Graphics.DrawString(Empresa.Cedula, drawFont, System.Drawing.Brushes.Black, 0, 120)
@@ -562,6 +568,7 @@ Public Class frmImprimirDocumentoVenta
             'Se Agrego estado y condicion--
 
             'Armando el cuerpo de la factura------------------------------------------------------------------
+            drawFont.Dispose()
             drawFont = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString("==========================================================================================================================", drawFont, System.Drawing.Brushes.Black, 0, 200)
 
@@ -586,9 +593,11 @@ Public Class frmImprimirDocumentoVenta
             e.Graphics.DrawString(Factura.Plazo, drawFont, System.Drawing.Brushes.Black, 735, 260)
 
             e.Graphics.DrawString("CLAVE NUMERICA :", drawFont, System.Drawing.Brushes.Black, 0, 230)
+            drawFont.Dispose()
             drawFont = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
             e.Graphics.DrawString(Factura.ClaveHacienda, drawFont, System.Drawing.Brushes.Black, 0, 245)
 
+            drawFont.Dispose()
             drawFont = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString("CLIENTE :", drawFont, System.Drawing.Brushes.Black, 0, 260)
             e.Graphics.DrawString(Factura.NombreComercial, drawFont, System.Drawing.Brushes.Black, 70, 260)
@@ -629,8 +638,8 @@ Public Class frmImprimirDocumentoVenta
                 ' 1-inch margins), rows start at 345 through 975, so 43 rows fit on a page.
                 If WrY + 15 > e.MarginBounds.Bottom Then
                     ' Leaving with HasMorePages True makes the print system call this handler for
-                    ' another page. When the loop ends normally the property stays False, and the
-                    ' document ends on this page.
+                    ' another page. When the loop ends normally the document ends on this page,
+                    ' unless the totals below do not fit and move to the next page.
                     e.HasMorePages = True
                     Exit While
                 End If
@@ -664,6 +673,9 @@ Public Class frmImprimirDocumentoVenta
             'Continua--------------------------------------------
             'Si la cantidad de filas del dgvDatos es mayor al contador entonces hay saltos de pagina
             If Not Contador < dgvDatos.Rows.Count Then
+                If Z + 195 > e.MarginBounds.Bottom AndAlso Z > 350 Then
+                    e.HasMorePages = True
+                Else
 
                 Y = 10
                 e.Graphics.DrawString("=========================================================================================================================", drawFont, System.Drawing.Brushes.Black, Y, Z)
@@ -693,6 +705,7 @@ Public Class frmImprimirDocumentoVenta
                 '------ Pie de factura ---------------
 
                 Y = 0 : Z = Z + 15
+                drawFont.Dispose()
                 drawFont = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
                 e.Graphics.DrawString("GRACIAS POR SU COMPRA", drawFont, System.Drawing.Brushes.Black, Y, Z)
                 Z = Z + 15
@@ -704,7 +717,9 @@ Public Class frmImprimirDocumentoVenta
                 e.Graphics.DrawString("Autorizada mediante resolucion No.", drawFont, System.Drawing.Brushes.Black, Y, Z)
                 Z = Z + 15
                 e.Graphics.DrawString("DTG-R-033-2019 Del 20-06-2019", drawFont, System.Drawing.Brushes.Black, Y, Z)
+                End If
             End If
+            drawFont.Dispose()
         Catch ex As Exception
             MessageBox.Show("ERROR: " + ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
