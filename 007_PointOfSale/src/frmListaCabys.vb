@@ -22,6 +22,7 @@ Public Class frmListaCabys
             Call Desconectar()
 
         Catch ex As Exception
+            MessageBox.Show("Error al cargar los datos: " & ex.Message)
 
         End Try
 
