@@ -35,21 +35,24 @@ Public Class frmListaCodigosXproveedor
             MessageBox.Show("Seleccione proveedor...!!!", "Atención", MessageBoxButtons.OK)
         Else
             ConexionDB.Conectar()
-            ' Rows appear only where the supplier's code record points at a product of that same
-            ' supplier, sorted by store code.
-            Dim sql As String = "SELECT productos.Codigo, productos.Detalle, codigoproveedor.CodigoProveedor FROM codigoproveedor INNER JOIN proveedores ON proveedores.Id = codigoproveedor.IdProveedor INNER JOIN productos ON productos.IdProveedor = proveedores.Id WHERE proveedores.Id = @PasaCodigo AND codigoproveedor.CodigoAlmacen = productos.Codigo ORDER BY productos.Codigo"
-            Dim da As New MySqlDataAdapter(sql, Conexion)
+            Try
+                ' Rows appear only where the supplier's code record points at a product of that same
+                ' supplier, sorted by store code.
+                Dim sql As String = "SELECT productos.Codigo, productos.Detalle, codigoproveedor.CodigoProveedor FROM codigoproveedor INNER JOIN proveedores ON proveedores.Id = codigoproveedor.IdProveedor INNER JOIN productos ON productos.IdProveedor = proveedores.Id WHERE proveedores.Id = @PasaCodigo AND codigoproveedor.CodigoAlmacen = productos.Codigo ORDER BY productos.Codigo"
+                Dim da As New MySqlDataAdapter(sql, Conexion)
 
-            ' The label only decides whether to query; the supplier actually filtered is the value
-            ' held in PasaCodigo.
-            da.SelectCommand.Parameters.AddWithValue("@PasaCodigo", PasaCodigo)
-            Dim ds As New DataSet
-            da.Fill(ds)
-            ' Each filter builds a fresh DataSet, replacing the previous rows shown.
-            dv.Table = ds.Tables(0)
-            dvgDatos.DataSource = dv
-            FormatoGrilla()
-            ConexionDB.Desconectar()
+                ' The label only decides whether to query; the supplier actually filtered is the value
+                ' held in PasaCodigo.
+                da.SelectCommand.Parameters.AddWithValue("@PasaCodigo", PasaCodigo)
+                Dim ds As New DataSet
+                da.Fill(ds)
+                ' Each filter builds a fresh DataSet, replacing the previous rows shown.
+                dv.Table = ds.Tables(0)
+                dvgDatos.DataSource = dv
+                FormatoGrilla()
+            Finally
+                ConexionDB.Desconectar()
+            End Try
         End If
 
     End Sub
