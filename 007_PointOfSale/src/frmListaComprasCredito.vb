@@ -28,9 +28,9 @@ Public Class frmListaComprasCredito
         ' A bRevert of 0 returns the window's own system menu, so the change affects this form
         ' only.
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' &H400 makes the position a zero-based index, so this removes the second item of the
-        ' system menu.
-        lResult = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        lResult = RemoveMenu(hMenu, &HF060, 0)
     End Sub
     ''' <summary>
     ''' The code label must be set before CargarFacturas, because the query reads its supplier id
@@ -90,8 +90,10 @@ Public Class frmListaComprasCredito
 
             Dim _Font As New Font("Arial", 15, FontStyle.Bold)
 
+            _Font.Dispose()
             _Font = New Font("Arial", 14, FontStyle.Bold)
             e.Graphics.DrawString(VariablesClases.Empresa.NombreComercial, _Font, Brushes.Black, 0, 85)
+            _Font.Dispose()
             _Font = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(VariablesClases.Empresa.Representante, _Font, Brushes.Black, 0, 105)
             e.Graphics.DrawString(VariablesClases.Empresa.Cedula, _Font, Brushes.Black, 0, 120)
@@ -100,6 +102,7 @@ Public Class frmListaComprasCredito
             e.Graphics.DrawString(VariablesClases.Empresa.Direccion1, _Font, Brushes.Black, 0, 165)
             e.Graphics.DrawString(VariablesClases.Empresa.CorreoElectronico, _Font, Brushes.Black, 0, 180)
 
+            _Font.Dispose()
             _Font = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString("========================================", _Font, Brushes.Black, 0, 200)
             e.Graphics.DrawString("DOCUMENTO :", _Font, Brushes.Black, 0, 215)
@@ -157,6 +160,10 @@ Public Class frmListaComprasCredito
             ' The whole ticket is drawn on one page; rows advance 15 units each, starting at y =
             ' 350.
             e.HasMorePages = False
+            _Font.Dispose()
+            sf.Dispose()
+            sfa.Dispose()
+            df.Dispose()
         Catch ex As Exception
             MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -213,10 +220,10 @@ Public Class frmListaComprasCredito
         Try
             ConexionDB.Conectar()
 
-            ' Only purchases with at least one AbonoCompra row are listed, because of the inner
-            ' join; HAVING then keeps this supplier's rows whose Estado is "Pendiente".
+            ' Purchases with no AbonoCompra row are listed too, because of the left join;
+            ' HAVING then keeps this supplier's rows whose Estado is "Pendiente".
             Dim cmd As New MySqlCommand("SELECT Compra.Id, Compra.MedioPago, Compra.Fecha, Compra.Estado, Compra.Total, Sum(AbonoCompra.Abono) AS SumaDeAbono, Proveedores.NombreComercial, Compra.IdProveedor " &
-                                    "FROM Proveedores INNER JOIN (Compra INNER JOIN AbonoCompra ON Compra.Id = AbonoCompra.IdCompra) ON (Proveedores.Id = Compra.IdProveedor) AND (Proveedores.Id = AbonoCompra.IdProveedor) " &
+                                    "FROM Proveedores INNER JOIN (Compra LEFT JOIN AbonoCompra ON (Compra.Id = AbonoCompra.IdCompra) AND (Compra.IdProveedor = AbonoCompra.IdProveedor)) ON (Proveedores.Id = Compra.IdProveedor) " &
                                     "GROUP BY Compra.Id, Compra.MedioPago, Compra.Fecha, Compra.Estado, Compra.Total, Proveedores.NombreComercial, Compra.IdProveedor " &
                                     "HAVING Compra.Estado = @Pendiente AND Compra.IdProveedor = @IdProveedor;", Conexion)
             cmd.Parameters.AddWithValue("@Pendiente", "Pendiente")
@@ -234,6 +241,8 @@ Public Class frmListaComprasCredito
 
                 Dim Item As ListViewItem
                 Dim dFecha As DateTime
+                TotalSaldo = 0
+                TotalPagado = 0
 
                 While dr.Read
                     ' A null payment sum counts as zero, so the balance equals the full total.
@@ -248,6 +257,8 @@ Public Class frmListaComprasCredito
                     ' The last column shows the balance, not the invoice total; for example Total
                     ' 1000 with payments of 200 and 150 shows "650.00".
                     Total = Total - resta
+                    TotalSaldo += Total
+                    TotalPagado += resta
                     ' Grouping and decimal marks follow the current culture, and Print converts
                     ' this text back with CDbl under that same culture.
                     Item.SubItems.Add(Total.ToString("#,###,##0.00"))
