@@ -60,7 +60,7 @@ Partial Class frmListaEstimados
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(177, 26)
         Me.Label2.TabIndex = 20
-        Me.Label2.Text = "Lista Productos"
+        Me.Label2.Text = "Lista Estimados"
         '
         'Panel2
         '
