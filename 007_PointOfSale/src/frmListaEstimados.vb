@@ -12,9 +12,9 @@ Public Class frmListaEstimados
 
     Private Sub frmListaEstimados_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim lHwnd As Integer = GetSystemMenu(Me.Handle, 0)
-        ' 1024 is MF_BYPOSITION, so the item at index 1 of the system menu is removed by position,
-        ' not by command id.
-        Dim i As Integer = RemoveMenu(lHwnd, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so the Close item (SC_CLOSE, &HF060) of the system menu is removed by
+        ' command id, not by position.
+        Dim i As Integer = RemoveMenu(lHwnd, &HF060, 0)
         CargarEstimados()
 
     End Sub
@@ -50,7 +50,8 @@ Public Class frmListaEstimados
             FormatoGrilla()
 
         Catch ex As Exception
-
+            ConexionDB.Desconectar()
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -95,9 +96,10 @@ Public Class frmListaEstimados
     End Sub
 
     ''' <summary>
-    ''' Any key in the grid acts like Aceptar on the current row.
+    ''' Enter in the grid acts like Aceptar on the current row.
     ''' </summary>
     Private Sub dvgDatos_KeyDown(sender As Object, e As KeyEventArgs) Handles dvgDatos.KeyDown
+        If e.KeyCode <> Keys.Enter Then Exit Sub
         If dvgDatos.RowCount > 0 Then
             If NombreForm = "Factura" Then
                 Dim IdEstimado As String = CStr(Convert.ToInt32(dvgDatos.CurrentRow.Cells("Id").Value))
