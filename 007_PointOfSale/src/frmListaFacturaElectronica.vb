@@ -16,10 +16,10 @@ Public Class frmListaFacturaElectronica
         Dim CerrarX As Integer
         Dim Cx As Integer
         CerrarX = GetSystemMenu(Me.Handle, 0)
-        ' 1024 is the Win32 MF_BYPOSITION flag, so the second argument is a zero-based position:
-        ' this removes the item at index 1 of this window's system menu. Passing 0 to
+        ' 0 is the Win32 MF_BYCOMMAND flag, so the second argument is a command id:
+        ' &HF060 is SC_CLOSE, the Close item of this window's system menu. Passing 0 to
         ' GetSystemMenu returns the menu that can be edited rather than resetting it.
-        Cx = RemoveMenu(CerrarX, 1, 1024)
+        Cx = RemoveMenu(CerrarX, &HF060, 0)
 
         CargarcmbEstado()
         ' The first load shows tickets because RadioButton3 is the one checked in the designer.
@@ -355,11 +355,11 @@ Public Class frmListaFacturaElectronica
 
             ' Column 5 is RespuestaHacienda. "Aceptado" rows turn green and "Rechazado" rows red.
             ' Any other value keeps the default colour.
-            If dgvLista.Rows(i).Cells(5).Value = "Aceptado" Then
+            If Convert.ToString(dgvLista.Rows(i).Cells(5).Value) = "Aceptado" Then
                 dgvLista.Rows.Item(i).DefaultCellStyle.BackColor = Color.GreenYellow
-            ElseIf dgvLista.Rows(i).Cells(5).Value = "Rechazado" Then
+            ElseIf Convert.ToString(dgvLista.Rows(i).Cells(5).Value) = "Rechazado" Then
                 dgvLista.Rows.Item(i).DefaultCellStyle.BackColor = Color.Red
-            ElseIf dgvLista.Rows(i).Cells(5).Value = "Rechazado" Then
+            ElseIf Convert.ToString(dgvLista.Rows(i).Cells(5).Value) = "Rechazado" Then
                 dgvLista.Rows.Item(i).DefaultCellStyle.BackColor = Color.Yellow
             End If
         Next
