@@ -23,9 +23,9 @@ Public Class frmListaFacturasCredito
 
     Private Sub frmListaFacturasCredito_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' 1024 is the Win32 MF_BYPOSITION flag, so this removes the system menu entry at
-        ' zero-based position 1.
-        Dim X As Integer = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim X As Integer = RemoveMenu(hMenu, &HF060, 0)
     End Sub
 
 #Region "BUSCAR CLIENTE"
@@ -95,8 +95,10 @@ Public Class frmListaFacturasCredito
             format2.Alignment = StringAlignment.Near
 
             Dim stringFont As Font = New Font("Arial", 15, FontStyle.Bold)
+            stringFont.Dispose()
             stringFont = New Font("Arial", 14, FontStyle.Bold)
             e.Graphics.DrawString(Empresa.NombreComercial, stringFont, Brushes.Black, 0, 85)
+            stringFont.Dispose()
             stringFont = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(Empresa.Representante, stringFont, Brushes.Black, 0, 105)
             e.Graphics.DrawString(Empresa.Cedula, stringFont, Brushes.Black, 0, 120)
@@ -105,6 +107,7 @@ Public Class frmListaFacturasCredito
             e.Graphics.DrawString(Empresa.Direccion1, stringFont, Brushes.Black, 0, 165)
             e.Graphics.DrawString(Empresa.CorreoElectronico, stringFont, Brushes.Black, 0, 180)
 
+            stringFont.Dispose()
             stringFont = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString("========================================", stringFont, Brushes.Black, 0, 200)
             e.Graphics.DrawString("RECIBO :", stringFont, Brushes.Black, 0, 215)
@@ -156,6 +159,10 @@ Public Class frmListaFacturasCredito
             ' Everything is drawn on one page at fixed offsets. Rows advance 15 units each,
             ' starting at 350.
             e.HasMorePages = False
+            stringFont.Dispose()
+            formatoDerecha.Dispose()
+            format1.Dispose()
+            format2.Dispose()
         Catch exc As Exception
             MessageBox.Show("ERROR: " & exc.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -193,11 +200,11 @@ Public Class frmListaFacturasCredito
 
         Call Conectar()
 
-        ' Only invoices with at least one AbonoVenta row for the same customer come back, because
-        ' both joins are inner. HAVING keeps only rows whose Estado equals Pendiente for the
+        ' Invoices with no AbonoVenta row for the same customer still come back, because the
+        ' payments join is a left join and a missing sum counts as zero. HAVING keeps only rows whose Estado equals Pendiente for the
         ' chosen IdCliente.
-        Dim comando As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand("SELECT Factura.Id, Factura.MedioPago, Factura.Fecha, Factura.Estado, Factura.Total, Sum(AbonoVenta.Abono) AS SumaDeAbono, Clientes.NombreComercial, Factura.IdCliente
-                                     FROM Clientes INNER JOIN (Factura INNER JOIN AbonoVenta ON Factura.Id = AbonoVenta.IdFactura) ON (Clientes.Id = Factura.IdCliente) AND (Clientes.Id = AbonoVenta.IdCliente)
+        Dim comando As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand("SELECT Factura.Id, Factura.MedioPago, Factura.Fecha, Factura.Estado, Factura.Total, IFNULL(Sum(AbonoVenta.Abono), 0) AS SumaDeAbono, Clientes.NombreComercial, Factura.IdCliente
+                                     FROM Clientes INNER JOIN (Factura LEFT JOIN AbonoVenta ON (Factura.Id = AbonoVenta.IdFactura) AND (Factura.IdCliente = AbonoVenta.IdCliente)) ON (Clientes.Id = Factura.IdCliente)
                                      GROUP BY Factura.Id, Factura.MedioPago, Factura.Fecha, Factura.Estado, Factura.Total, Clientes.NombreComercial, Factura.IdCliente
                                      HAVING (((Factura.Estado)='" & Pendiente & "') AND ((Factura.IdCliente)=@IdCliente));", Conexion)
         comando.Parameters.AddWithValue("@IdCliente", lblCodigoCliente.Text.Trim())
@@ -214,6 +221,8 @@ Public Class frmListaFacturasCredito
             End With
 
 
+            TotalSaldo = 0
+            TotalPagado = 0
             RegFactura = comando.ExecuteReader
             Dim lista As New System.Windows.Forms.ListViewItem
             While RegFactura.Read()
@@ -234,6 +243,8 @@ Public Class frmListaFacturasCredito
                     ' 25,000.00.
                     Saldo = Saldo - SumaAbono
                     lista.SubItems.Add(Format(Saldo, "#,###,##0.00"))
+                    TotalSaldo = TotalSaldo + Saldo
+                    TotalPagado = TotalPagado + SumaAbono
                 End With
             End While
             Call Desconectar()
