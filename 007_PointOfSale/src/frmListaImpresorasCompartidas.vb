@@ -9,10 +9,17 @@ Public Class frmListaImpresorasCompartidas
     Private Sub frmListaImpresorasCompartidas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim lngHwnd As Int32
         lngHwnd = GetSystemMenu(Me.Handle, 0&)
-        ' &H400 is MF_BYPOSITION, so this removes the second system menu entry by position,
-        ' normally Move.
-        Dim lRetVal As Int32 = RemoveMenu(lngHwnd, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim lRetVal As Int32 = RemoveMenu(lngHwnd, &HF060, 0)
         CargarImpresoras()
+        Try
+            CargarImpresorasCompartidas()
+        Catch ex As NotImplementedException
+            ' Without WMI (as under Mono) the shared flag cannot be read, so every installed
+            ' printer stays listed.
+            CargarImpresoras()
+        End Try
     End Sub
     Private Sub CargarImpresoras()
         Dim Prn As String
