@@ -7,9 +7,9 @@ Public Class frmListaPlus
 
     Private Sub frmListaPlus_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' &H400 makes the position zero-based, so this removes the second item of the window's
-        ' system menu.
-        Dim remove As Integer = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim remove As Integer = RemoveMenu(hMenu, &HF060, 0)
         LlenaBoton()
     End Sub
 
@@ -18,8 +18,14 @@ Public Class frmListaPlus
         Dim IngPath As String
         ' Photo file names in the Foto column are relative to this folder.
         Dim Carpeta = FolderSalida + "Fotos\"
-        For Each ctl As Control In FlowLayoutPanel1.Controls
+        For i As Integer = FlowLayoutPanel1.Controls.Count - 1 To 0 Step -1
+            Dim ctl As Control = FlowLayoutPanel1.Controls(i)
+            Dim fntOld As Font = ctl.Font
+            Dim imgOld As Image = ctl.BackgroundImage
             FlowLayoutPanel1.Controls.Remove(ctl)
+            ctl.Dispose()
+            If imgOld IsNot Nothing Then imgOld.Dispose()
+            fntOld.Dispose()
         Next
         FlowLayoutPanel1.Controls.Clear()
 
@@ -68,7 +74,11 @@ Public Class frmListaPlus
                     IngPath = Carpeta + IngName
                     ' Products with no photo file still get a plain button.
                     If System.IO.File.Exists(IngPath) Then
-                        btn_done.BackgroundImage = Image.FromFile(IngPath)
+                        Using fs As New FileStream(IngPath, FileMode.Open, FileAccess.Read)
+                            Using img As Image = Image.FromStream(fs)
+                                btn_done.BackgroundImage = New Bitmap(img)
+                            End Using
+                        End Using
                     End If
                     FlowLayoutPanel1.Controls.Add(btn_done)
                     AddHandler btn_done.Click, AddressOf btn_done_clicked
