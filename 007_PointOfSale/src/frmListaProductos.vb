@@ -11,9 +11,9 @@ Public Class frmListaProductos
         Dim x As Integer
 
         hMenu = GetSystemMenu(Me.Handle, False)
-        ' 1024 is MF_BYPOSITION, so the 1 is a zero-based position in the window menu, not a
-        ' command ID.
-        x = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        x = RemoveMenu(hMenu, &HF060, 0)
         Try
 
             'Recuperamos los datos
@@ -29,9 +29,10 @@ Public Class frmListaProductos
             lblCount.Text = dvgDatos.RowCount
             ' Called after binding because the grid has no columns until DataSource is set.
             FormatoGrilla()
-            Desconectar()
         Catch ex As Exception
-
+            MessageBox.Show("Error" & ex.Message)
+        Finally
+            Desconectar()
         End Try
     End Sub
     Private Sub FormatoGrilla()
@@ -51,7 +52,7 @@ Public Class frmListaProductos
                 .Columns(2).HeaderText = "Existencia"
                 .Columns(3).HeaderText = "Precio"
                 ' Alineamos las dos últimas columnas a la derecha
-                .Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+                .Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .Columns(2).DefaultCellStyle.Format = "0.00"
                 .Columns(3).DefaultCellStyle.Format = "0.00"
