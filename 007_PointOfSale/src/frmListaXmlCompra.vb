@@ -23,9 +23,9 @@ Public Class frmListaXmlCompra
     Private Sub frmListaXmlCompra_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu, x As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' &H400 is MF_BYPOSITION, so this removes the entry at zero-based position 1 of the
-        ' window's system menu, whatever that entry is.
-        x = RemoveMenu(hMenu, 1, &H400)
+        ' &H0 is MF_BYCOMMAND, so this removes the Close entry (SC_CLOSE, &HF060) of the
+        ' window's system menu, wherever it sits.
+        x = RemoveMenu(hMenu, &HF060, &H0)
 
         BackgroundWorker1.WorkerReportsProgress = True
         BackgroundWorker1.WorkerSupportsCancellation = True
@@ -37,7 +37,7 @@ Public Class frmListaXmlCompra
     Private Sub cmdBuscarFacturas_Click(sender As Object, e As EventArgs) Handles cmdBuscarFacturas.Click
         ' BackgroundWorker2 parses this text back with the same "dd/MM/yyyy" pattern and the
         ' invariant culture, so both formats must change together.
-        txtFilter.Text = datInicio.Value.ToString("dd/MM/yyyy")
+        txtFilter.Text = datInicio.Value.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
 
         ' Disabling the button keeps a worker from being started again while it is still busy.
         ' Only one radio button can be checked, so only one worker runs per click.
@@ -51,7 +51,7 @@ Public Class frmListaXmlCompra
         If rdbVerFecha.Checked = True Then
             cmdBuscarFacturas.Enabled = False
             pictloading.Visible = True
-            BackgroundWorker2.RunWorkerAsync()
+            BackgroundWorker2.RunWorkerAsync(txtFilter.Text)
         End If
     End Sub
 
@@ -112,7 +112,7 @@ Public Class frmListaXmlCompra
         rutaArchivo = Variables.FolderSalida & "Email\"
 
         Try
-            txtFilter.Text = datInicio.Value.ToString("dd/MM/yyyy")
+            Dim filtro As String = CStr(e.Argument)
 
             Dim archivos() As String = IO.Directory.GetFiles(rutaArchivo, "*.xml", IO.SearchOption.TopDirectoryOnly)
             dt = New DataTable
@@ -127,7 +127,7 @@ Public Class frmListaXmlCompra
             Dim provider As System.Globalization.CultureInfo = System.Globalization.CultureInfo.InvariantCulture
             Dim format As String = "dd/MM/yyyy"
             ' The range covers the whole chosen day, from 00:00:00 to 23:59:59.
-            Dim startDate As DateTime = DateTime.ParseExact(txtFilter.Text, format, provider)
+            Dim startDate As DateTime = DateTime.ParseExact(filtro, format, provider)
             Dim endDate As New DateTime(startDate.Year, startDate.Month, startDate.Day, 23, 59, 59)
 
             For Each strFile As String In archivos
@@ -175,6 +175,8 @@ Public Class frmListaXmlCompra
 
         ElseIf e.Error IsNot Nothing Then
             MessageBox.Show("Seroducido un error durante la ejecución: " & e.Error.Message)
+            pictloading.Visible = False
+            cmdBuscarFacturas.Enabled = True
 
         Else
             dvgLista.Visible = True
@@ -302,6 +304,9 @@ Public Class frmListaXmlCompra
     End Sub
 
     Private Sub btnEliminarXml_Click(sender As Object, e As EventArgs) Handles btnEliminarXml.Click
+        If BackgroundWorker1.IsBusy Or BackgroundWorker2.IsBusy Then
+            Exit Sub
+        End If
 
         If dvgLista.SelectedRows.Count = 0 And dvgLista.CurrentRow Is Nothing Then
             MessageBox.Show("Por favor, seleccione una fila primero")
@@ -383,15 +388,15 @@ Public Class frmListaXmlCompra
     End Sub
 
     Private Sub RevizaXML()
+        Respuesta = False
 
         If dvgLista.Rows.Count = 0 Then
             MessageBox.Show("No hay datos para procesar...!!!!", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
 
-        ' PasaCodigo is updated only when the current row is selected. Otherwise the file name
-        ' left by an earlier action is used.
-        If dvgLista.CurrentRow.Selected Then
+        ' PasaCodigo is taken from the current row.
+        If dvgLista.CurrentRow IsNot Nothing Then
             Variables.PasaCodigo = Convert.ToString(dvgLista.CurrentRow.Cells(2).Value)
         End If
 
@@ -437,6 +442,7 @@ Public Class frmListaXmlCompra
             ' supplier's own code) to a Productos row. The first line that does not resolve stops
             ' the check.
             For Each ndoLinea As Xml.XmlElement In linea
+                CodProveedor = ""
                 Dim xp As Xml.XmlNodeList = ndoLinea.GetElementsByTagName("CodigoComercial")
 
                 Dim xnList As Xml.XmlNodeList
@@ -486,6 +492,7 @@ Public Class frmListaXmlCompra
             Next
             ConexionDB.Desconectar()
         Catch ex As Exception
+            Respuesta = False
             MessageBox.Show("Ha ocurrido un error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ConexionDB.Desconectar()
