@@ -10,7 +10,7 @@ Public Class frmMenuClientes
         Dim hMenu As Integer
         Dim iR As Integer
         hMenu = GetSystemMenu(Me.Handle, 0) 'Quitar menu de botones
-        iR = RemoveMenu(hMenu, 1, &H400)
+        iR = RemoveMenu(hMenu, &HF060, 0)
 
         CargarClientes()
 
@@ -44,10 +44,10 @@ Public Class frmMenuClientes
             Label3.Text = dgFacturas.RowCount
             FormatoGrilla()
 
-            Desconectar()
-
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+        Finally
+            Desconectar()
         End Try
 
 
