@@ -9,8 +9,8 @@ Public Class frmMenuCuentasXcobrar
     Private Sub frmMenuCuentasXcobrar_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' &H400 makes the 1 a zero-based position in the system menu rather than a command ID.
-        Dim result As Integer = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE), not a position.
+        Dim result As Integer = RemoveMenu(hMenu, &HF060, 0)
 
         CargarDatos()
 
@@ -19,19 +19,22 @@ Public Class frmMenuCuentasXcobrar
     Public Sub CargarDatos()
         Dim tablacxc As String = "Pendiente"
         ConexionDB.Conectar()
-        ' The inner join leaves out pending invoices whose IdCliente has no matching customer row.
-        Dim da As New MySqlDataAdapter("SELECT Factura.Id, Clientes.NombreComercial, Factura.MedioPago, Factura.Fecha, Factura.Estado, Factura.Total
-                                        FROM Clientes INNER JOIN Factura ON Clientes.Id = Factura.IdCliente
-                                        WHERE Factura.Estado=@estado", ConexionDB.Conexion)
-        da.SelectCommand.Parameters.AddWithValue("@estado", tablacxc)
+        Try
+            ' The inner join leaves out pending invoices whose IdCliente has no matching customer row.
+            Dim da As New MySqlDataAdapter("SELECT Factura.Id, Clientes.NombreComercial, Factura.MedioPago, Factura.Fecha, Factura.Estado, Factura.Total
+                                            FROM Clientes INNER JOIN Factura ON Clientes.Id = Factura.IdCliente
+                                            WHERE Factura.Estado=@estado", ConexionDB.Conexion)
+            da.SelectCommand.Parameters.AddWithValue("@estado", tablacxc)
 
-        Dim dt As New DataSet
-        da.Fill(dt)
-        ' The same DataView is reused, so each reload replaces the grid's rows.
-        dv.Table = dt.Tables(0)
-        dgFacturas.DataSource = dv
-        FormatoGrilla()
-        ConexionDB.Desconectar()
+            Dim dt As New DataSet
+            da.Fill(dt)
+            ' The same DataView is reused, so each reload replaces the grid's rows.
+            dv.Table = dt.Tables(0)
+            dgFacturas.DataSource = dv
+            FormatoGrilla()
+        Finally
+            ConexionDB.Desconectar()
+        End Try
 
     End Sub
 
@@ -52,7 +55,7 @@ Public Class frmMenuCuentasXcobrar
 
             .Columns(5).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             ' Example: 1234.5 shows as "1,234.50" under an en-US culture.
-            .Columns(5).DefaultCellStyle.Format = "0,0.00"
+            .Columns(5).DefaultCellStyle.Format = "#,0.00"
             .Columns("Fecha").DefaultCellStyle.Format = "dd/MM/yyyy"
 
             .Columns(0).Width = 110
