@@ -10,9 +10,9 @@ Public Class frmMenuCuentasXpagar
     Private Sub frmMenuCuentasXpagar_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim sMenu As Integer
         sMenu = GetSystemMenu(Me.Handle, 0)
-        ' Removes the system menu entry at position 1; &H400 selects the item by position rather
-        ' than by command ID.
-        Dim i As Integer = RemoveMenu(sMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim i As Integer = RemoveMenu(sMenu, &HF060, 0)
         CargarDatos()
     End Sub
 
@@ -20,20 +20,23 @@ Public Class frmMenuCuentasXpagar
         Dim Estado As String
         Estado = "Pendiente"
         ConexionDB.Conectar()
-        Dim da As New MySqlDataAdapter("SELECT Compra.Id, Proveedores.NombreComercial, Compra.MedioPago, Compra.Fecha, Compra.Estado, Compra.Total
-                                        FROM Proveedores INNER JOIN Compra ON Proveedores.Id = Compra.IdProveedor
-                                        WHERE Compra.Estado=@Estado", ConexionDB.Conexion)
-        da.SelectCommand.Parameters.AddWithValue("@Estado", Estado)
-        Dim ds As New DataSet()
-        da.Fill(ds)
-        ' The same view is rebound on each call, so calling CargarDatos again refreshes the grid
-        ' with the current pending invoices.
-        dv.Table = ds.Tables(0)
-        dgFacturas.DataSource = dv
-        ' Must run after the grid is bound, because the columns come from the query. Indexes 0 to
-        ' 5 follow the SELECT column order, so reordering the query mislabels them.
-        FormatoGrilla()
-        ConexionDB.Desconectar()
+        Try
+            Dim da As New MySqlDataAdapter("SELECT Compra.Id, Proveedores.NombreComercial, Compra.MedioPago, Compra.Fecha, Compra.Estado, Compra.Total
+                                            FROM Proveedores INNER JOIN Compra ON Proveedores.Id = Compra.IdProveedor
+                                            WHERE Compra.Estado=@Estado", ConexionDB.Conexion)
+            da.SelectCommand.Parameters.AddWithValue("@Estado", Estado)
+            Dim ds As New DataSet()
+            da.Fill(ds)
+            ' The same view is rebound on each call, so calling CargarDatos again refreshes the grid
+            ' with the current pending invoices.
+            dv.Table = ds.Tables(0)
+            dgFacturas.DataSource = dv
+            ' Must run after the grid is bound, because the columns come from the query. Indexes 0 to
+            ' 5 follow the SELECT column order, so reordering the query mislabels them.
+            FormatoGrilla()
+        Finally
+            ConexionDB.Desconectar()
+        End Try
     End Sub
 
     Private Sub FormatoGrilla()
@@ -41,14 +44,14 @@ Public Class frmMenuCuentasXpagar
             .AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
             .MultiSelect = False
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect
-            .Columns(0).HeaderText = "Factura"
-            .Columns(1).HeaderText = "Cliente"
+            .Columns(0).HeaderText = "Compra"
+            .Columns(1).HeaderText = "Proveedor"
             .Columns(2).HeaderText = "Tipo"
             .Columns(3).HeaderText = "Fecha"
             .Columns(4).HeaderText = "Estado"
             .Columns(5).HeaderText = "Total"
             .Columns(5).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns(5).DefaultCellStyle.Format = "0,0.00"
+            .Columns(5).DefaultCellStyle.Format = "#,0.00"
             ' Looked up by name, so the query must keep returning a column named Fecha.
             .Columns("Fecha").DefaultCellStyle.Format = "dd/MM/yyyy"
 
