@@ -5,10 +5,10 @@ Public Class frmMenuEstimados
     Private Declare Function GetSystemMenu Lib "USER32" (ByVal hwnd As Integer, ByVal bRevert As Integer) As Integer
     Private Declare Function RemoveMenu Lib "USER32" (ByVal hMenu As Integer, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
     Private Sub frmMenuEstimados_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' &H400 makes RemoveMenu treat 1 as a position in the window's system menu rather than as
-        ' a command ID.
+        ' 0 makes RemoveMenu treat &HF060 as the Close command ID (SC_CLOSE) rather than as a
+        ' position in the window's system menu.
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        Dim menuHabilitado = RemoveMenu(hMenu, 1, &H400)
+        Dim menuHabilitado = RemoveMenu(hMenu, &HF060, 0)
         CargarFacturas()
     End Sub
     Private Sub CargarFacturas()
@@ -41,9 +41,11 @@ Public Class frmMenuEstimados
             ' The grid binds straight to this table, so the Id in column 0 is the estimate Id that
             ' print and email pass on.
             Me.dvgDatos.DataSource = dt
-            ConexionDB.Desconectar()
             Call FormatoGrilla()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Atención", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            ConexionDB.Desconectar()
         End Try
     End Sub
 
