@@ -8,10 +8,10 @@ Public Class frmMenuInventario
     Private Declare Function GetSystemMenu Lib "USER32" (ByVal hwnd As Integer, ByVal bRevert As Integer) As Integer
     Private Declare Function RemoveMenu Lib "USER32" (ByVal hMenu As Integer, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
     Private Sub frmMenuInventario_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' bRevert 0 returns the window menu copy that can be changed; &H400 selects by position,
-        ' so index 1 removes the second entry.
+        ' bRevert 0 returns the window menu copy that can be changed; 0 (MF_BYCOMMAND) makes &HF060
+        ' the command id of Close (SC_CLOSE), not a position.
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        Dim X As Integer = RemoveMenu(hMenu, 1, &H400)
+        Dim X As Integer = RemoveMenu(hMenu, &HF060, 0)
         CargarProductos()
     End Sub
 
@@ -39,7 +39,7 @@ Public Class frmMenuInventario
         End If
     End Sub
     ''' <summary>
-    ''' Public so other screens can reload the list; any exception is caught here without a message.
+    ''' Public so other screens can reload the list; any exception is caught here and shown in a message.
     ''' </summary>
     Public Sub CargarProductos()
         Try
@@ -58,6 +58,7 @@ Public Class frmMenuInventario
             Desconectar()
             FormatoGrilla()
         Catch ex As Exception
+            MessageBox.Show("Error al cargar los productos: " & ex.Message, "Atención", MessageBoxButtons.OK)
         End Try
     End Sub
     Private Sub FormatoGrilla()
