@@ -41,8 +41,8 @@ Public Class frmPagoFacturasVenta
         Dim hMenu As Integer
         Dim retval As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' &H400 is MF_BYPOSITION, so this removes the second entry of the window's system menu.
-        retval = RemoveMenu(hMenu, 1, (&H400))
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE), not a position.
+        retval = RemoveMenu(hMenu, &HF060, 0)
         CargarPagos()
     End Sub
 
@@ -95,10 +95,10 @@ Public Class frmPagoFacturasVenta
         Dim TotalAbono As Double = 0
         Dim TotalF As Double = 0
         ConexionDB.Conectar()
-        ' The inner join on AbonoVenta lists only invoices that have at least one AbonoVenta row
-        ' for the same customer. Estado and IdCliente are filtered in HAVING, after grouping.
-        Dim Consulta As New MySqlCommand("SELECT Factura.Id, Factura.MedioPago, Factura.Fecha, Factura.Estado, Factura.Total, Sum(AbonoVenta.Abono) AS SumaDeAbono, Clientes.NombreComercial, Factura.IdCliente
-                                     FROM Clientes INNER JOIN (Factura INNER JOIN AbonoVenta ON Factura.Id = AbonoVenta.IdFactura) ON (Clientes.Id = Factura.IdCliente) AND (Clientes.Id = AbonoVenta.IdCliente)
+        ' The left join on AbonoVenta also lists invoices with no AbonoVenta row, their sum
+        ' counted as zero. Estado and IdCliente are filtered in HAVING, after grouping.
+        Dim Consulta As New MySqlCommand("SELECT Factura.Id, Factura.MedioPago, Factura.Fecha, Factura.Estado, Factura.Total, IFNULL(Sum(AbonoVenta.Abono), 0) AS SumaDeAbono, Clientes.NombreComercial, Factura.IdCliente
+                                     FROM Clientes INNER JOIN (Factura LEFT JOIN AbonoVenta ON (Factura.Id = AbonoVenta.IdFactura) AND (Factura.IdCliente = AbonoVenta.IdCliente)) ON (Clientes.Id = Factura.IdCliente)
                                      GROUP BY Factura.Id, Factura.MedioPago, Factura.Fecha, Factura.Estado, Factura.Total, Clientes.NombreComercial, Factura.IdCliente
                                      HAVING Factura.Estado=@Estado AND Factura.IdCliente=@IdCliente", Conexion)
         Consulta.Parameters.AddWithValue("@Estado", Pendiente)
@@ -131,7 +131,7 @@ Public Class frmPagoFacturasVenta
                 Factura.SubItems.Add(CStr(Microsoft.VisualBasic.Format(CDbl(TotalF), "#,###,##0.00")))
             Loop
             ConexionDB.Desconectar()
-        Catch ex As OleDbException
+        Catch ex As MySqlException
             MsgBox(ex.Message)
         Finally
             ConexionDB.Desconectar()
@@ -240,8 +240,10 @@ Public Class frmPagoFacturasVenta
             sf3.Alignment = StringAlignment.Near
 
             Dim drawFont As New System.Drawing.Font("Arial", 15, FontStyle.Bold)
+            drawFont.Dispose()
             drawFont = New System.Drawing.Font("Arial", 14, FontStyle.Bold)
             e.Graphics.DrawString(Empresa.NombreComercial, drawFont, Brushes.Black, 0, 85)
+            drawFont.Dispose()
             drawFont = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(Empresa.Representante, drawFont, Brushes.Black, 0, 105)
             e.Graphics.DrawString(Empresa.Cedula, drawFont, Brushes.Black, 0, 120)
@@ -251,6 +253,7 @@ Public Class frmPagoFacturasVenta
             e.Graphics.DrawString(Empresa.CorreoElectronico, drawFont, Brushes.Black, 0, 180)
 
 
+            drawFont.Dispose()
             drawFont = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
 
             e.Graphics.DrawString("========================================", drawFont, Brushes.Black, 0, 200)
@@ -312,6 +315,10 @@ Public Class frmPagoFacturasVenta
             e.Graphics.DrawString(Format(TotalPagado, "###,##0.00"), drawFont, Brushes.Black, X2, Y2, sf)
 
 
+            drawFont.Dispose()
+            sf.Dispose()
+            sf2.Dispose()
+            sf3.Dispose()
             e.HasMorePages = False
 
         Catch ex As Exception
