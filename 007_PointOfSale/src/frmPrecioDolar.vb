@@ -10,9 +10,9 @@ Public Class frmPrecioDolar
     Private Declare Function RemoveMenu Lib "USER32" (ByVal hMenu As Integer, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
     Private Sub frmPrecioDolar_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' 1024 is MF_BYPOSITION, so the second system-menu item is removed by its position, not by
-        ' its command id.
-        Dim removed As Integer = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim removed As Integer = RemoveMenu(hMenu, &HF060, 0)
         ' Without a connection no request is made and the three labels stay blank.
         If CompruebaConexionInternet() Then
             Consultar()
@@ -24,9 +24,11 @@ Public Class frmPrecioDolar
         Try
             Dim URL As String = "https://apis.gometa.org/tdc/tdc.json"
             Dim dataRequest As System.Net.WebRequest = System.Net.WebRequest.Create(URL)
-            Dim dataResponse As System.Net.WebResponse = dataRequest.GetResponse()
-            Dim dataStream As System.IO.StreamReader = New System.IO.StreamReader(dataResponse.GetResponseStream())
-            text = dataStream.ReadToEnd().Trim()
+            Using dataResponse As System.Net.WebResponse = dataRequest.GetResponse()
+                Using dataStream As System.IO.StreamReader = New System.IO.StreamReader(dataResponse.GetResponseStream())
+                    text = dataStream.ReadToEnd().Trim()
+                End Using
+            End Using
 
             Dim _data As ExchangeRate.gometa = JsonConvert.DeserializeObject(Of ExchangeRate.gometa)(text)
             lblFecha.Text = _data.compra_date.ToString("dd-MM-yyyy")
