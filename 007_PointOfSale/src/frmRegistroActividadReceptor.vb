@@ -19,9 +19,9 @@ Public Class frmRegistroActividadReceptor
         Dim HwndMenu As Integer
         Dim StatusMenu As Integer
         HwndMenu = GetSystemMenu(Me.Handle, 0)
-        ' 1024 is MF_BYPOSITION, so the 1 is a zero-based position in the window's system menu,
-        ' not a command id.
-        StatusMenu = RemoveMenu(HwndMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the window's
+        ' system menu, not a position.
+        StatusMenu = RemoveMenu(HwndMenu, &HF060, 0)
 
         txtCodigoCliente.Text = Variables.PasaCodigo
         txtNombreCliente.Text = Variables.NombreCliente
@@ -36,7 +36,7 @@ Public Class frmRegistroActividadReceptor
 
         LimpiarTextos()
 
-        ' Borrar and Editar stay disabled until a successful Guardar or Editar enables them again.
+        ' Borrar and Editar stay disabled until a successful Guardar or a grid row selection enables them again.
         btnNuevo.Enabled = False
         btnBorrar.Enabled = False
         btnEditar.Enabled = False
@@ -187,6 +187,9 @@ Public Class frmRegistroActividadReceptor
             ' campos; cell 2 is the customer id and is not copied.
             txtCodigo.Text = Convert.ToString(dvgDatos.CurrentRow.Cells(1).Value)
             txtDescripcion.Text = Convert.ToString(dvgDatos.CurrentRow.Cells(3).Value)
+            btnNuevo.Enabled = True
+            btnBorrar.Enabled = True
+            btnEditar.Enabled = True
 
         End If
     End Sub
