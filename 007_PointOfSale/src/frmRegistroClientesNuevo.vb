@@ -37,8 +37,8 @@ Public Class frmRegistroClientesNuevo
         Dim HMenu As Integer
         Dim lResult As Integer
         HMenu = GetSystemMenu(Handle, 0)
-        ' 1024 is MF_BYPOSITION, so 1 is a zero-based menu position, not a command ID.
-        lResult = RemoveMenu(HMenu, 1, 1024)
+        ' &HF060 is SC_CLOSE and 0 is MF_BYCOMMAND, so the Close command is removed by its ID.
+        lResult = RemoveMenu(HMenu, &HF060, 0)
 
         CargarIdentificacion()
         CargarGrilla()
@@ -70,6 +70,7 @@ Public Class frmRegistroClientesNuevo
             FormatoGrilla()
             ConexionDB.Desconectar()
         Catch ex As Exception
+            MessageBox.Show("Ocurrió un error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -294,10 +295,24 @@ Public Class frmRegistroClientesNuevo
 
     Private Sub txtFiltro_TextChanged(sender As Object, e As EventArgs) Handles txtFiltro.TextChanged
         ' Doubling the quote escapes it inside the expression literal. For example, O'NEIL becomes
-        ' 'O''NEIL%', a prefix match on Representante. A * or % typed in the filter acts as a
-        ' wildcard.
-        dv.RowFilter = "Representante LIKE '" & txtFiltro.Text.Replace("'", "''") & "%'"
+        ' 'O''NEIL%', a prefix match on Representante. A *, %, [ or ] typed in the filter is
+        ' matched literally.
+        dv.RowFilter = "Representante LIKE '" & EscaparLike(txtFiltro.Text) & "%'"
     End Sub
+
+    Private Function EscaparLike(valor As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In valor
+            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
+                sb.Append("[").Append(c).Append("]")
+            ElseIf c = "'"c Then
+                sb.Append("''")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString()
+    End Function
 
     Private Sub dgvDatos_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvDatos.CellClick
         If Not dgvDatos.RowCount > 0 Then Exit Sub
