@@ -12,9 +12,9 @@ Public Class frmRegistroProductos
         Dim hMenu As Integer
         Dim rc As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' RemoveMenu with flag 1024 (MF_BYPOSITION) removes the entry at zero-based position 1 of
-        ' the system menu. In the standard menu that entry is Move.
-        rc = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        rc = RemoveMenu(hMenu, &HF060, 0)
         CargarImpuestos()
         CargarUnidadmedida()
         ' Only users with Tipo 1 may type the stock directly. For everyone else Existencia stays
@@ -91,6 +91,7 @@ Public Class frmRegistroProductos
         ' FolderSalida must end with a path separator, because "Fotos\" is appended directly.
         ' Image.FromFile keeps the file open while the image is shown, so a displayed photo stays
         ' locked on disk.
+        If PicFoto.Image IsNot Nothing Then PicFoto.Image.Dispose()
         If File.Exists(FolderDestino & txtFoto.Text) Then
             Dim bmp = Image.FromFile(FolderDestino & txtFoto.Text)
             PicFoto.Image = CType(bmp, Image)
@@ -146,6 +147,7 @@ Public Class frmRegistroProductos
         ' throws.
         cmbUnid.SelectedIndex = 0
         cmbImpuestos.SelectedIndex = 0
+        If PicFoto.Image IsNot Nothing Then PicFoto.Image.Dispose()
         PicFoto.Image = Nothing
         ' Setting SelectedIndex in code does not raise SelectionChangeCommitted. txtTarifa is
         ' therefore not synced to the combo and ends as "0" after clearing.
@@ -174,15 +176,15 @@ Public Class frmRegistroProductos
         txtTarifa.Focus()
     End Sub
     Private Sub btnGuardar_Click(sender As Object, e As EventArgs) Handles btnGuardar.Click
+        Respuesta = True
         If chkVerificar.Checked Then
             VerificarImpuestos()
         End If
         ' Prices are recomputed from cost, margins and tarifa before the other checks. Whenever
         ' those inputs are numeric, the saved prices are the calculated ones.
         CalcularPrecioVenta()
-        ' txtCodigo_KeyPress reads the same Respuesta flag after CargarDatosProducto. Only
-        ' VerificarImpuestos sets it in this handler, so with chkVerificar unchecked this test
-        ' reads whatever value was last left in it.
+        ' txtCodigo_KeyPress reads the same Respuesta flag after CargarDatosProducto. It is set
+        ' to True at the start of this handler, so with chkVerificar unchecked this test passes.
         If Respuesta = False Then
             MessageBox.Show("Tarifa no coresponde al impuesto...")
             Exit Sub
@@ -251,12 +253,13 @@ Public Class frmRegistroProductos
         End If
     End Sub
     Private Sub btnEditar_Click(sender As Object, e As EventArgs) Handles btnEditar.Click
+        Respuesta = True
         If chkVerificar.Checked Then
             VerificarImpuestos()
         End If
         CalcularPrecioVenta()
-        ' Same shared flag as in btnGuardar_Click. With chkVerificar unchecked, the result depends
-        ' on the last code that set Respuesta.
+        ' Same shared flag as in btnGuardar_Click, set to True at the start of this handler, so
+        ' with chkVerificar unchecked this test passes.
         If Respuesta = False Then
             MessageBox.Show("Tarifa no coresponde al impuesto...")
             Exit Sub
@@ -493,6 +496,7 @@ Public Class frmRegistroProductos
                     txtFormaFarmaceutica.Text = Producto.FormaFarmaceutica
                     FolderDestino = FolderSalida
                     FolderDestino += "Fotos\"
+                    If PicFoto.Image IsNot Nothing Then PicFoto.Image.Dispose()
                     If File.Exists(FolderDestino & txtFoto.Text) Then
                         Dim bmp = Image.FromFile(FolderDestino & txtFoto.Text)
                         PicFoto.Image = CType(bmp, Image)
@@ -652,6 +656,7 @@ Public Class frmRegistroProductos
     Private Sub btnSeleccionar_Click(sender As Object, e As EventArgs) Handles btnSeleccionar.Click
         rutaFoto = ""
         fileName = ""
+        If PicFoto.Image IsNot Nothing Then PicFoto.Image.Dispose()
         PicFoto.Image = Nothing
         OpenFileDialog.Filter = "Text files (*.JPG)|*.JPG"
         OpenFileDialog.FileName = ""
@@ -697,8 +702,8 @@ Public Class frmRegistroProductos
         Dim Comando As MySqlCommand
         Dim Registros As MySqlDataReader
 
-        ' x stays False when the query throws, so a database error is reported below as an
-        ' unregistered product.
+        ' When the query throws, the error is shown, the reader and connection are closed and
+        ' the handler ends.
         Try
             Conectar()
             Comando = Conexion.CreateCommand
@@ -717,6 +722,9 @@ Public Class frmRegistroProductos
             Registros = Nothing
         Catch ex As Exception
             MsgBox(ex.Message)
+            If Registros IsNot Nothing Then Registros.Close()
+            Desconectar()
+            Exit Sub
         Finally
             Comando = Nothing
             Registros = Nothing
@@ -834,9 +842,10 @@ Public Class frmRegistroProductos
 
             ' Verificar si hay algún hueco en la secuencia de valores de "Codigo"
             Dim valorFaltante As String = ""
+            listaCodigo.Sort()
             ' Adjacent entries are compared, so the scan relies on listaCodigo being in ascending
-            ' numeric order. The list is not sorted after reading and keeps whatever order the
-            ' query returns. Only the first number after each break is tried: for 5 followed by 9,
+            ' numeric order. The list is sorted just above, whatever order the query returned.
+            ' Only the first number after each break is tried: for 5 followed by 9,
             ' only 6 is checked, and 7 and 8 are never looked at.
             For i As Integer = 1 To listaCodigo.Count - 1
                 ' Duplicates that parse to the same number, such as "1" and "0001", also count as
