@@ -14,7 +14,7 @@ Public Class frmRegistroUsuarios
     Private Sub frmRegistroUsuarios_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim hMenu As Integer, a As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        a = RemoveMenu(hMenu, 1, &H400)
+        a = RemoveMenu(hMenu, &HF060, 0)
         CargaTipoUsuario()
         CargarGilla()
         FormataGrilla()
@@ -95,12 +95,14 @@ Public Class frmRegistroUsuarios
                 "where Id = ?",
                 New Object() {txtCodigo.Text})
                 Call Desconectar()
+                Call CargarGilla()
+                Call LimpiarTextos()
             End If
         End If
     End Sub
 
     Private Sub txtBuscar_TextChanged(sender As Object, e As EventArgs) Handles txtBuscar.TextChanged
-        dv.RowFilter = "Nombre LIKE '" + txtBuscar.Text.Replace("'", "''") + "%'"
+        dv.RowFilter = "Nombre LIKE '" + System.Text.RegularExpressions.Regex.Replace(txtBuscar.Text.Replace("'", "''"), "[*%\[\]]", "[$0]") + "%'"
     End Sub
 
 #Region "Gilla"
@@ -119,11 +121,11 @@ Public Class frmRegistroUsuarios
             dv.Table = ds.Tables(0)
             dgLista.DataSource = dv
 
-        Catch ex As OleDb.OleDbException
+        Catch ex As MySqlException
             MessageBox.Show(ex.ToString)
+        Finally
+            Call Desconectar()
         End Try
-
-        Call Desconectar()
 
     End Sub
 
