@@ -16,7 +16,7 @@ Public Class frmReporteComprasXfecha
         ' Load system menu handle 
         lhMenu = GetSystemMenu(Me.Handle, 0)
         ' Remove "Close" from system menu 
-        lReturn = RemoveMenu(lhMenu, 1, &H400)
+        lReturn = RemoveMenu(lhMenu, &HF060, &H0)
 
     End Sub
 
@@ -60,9 +60,10 @@ Public Class frmReporteComprasXfecha
             Call SumarTotales()
 
         Catch ex As Exception
-            ' Any failure closes the connection and is swallowed, and the grid keeps showing its
-            ' previous contents.
+            ' Any failure closes the connection and is reported to the user, and the grid keeps
+            ' showing its previous contents.
             Call Desconectar()
+            MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -129,6 +130,10 @@ Public Class frmReporteComprasXfecha
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.ShowDialog()
     End Sub
+    Private Sub PrintReporte_BeginPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintReporte.BeginPrint
+        Contador = 0
+        printLine = 0
+    End Sub
     ''' <summary>
     ''' These are form fields so that their values survive between the separate PrintPage calls for
     ''' each page.
@@ -152,9 +157,11 @@ Public Class frmReporteComprasXfecha
 
             Dim FontTitulo As Font = New Font("Arial", 15, FontStyle.Bold)
 
+            FontTitulo.Dispose()
             FontTitulo = New Font("Arial", 14, FontStyle.Bold)
             e.Graphics.DrawString(VariablesClases.Empresa.NombreComercial, FontTitulo, Brushes.Black, 00.0F, 85)
 
+            FontTitulo.Dispose()
             FontTitulo = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(VariablesClases.Empresa.Representante, FontTitulo, Brushes.Black, 00.0F, 105)
             e.Graphics.DrawString(VariablesClases.Empresa.Cedula, FontTitulo, Brushes.Black, 00.0F, 120)
@@ -164,6 +171,7 @@ Public Class frmReporteComprasXfecha
             e.Graphics.DrawString(VariablesClases.Empresa.CorreoElectronico, FontTitulo, Brushes.Black, 00.0F, 180)
 
             'LINEA
+            FontTitulo.Dispose()
             FontTitulo = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString("==========================================================================================================================", FontTitulo, Brushes.Black, 00.0F, 200)
 
@@ -248,6 +256,10 @@ Public Class frmReporteComprasXfecha
 
             End If
 
+            FontTitulo.Dispose()
+            format.Dispose()
+            format2.Dispose()
+            format3.Dispose()
 
         Catch ex As Exception
             MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
