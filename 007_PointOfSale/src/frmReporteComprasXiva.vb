@@ -90,9 +90,10 @@ Public Class frmReporteComprasXiva
             ' SumarTotales, PrintPage and the export.
             FormatoGrilla()
         Catch ex As Exception
-            ' Any failure here only closes the connection. No message is shown, and the grid keeps
-            ' what it showed before.
+            ' Any failure here closes the connection, clears the grid and shows the error.
             ConexionDB.Desconectar()
+            dgvDatos.DataSource = Nothing
+            MsgBox(ex.Message)
         End Try
         '*******************************************************************
     End Sub
@@ -125,7 +126,7 @@ Public Class frmReporteComprasXiva
         End With
     End Sub
     Public Sub CargarImpuestos()
-        Dim fechai As String = datInicio.Value.ToString("yyyy-MM-dd 01:00:00")
+        Dim fechai As String = datInicio.Value.ToString("yyyy-MM-dd 00:00:00")
         Dim fechaf As String = datFinal.Value.ToString("yyyy-MM-dd 23:59:59")
 
         ConexionDB.Conectar()
@@ -178,7 +179,7 @@ Public Class frmReporteComprasXiva
                 End Select
             Loop
             ConexionDB.Desconectar()
-        Catch ex As OleDb.OleDbException
+        Catch ex As MySql.Data.MySqlClient.MySqlException
             MsgBox(ex.Message)
         Finally
             ConexionDB.Desconectar()
@@ -249,8 +250,10 @@ Public Class frmReporteComprasXiva
             'ESTILO LETRA
             Dim LetraTitulos As New Font("Arial", 15, FontStyle.Bold)
             '******************************ENCABEZADO*****************************************
+            LetraTitulos.Dispose()
             LetraTitulos = New Font("Arial", 14, FontStyle.Bold)
             e.Graphics.DrawString(VariablesClases.Empresa.NombreComercial, LetraTitulos, Brushes.Black, 0, 85)
+            LetraTitulos.Dispose()
             LetraTitulos = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(VariablesClases.Empresa.Representante, LetraTitulos, Brushes.Black, 0, 105)
             e.Graphics.DrawString(VariablesClases.Empresa.Cedula, LetraTitulos, Brushes.Black, 0, 120)
@@ -258,6 +261,7 @@ Public Class frmReporteComprasXiva
             e.Graphics.DrawString(VariablesClases.Empresa.Direccion1, LetraTitulos, Brushes.Black, 0, 150)
             e.Graphics.DrawString(VariablesClases.Empresa.Direccion2, LetraTitulos, Brushes.Black, 0, 165)
             e.Graphics.DrawString(VariablesClases.Empresa.CorreoElectronico, LetraTitulos, Brushes.Black, 0, 180)
+            LetraTitulos.Dispose()
             LetraTitulos = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString("==========================================================================================================================", LetraTitulos, Brushes.Black, 0, 200)
             e.Graphics.DrawString("REPORTE : ", LetraTitulos, Brushes.Black, 0, 215)
@@ -310,7 +314,9 @@ Public Class frmReporteComprasXiva
                 Contador += 1
             End While
             '*******************************************SUB-TOTAL**********************************************************************
-            If Contador >= dgvDatos.Rows.Count Then
+            If Contador >= dgvDatos.Rows.Count AndAlso Variables.Z > 275 AndAlso Variables.Z + 180 > e.MarginBounds.Bottom Then
+                e.HasMorePages = True
+            ElseIf Contador >= dgvDatos.Rows.Count Then
                 Variables.Y = 10
                 e.Graphics.DrawString("=========================================================================================================================", LetraTitulos, Brushes.Black, Variables.Y, Variables.Z)
                 Variables.Z = Variables.Z + 15
@@ -348,6 +354,7 @@ Public Class frmReporteComprasXiva
                 Variables.Y = 0
                 Variables.Z = Variables.Z + 15
             End If
+            LetraTitulos.Dispose()
         Catch ex As Exception
             MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
@@ -366,6 +373,10 @@ Public Class frmReporteComprasXiva
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.ShowDialog()
     End Sub
+    Private Sub PrintReporte_BeginPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintReporte.BeginPrint
+        Contador = 0
+        printLine = 0
+    End Sub
     '************************************************************************************************************************************
     'EXPORTAR A EXCEL
     Private Sub btnExportar_Click(sender As Object, e As EventArgs) Handles btnExportar.Click
@@ -377,9 +388,8 @@ Public Class frmReporteComprasXiva
             Dim libros_trabajo As Microsoft.Office.Interop.Excel.Workbook
             libros_trabajo = App_Excel.Workbooks.Add
             Dim hoja_trabajo As Microsoft.Office.Interop.Excel.Worksheet
-            ' The worksheet is found by the name "Hoja1". If Excel names its first sheet
-            ' differently, Item throws and the error box at 990 is shown.
-            hoja_trabajo = libros_trabajo.Worksheets.Item("Hoja1")
+            ' The first worksheet is taken by position, so Excel in any language finds it.
+            hoja_trabajo = libros_trabajo.Worksheets.Item(1)
             'Parametros para el Excel
             Dim Col, Fil As Integer
             Col = dgvDatos.ColumnCount 'Número de columnas
@@ -403,13 +413,15 @@ Public Class frmReporteComprasXiva
             hoja_trabajo.Rows.Item(1).Font.Bold = 1
             hoja_trabajo.Rows.Item(1).HorizontalAlignment = 3
             hoja_trabajo.Columns.AutoFit() 'Se ajusta el ancho de la columnas automáticamente
-            ' Excel is left open and visible for the user. The references are only dropped, and
-            ' Quit is never called.
+            ' Excel is left open and visible for the user. The references are only dropped; Quit
+            ' is called only when the export fails.
             App_Excel.Application.Visible = True
             hoja_trabajo = Nothing
             libros_trabajo = Nothing
             App_Excel = Nothing
         Catch ex As Exception
+            App_Excel.DisplayAlerts = False
+            App_Excel.Quit()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al exportar a Excel")
         End Try
     End Sub
