@@ -24,8 +24,8 @@ Public Class frmReporteComprasXproveedor
         ' reset to the default.
         hSysMenu = GetSystemMenu(Me.Handle, 0)
 
-        ' Remove the system menu item at position 1 (MF_BYPOSITION).
-        nRet = RemoveMenu(hSysMenu, &H1, &H400)
+        ' Remove the Close item of the system menu by its command id (SC_CLOSE, MF_BYCOMMAND).
+        nRet = RemoveMenu(hSysMenu, &HF060, 0)
     End Sub
 
 
@@ -38,6 +38,7 @@ Public Class frmReporteComprasXproveedor
         ' from being shown or printed under the new name.
         dgvDatos.DataSource = Nothing
         dgvDatos.Rows.Clear()
+        txtTotalCosto.Text = ""
     End Sub
 
     Public Sub CargarProveedor()
@@ -83,10 +84,12 @@ Public Class frmReporteComprasXproveedor
             Call FormatoGrilla()
 
         Catch ex As Exception
-
+            dgvDatos.DataSource = Nothing
+            dgvDatos.Rows.Clear()
+            MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
-        ' Runs after the Try as well, so the connection is closed even when an error is swallowed
+        ' Runs after the Try as well, so the connection is closed even when an error is caught
         ' above.
         Call Desconectar()
         ' Runs even after a failed load and then totals whatever rows the grid still holds.
@@ -162,8 +165,10 @@ Public Class frmReporteComprasXproveedor
             Dim printFont As Font
             printFont = New Font("Arial", 15, FontStyle.Bold)
 
+            printFont.Dispose()
             printFont = New Font("Arial", 14, FontStyle.Bold)
             e.Graphics.DrawString(Empresa.NombreComercial, printFont, Brushes.Black, 0, 85)
+            printFont.Dispose()
             printFont = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(Empresa.Representante, printFont, Brushes.Black, 0, 105)
             e.Graphics.DrawString(Empresa.Cedula, printFont, Brushes.Black, 0, 120)
@@ -173,6 +178,7 @@ Public Class frmReporteComprasXproveedor
             e.Graphics.DrawString(Empresa.CorreoElectronico, printFont, Brushes.Black, 0, 180)
 
             ' Imprimir Titulo
+            printFont.Dispose()
             printFont = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString("==========================================================================================================================", printFont, Brushes.Black, 0, 200)
             e.Graphics.DrawString("REPORTE : ", printFont, Brushes.Black, 0, 215)
@@ -249,6 +255,11 @@ Public Class frmReporteComprasXproveedor
 
             End If
 
+            printFont.Dispose()
+            Derecha.Dispose()
+            Centrado.Dispose()
+            Izquierda.Dispose()
+
         Catch ex As Exception
             MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -267,5 +278,10 @@ Public Class frmReporteComprasXproveedor
 
     Private Sub btnVer_Click(sender As Object, e As EventArgs) Handles btnVer.Click
         Call PrintPreview()
+    End Sub
+
+    Private Sub PrintReporte_BeginPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintReporte.BeginPrint
+        Contador = 0
+        printLine = 0
     End Sub
 End Class
