@@ -9,13 +9,13 @@ Public Class frmReporteFacturaElectronica
 
     Private Sub frmReporteFacturaElectronica_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim Menu As Integer
-        Dim SC_CLOSE As Integer = 1
+        Dim SC_CLOSE As Integer = &HF060
         Dim res As Integer
 
         Menu = GetSystemMenu(Me.Handle, 0) 'get the handle of this window
-        ' With flag &H400 RemoveMenu reads the second argument as a zero-based position in the
-        ' system menu, so the value 1 picks an item by its place, not by a command id.
-        res = RemoveMenu(Menu, SC_CLOSE, &H400) 'remove the close button
+        ' With flag &H0 RemoveMenu reads the second argument as a command id, so SC_CLOSE
+        ' picks the Close item wherever it sits in the system menu.
+        res = RemoveMenu(Menu, SC_CLOSE, &H0) 'remove the close button
 
         CargarcmbEstado()
 
@@ -205,11 +205,11 @@ Public Class frmReporteFacturaElectronica
     Private Sub ColorearLinea()
         Dim i As Integer
         For i = 0 To dgvLista.RowCount - 1
-            If dgvLista.Rows(i).Cells(5).Value = "Aceptado" Then
+            If Convert.ToString(dgvLista.Rows(i).Cells(5).Value) = "Aceptado" Then
                 dgvLista.Rows(i).DefaultCellStyle.BackColor = Color.GreenYellow
-            ElseIf dgvLista.Rows(i).Cells(5).Value = "Rechazado" Then
+            ElseIf Convert.ToString(dgvLista.Rows(i).Cells(5).Value) = "Rechazado" Then
                 dgvLista.Rows(i).DefaultCellStyle.BackColor = Color.Red
-            ElseIf dgvLista.Rows(i).Cells(5).Value = "Rechazado" Then
+            ElseIf Convert.ToString(dgvLista.Rows(i).Cells(5).Value) = "Rechazado" Then
                 dgvLista.Rows(i).DefaultCellStyle.BackColor = Color.Yellow
             End If
         Next i
