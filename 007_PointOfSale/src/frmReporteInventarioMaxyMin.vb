@@ -13,9 +13,9 @@ Public Class frmReporteInventarioMaxyMin
         Dim hMenu As Integer
         Dim r As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)  ' obtiene identificador del menu
-        ' 1024 is MF_BYPOSITION, so 1 is read as the zero-based position of an entry in the
-        ' window's system menu, not as a command id.
-        r = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        r = RemoveMenu(hMenu, &HF060, 0)
 
     End Sub
 
@@ -39,9 +39,9 @@ Public Class frmReporteInventarioMaxyMin
 
     Sub CargarDatos()
 
-        ' This check runs before the mode is read, so the all-products mode also stops here until
-        ' a supplier has been chosen. Nothing is queried and the grid is left as it was.
-        If lblCodigoProveedor.Text = "" Then
+        ' In the supplier mode this check runs before connecting, so until a supplier has been
+        ' chosen nothing is queried and the grid is left as it was.
+        If Not RadioButton1.Checked AndAlso lblCodigoProveedor.Text = "" Then
             MessageBox.Show("Seleccione proveedor...!!!", "Atención", MessageBoxButtons.OK)
             Exit Sub
         End If
@@ -90,6 +90,9 @@ Public Class frmReporteInventarioMaxyMin
             ColorNegativo()
 
         Catch ex As Exception
+
+            Desconectar()
+            MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
@@ -184,10 +187,12 @@ Public Class frmReporteInventarioMaxyMin
 
             Dim printFont As New Font("Arial", 15, FontStyle.Bold)
 
+            printFont.Dispose()
             printFont = New Font("Arial", 14, FontStyle.Bold)
 
             e.Graphics.DrawString(VariablesClases.Empresa.NombreComercial, printFont, System.Drawing.Brushes.Black, 0, 85)
 
+            printFont.Dispose()
             printFont = New Font("Arial", 8, FontStyle.Regular)
 
             e.Graphics.DrawString(VariablesClases.Empresa.Representante, printFont, System.Drawing.Brushes.Black, 0, 105)
@@ -197,6 +202,7 @@ Public Class frmReporteInventarioMaxyMin
             e.Graphics.DrawString(VariablesClases.Empresa.Direccion2, printFont, System.Drawing.Brushes.Black, 0, 165)
             e.Graphics.DrawString(VariablesClases.Empresa.CorreoElectronico, printFont, System.Drawing.Brushes.Black, 0, 180)
 
+            printFont.Dispose()
             printFont = New Font("Arial", 8, FontStyle.Regular)
 
             Dim fecha As String = Format(Now.Date, "dd/MM/yyyy")
@@ -279,6 +285,10 @@ Public Class frmReporteInventarioMaxyMin
 
             End If
 
+            printFont.Dispose()
+            strpost.Dispose()
+            strformat.Dispose()
+            StrFormatIzq.Dispose()
 
         Catch ex As Exception
 
@@ -286,6 +296,11 @@ Public Class frmReporteInventarioMaxyMin
 
         End Try
 
+    End Sub
+
+    Private Sub PrintReporte_BeginPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintReporte.BeginPrint
+        Contador = 0
+        printLine = 0
     End Sub
 
     Public Sub PrintPreview()
