@@ -21,8 +21,8 @@ Public Class frmReporteInventarioPedido
         'Deshabilitando el boton Cerrar de la forma
         Dim Menu, Resultado As Integer
         Menu = GetSystemMenu(Me.Handle, 0)
-        ' &H400 makes nPosition a zero-based menu position rather than a command ID.
-        Resultado = RemoveMenu(Menu, 1, &H400)
+        ' &HF060 is the Close command ID; flag &H0 makes nPosition a command ID rather than a position.
+        Resultado = RemoveMenu(Menu, &HF060, &H0)
     End Sub
 #End Region
 
@@ -55,7 +55,6 @@ Public Class frmReporteInventarioPedido
             da.Fill(ds)
             dv.Table = ds.Tables(0)
             dgvDatos.DataSource = dv
-            Desconectar()
             ' Must run after DataSource is set, because the columns only exist once the grid is
             ' bound.
             FormatoGrilla()
@@ -65,7 +64,9 @@ Public Class frmReporteInventarioPedido
             QuitarNegativo()
 
         Catch ex As Exception
-
+            MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            Desconectar()
         End Try
     End Sub
     Private Sub FormatoGrilla()
@@ -136,6 +137,10 @@ Public Class frmReporteInventarioPedido
 #End Region
 
 #Region "Impresión"
+    Private Sub PrintReporte_BeginPrint(sender As Object, e As System.Drawing.Printing.PrintEventArgs) Handles PrintReporte.BeginPrint
+        Contador = 0
+        printLine = 0
+    End Sub
     Private Sub PrintReporte_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintReporte.PrintPage
         Try
 
@@ -150,8 +155,10 @@ Public Class frmReporteInventarioPedido
 
             'Datos de la Empresa
             Dim drawFont As New Font("Arial", 15, System.Drawing.FontStyle.Bold)
+            drawFont.Dispose()
             drawFont = New Font("Arial", 14, System.Drawing.FontStyle.Bold)
             e.Graphics.DrawString(Empresa.NombreComercial, drawFont, Brushes.Black, 0, 85)
+            drawFont.Dispose()
             drawFont = New Font("Arial", 8, System.Drawing.FontStyle.Regular)
 
             e.Graphics.DrawString(Empresa.Representante, drawFont, Brushes.Black, 0, 105)
@@ -161,6 +168,7 @@ Public Class frmReporteInventarioPedido
             e.Graphics.DrawString(Empresa.Direccion2, drawFont, Brushes.Black, 0, 165)
             e.Graphics.DrawString(Empresa.CorreoElectronico, drawFont, Brushes.Black, 0, 180)
 
+            drawFont.Dispose()
             drawFont = New Font("Arial", 8, System.Drawing.FontStyle.Regular)
             e.Graphics.DrawString("==========================================================================================================================", drawFont, Brushes.Black, 0, 200)
             e.Graphics.DrawString("REPORTE : ", drawFont, Brushes.Black, 0, 215)
@@ -226,6 +234,10 @@ Public Class frmReporteInventarioPedido
                 e.Graphics.DrawString("=========================================================================================================================", drawFont, Brushes.Black, Y, Z)
                 Z += 15
             End If
+            drawFont.Dispose()
+            StringFormatDerecha.Dispose()
+            StringFormatCentrado.Dispose()
+            StringFormatIzquierda.Dispose()
 
         Catch ex As Exception
             MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
