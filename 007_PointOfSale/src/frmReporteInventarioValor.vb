@@ -14,9 +14,9 @@ Public Class frmReporteInventarioValor
         Dim hMenu As Integer
         Dim x As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' &H400 is MF_BYPOSITION, so the 1 is a zero-based position in the window's system menu,
-        ' not a command id.
-        x = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        x = RemoveMenu(hMenu, &HF060, 0)
 
         CargarDatos()
     End Sub
@@ -43,14 +43,16 @@ Public Class frmReporteInventarioValor
         ", ConexionDB.Conexion)
 
         Dim dt As New DataSet
-        cmd.Fill(dt)
+        Try
+            cmd.Fill(dt)
 
-        ' The same view is reused. Each call replaces its table with the new query result, so the
-        ' grid shows a fresh load.
-        dv.Table = dt.Tables(0)
-        dgvDatos.DataSource = dv
-
-        ConexionDB.Desconectar()
+            ' The same view is reused. Each call replaces its table with the new query result, so the
+            ' grid shows a fresh load.
+            dv.Table = dt.Tables(0)
+            dgvDatos.DataSource = dv
+        Finally
+            ConexionDB.Desconectar()
+        End Try
 
         ' This must run after the grid is bound, because the columns it formats only exist once
         ' DataSource is set.
@@ -151,8 +153,10 @@ Public Class frmReporteInventarioValor
             format_left.Alignment = StringAlignment.Near
 
             Dim PrintFont As New Font("Arial", 15, FontStyle.Bold)
+            PrintFont.Dispose()
             PrintFont = New Font("Arial", 14, FontStyle.Bold)
             e.Graphics.DrawString(Empresa.NombreComercial, PrintFont, Brushes.Black, 0, 85)
+            PrintFont.Dispose()
             PrintFont = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(Empresa.Representante, PrintFont, Brushes.Black, 0, 105)
             e.Graphics.DrawString(Empresa.Cedula, PrintFont, Brushes.Black, 0, 120)
@@ -161,6 +165,7 @@ Public Class frmReporteInventarioValor
             e.Graphics.DrawString(Empresa.Direccion2, PrintFont, Brushes.Black, 0, 165)
             e.Graphics.DrawString(Empresa.CorreoElectronico, PrintFont, Brushes.Black, 0, 180)
 
+            PrintFont.Dispose()
             PrintFont = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString("==========================================================================================================================", PrintFont, Brushes.Black, 0, 200)
             e.Graphics.DrawString("REPORTE : ", PrintFont, Brushes.Black, 0, 215)
@@ -251,6 +256,11 @@ Public Class frmReporteInventarioValor
                 Variables.Z += 15
             End If
 
+            PrintFont.Dispose()
+            format.Dispose()
+            format_center.Dispose()
+            format_left.Dispose()
+
         Catch ex As Exception
             ' An error is reported once for the page being rendered. HasMorePages keeps whatever
             ' value it had at that point.
@@ -268,6 +278,11 @@ Public Class frmReporteInventarioValor
         PrintPreviewDialog1.Document = PrintReporte
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.ShowDialog()
+    End Sub
+
+    Private Sub PrintReporte_BeginPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintReporte.BeginPrint
+        Contador = 0
+        printLine = 0
     End Sub
 
     Private Sub btnVer_Click(sender As Object, e As EventArgs) Handles btnVer.Click
