@@ -12,9 +12,9 @@ Public Class frmReporteInventarioXcategoria
         ' Passing 0 as bRevert returns the form's current system menu so it can be changed.
         hMenu = GetSystemMenu(Me.Handle, 0)
         Dim Retval As Integer
-        ' &H400 is MF_BYPOSITION, so 1 is a zero-based position in the system menu, not a command
-        ' ID.
-        Retval = RemoveMenu(hMenu, 1, &H400)
+        ' &H0 is MF_BYCOMMAND, so &HF060 (SC_CLOSE) is the command ID of the Close item, not a
+        ' position.
+        Retval = RemoveMenu(hMenu, &HF060, &H0)
     End Sub
     Private Sub cmdBuscar_Click(sender As Object, e As EventArgs) Handles cmdBuscar.Click
         Variables.NombreForm = "frmReporteInventarioXcategoria"
@@ -46,10 +46,12 @@ Public Class frmReporteInventarioXcategoria
             dv.Table = DataSet.Tables(0)
 
             dgvDatos.DataSource = dv
-            Desconectar()
             ' Columns exist only after DataSource is set, so the grid is formatted after binding.
             FormatoGrilla()
         Catch ex As Exception
+            MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            Desconectar()
         End Try
     End Sub
     Private Sub FormatoGrilla()
@@ -110,8 +112,10 @@ Public Class frmReporteInventarioXcategoria
             'ENCABEZADO_________________________________________________________________________________________________
 
             Dim Drawfont As New Font("Arial", 15, FontStyle.Bold)
+            Drawfont.Dispose()
             Drawfont = New Font("Arial", 14, FontStyle.Bold)
             e.Graphics.DrawString(Empresa.NombreComercial, Drawfont, Brushes.Black, 0, 85)
+            Drawfont.Dispose()
             Drawfont = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(Empresa.Representante, Drawfont, Brushes.Black, 0, 105)
             e.Graphics.DrawString(Empresa.Cedula, Drawfont, Brushes.Black, 0, 120)
@@ -119,6 +123,7 @@ Public Class frmReporteInventarioXcategoria
             e.Graphics.DrawString(Empresa.Direccion1, Drawfont, Brushes.Black, 0, 150)
             e.Graphics.DrawString(Empresa.Direccion2, Drawfont, Brushes.Black, 0, 165)
             e.Graphics.DrawString(Empresa.CorreoElectronico, Drawfont, Brushes.Black, 0, 180)
+            Drawfont.Dispose()
             Drawfont = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString("==========================================================================================================================", Drawfont, Brushes.Black, 0, 200)
             e.Graphics.DrawString("REPORTE : ", Drawfont, Brushes.Black, 0, 215)
@@ -195,6 +200,11 @@ Public Class frmReporteInventarioXcategoria
                 Variables.Z += 15
             End If
 
+            Drawfont.Dispose()
+            sf.Dispose()
+            sfalinear.Dispose()
+            sfDetalle.Dispose()
+
 
 
 
@@ -210,6 +220,10 @@ Public Class frmReporteInventarioXcategoria
         PrintPreviewDialog1.Document = PrintReporte
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.ShowDialog()
+    End Sub
+    Private Sub PrintReporte_BeginPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintReporte.BeginPrint
+        Contador = 0
+        printLine = 0
     End Sub
     Private Sub btnVer_Click(sender As Object, e As EventArgs) Handles btnVer.Click
 
