@@ -13,9 +13,9 @@ Public Class frmReporteInventarioXproveedor
     Private Sub frmReporteProductosXproveedor_Load(sender As Object, e As EventArgs) Handles Me.Load
         'Quitar el boton cerrar X del formulario
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' &H400 selects the system menu item by position, so index 1 is removed rather than a
-        ' command id.
-        Dim menuItemCount As Integer = RemoveMenu(hMenu, 1, &H400)
+        ' &HF060 is the Close command id, and flag &H0 selects the system menu item by command
+        ' rather than by position.
+        Dim menuItemCount As Integer = RemoveMenu(hMenu, &HF060, &H0)
 
     End Sub
 
@@ -59,13 +59,14 @@ Public Class frmReporteInventarioXproveedor
             ' supplier's rows.
             dv.Table = ds.Tables(0)
             dgvDatos.DataSource = dv
-            Desconectar()
             ' Columns exist only after the grid is bound, so formatting has to follow the binding.
             ' Indexes 0 to 6 follow the SELECT column order.
             FormatoGrilla()
 
         Catch ex As Exception
-
+            MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            Desconectar()
         End Try
 
     End Sub
@@ -125,6 +126,7 @@ Public Class frmReporteInventarioXproveedor
     End Sub
 
     Private Sub PrintReporte_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintReporte.PrintPage
+        Dim fntReporte As System.Drawing.Font = Nothing
         Try
             Dim sf As New StringFormat()
             sf.Alignment = StringAlignment.Far
@@ -135,10 +137,11 @@ Public Class frmReporteInventarioXproveedor
 
 
             'Agrego Titulo
-            Dim fntReporte As System.Drawing.Font
             fntReporte = New System.Drawing.Font("Arial", 15, FontStyle.Bold)
+            fntReporte.Dispose()
             fntReporte = New System.Drawing.Font("Arial", 14, FontStyle.Bold)
             e.Graphics.DrawString(Empresa.NombreComercial, fntReporte, Brushes.Black, 0, 85)
+            fntReporte.Dispose()
             fntReporte = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(Empresa.Representante, fntReporte, Brushes.Black, 0, 105)
             e.Graphics.DrawString(Empresa.Cedula, fntReporte, Brushes.Black, 0, 120)
@@ -147,6 +150,7 @@ Public Class frmReporteInventarioXproveedor
             e.Graphics.DrawString(Empresa.Direccion2, fntReporte, Brushes.Black, 0, 165)
             e.Graphics.DrawString(Empresa.CorreoElectronico, fntReporte, Brushes.Black, 0, 180)
 
+            fntReporte.Dispose()
             fntReporte = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString("==========================================================================================================================", fntReporte, Brushes.Black, 0, 200)
             e.Graphics.DrawString("REPORTE : ", fntReporte, Brushes.Black, 0, 215)
@@ -221,6 +225,8 @@ Public Class frmReporteInventarioXproveedor
             End If
         Catch ex As Exception
             MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If fntReporte IsNot Nothing Then fntReporte.Dispose()
         End Try
 
     End Sub
