@@ -14,9 +14,9 @@ Public Class frmReporteVentasXcaja
         Dim hmenu As Integer
         Dim m_remove As Integer
         hmenu = GetSystemMenu(Me.Handle, 0)
-        ' 1024 is MF_BYPOSITION, so 1 is a zero-based position in this window's system menu, not a
-        ' command id.
-        m_remove = RemoveMenu(hmenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        m_remove = RemoveMenu(hmenu, &HF060, 0)
 
         CargarCaja()
     End Sub
@@ -33,8 +33,8 @@ Public Class frmReporteVentasXcaja
     Public Sub CargarDatos()
         Dim Qry As String
         ' Both ends go to BETWEEN, which includes them. Picking the same day twice gives a window
-        ' from 01:00:00 to 23:59:59 on that day.
-        Dim Inicio As String = datInicio.Value.ToString("yyyy-MM-dd 01:00:00")
+        ' from 00:00:00 to 23:59:59 on that day.
+        Dim Inicio As String = datInicio.Value.ToString("yyyy-MM-dd 00:00:00")
         Dim Fin As String = datFinal.Value.ToString("yyyy-MM-dd 23:59:59")
         Dim filtro As String = ""
 
@@ -68,6 +68,7 @@ Public Class frmReporteVentasXcaja
             FormatoGrilla()
 
         Catch ex As Exception
+            MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         ' After a failure the grid keeps its previous rows, and the total below is recomputed from
@@ -133,9 +134,11 @@ Public Class frmReporteVentasXcaja
             'Tamanño y tipo de Letra
             Dim BaseFont = New Font("Arial", 15, FontStyle.Bold)
 
+            BaseFont.Dispose()
             BaseFont = New Font("Arial", 14, FontStyle.Bold)
             'Datos de la empresa
             e.Graphics.DrawString(Empresa.NombreComercial, BaseFont, Brushes.Black, 0, 85)
+            BaseFont.Dispose()
             BaseFont = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(Empresa.Representante, BaseFont, Brushes.Black, 0, 105)
             e.Graphics.DrawString(Empresa.Cedula, BaseFont, Brushes.Black, 0, 120)
@@ -144,6 +147,7 @@ Public Class frmReporteVentasXcaja
             e.Graphics.DrawString(Empresa.Direccion2, BaseFont, Brushes.Black, 0, 165)
             e.Graphics.DrawString(Empresa.CorreoElectronico, BaseFont, Brushes.Black, 0, 180)
 
+            BaseFont.Dispose()
             BaseFont = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString("==========================================================================================================================", BaseFont, Brushes.Black, 0, 200)
             'Encabezado Descripcion del Producto,Cant,Precio,Importe
@@ -155,7 +159,7 @@ Public Class frmReporteVentasXcaja
 
             e.Graphics.DrawString("==========================================================================================================================", BaseFont, Brushes.Black, 0, 230)
             e.Graphics.DrawString("ID", BaseFont, Brushes.Black, 0, 245)
-            e.Graphics.DrawString("PROVEEDOR", BaseFont, Brushes.Black, 100, 245)
+            e.Graphics.DrawString("CLIENTE", BaseFont, Brushes.Black, 100, 245)
             e.Graphics.DrawString("FECHA.", BaseFont, Brushes.Black, 450, 245)
             e.Graphics.DrawString("M.PAGO", BaseFont, Brushes.Black, 550, 245)
             e.Graphics.DrawString("CONDICION", BaseFont, Brushes.Black, 625, 245)
@@ -219,6 +223,11 @@ Public Class frmReporteVentasXcaja
 
             End If
 
+            BaseFont.Dispose()
+            Srf.Dispose()
+            sfr.Dispose()
+            sf.Dispose()
+
         Catch ex As Exception
             MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -239,6 +248,11 @@ Public Class frmReporteVentasXcaja
 
     Private Sub btnVer_Click(sender As Object, e As EventArgs) Handles btnVer.Click
         PrintPreview()
+    End Sub
+
+    Private Sub PrintReporte_BeginPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintReporte.BeginPrint
+        Contador = 0
+        printLine = 0
     End Sub
 
 End Class
