@@ -49,9 +49,9 @@ Public Class frmReporteVentasXiva
     Private Sub frmReporteVentasXiva_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Intruccion a Deshabilitar Boton Cerrar Seccion o CERRAR 
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' 1024 is the Win32 MF_BYPOSITION flag, so 1 is read as a zero-based menu position, not a
-        ' command id.
-        Dim resultado As Integer = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim resultado As Integer = RemoveMenu(hMenu, &HF060, 0)
         CargarImpresoras()   'Nota: Cargar Impresoras Instaladas SubRutina
     End Sub
     ''' <summary> 
@@ -481,9 +481,8 @@ Public Class frmReporteVentasXiva
 
         Try
             Libro = ObjetoExel.Workbooks.Add
-            ' The sheet is looked up by name. If the new workbook has no sheet called "Hoja1", the
-            ' error is shown by the Catch below.
-            Hoja = Libro.Worksheets("Hoja1")
+            ' The first sheet is taken by position, so Excel in any language finds it.
+            Hoja = Libro.Worksheets(1)
             Dim Columnas As Integer
             Dim Filas As Integer
 
@@ -517,6 +516,8 @@ Public Class frmReporteVentasXiva
             ObjetoExel = Nothing
 
         Catch ex As Exception 'Si hubo errores
+            ObjetoExel.DisplayAlerts = False
+            ObjetoExel.Quit()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al exportar a Excel")
         End Try
     End Sub
@@ -533,9 +534,11 @@ Public Class frmReporteVentasXiva
             IzquierdaFormato.Alignment = StringAlignment.Near
 
             Dim printFont As New Font("Arial", 15, FontStyle.Bold)
+            printFont.Dispose()
             printFont = New Font("Arial", 14, FontStyle.Bold)
             e.Graphics.DrawString(VariablesClases.Empresa.NombreComercial, printFont, Brushes.Black, 0, 85)
 
+            printFont.Dispose()
             printFont = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString(VariablesClases.Empresa.Representante, printFont, Brushes.Black, 0, 105)
             e.Graphics.DrawString(VariablesClases.Empresa.Cedula, printFont, Brushes.Black, 0, 120)
@@ -544,6 +547,7 @@ Public Class frmReporteVentasXiva
             e.Graphics.DrawString(VariablesClases.Empresa.Direccion2, printFont, Brushes.Black, 0, 165)
             e.Graphics.DrawString(VariablesClases.Empresa.CorreoElectronico, printFont, Brushes.Black, 0, 180)
 
+            printFont.Dispose()
             printFont = New Font("Arial", 8, FontStyle.Regular)
             e.Graphics.DrawString("==========================================================================================================================", printFont, Brushes.Black, 0, 200)
 
@@ -557,7 +561,7 @@ Public Class frmReporteVentasXiva
 
             e.Graphics.DrawString("==========================================================================================================================", printFont, Brushes.Black, 0, 230)
             e.Graphics.DrawString("ID", printFont, Brushes.Black, 0, 245)
-            e.Graphics.DrawString("PROVEEDOR", printFont, Brushes.Black, 100, 245)
+            e.Graphics.DrawString("CLIENTE", printFont, Brushes.Black, 100, 245)
             e.Graphics.DrawString("FECHA.", printFont, Brushes.Black, 450, 245)
             e.Graphics.DrawString("M.IVA", printFont, Brushes.Black, 550, 245)
             e.Graphics.DrawString("SUB-TOTAL", printFont, Brushes.Black, 625, 245)
@@ -615,8 +619,11 @@ Public Class frmReporteVentasXiva
 
             End While
             ' Contador reaches the row count only on the page that draws the last row, so the band
-            ' totals and TOTAL lines print once, under that row.
-            If Contador >= dgvDatos.Rows.Count Then
+            ' totals and TOTAL lines print once, under that row, or on the next page if the twelve
+            ' lines do not fit.
+            If Contador >= dgvDatos.Rows.Count AndAlso Pie > 345 AndAlso Pie + 12 * 15 > e.MarginBounds.Bottom Then
+                e.HasMorePages = True
+            ElseIf Contador >= dgvDatos.Rows.Count Then
                 Variables.Y = 10
                 e.Graphics.DrawString("=========================================================================================================================", printFont, Brushes.Black, Variables.Y, Variables.Z)
                 Variables.Z += 15
@@ -677,6 +684,10 @@ Public Class frmReporteVentasXiva
                 Variables.Y = 0
                 Variables.Z += 15
             End If
+            printFont.Dispose()
+            DerechaFormato.Dispose()
+            CentradoFormato.Dispose()
+            IzquierdaFormato.Dispose()
         Catch ex As Exception
             MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -689,6 +700,11 @@ Public Class frmReporteVentasXiva
         PrintPreviewDialog1.Document = PrintReporte
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.ShowDialog()
+    End Sub
+
+    Private Sub PrintReporte_BeginPrint(sender As Object, e As PrintEventArgs) Handles PrintReporte.BeginPrint
+        Contador = 0
+        printLine = 0
     End Sub
 
     Private Sub btnExportar_Click(sender As Object, e As EventArgs) Handles btnExportar.Click
