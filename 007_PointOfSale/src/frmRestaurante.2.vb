@@ -17,9 +17,9 @@ Partial Public Class frmRestaurante
         ' bar.
         hMenu = GetSystemMenu(Me.Handle, 0)
 
-        ' Flag 1024 makes the second argument a zero-based position, so this removes the entry at
-        ' index 1 of the system menu.
-        Dim nAux = RemoveMenu(hMenu, 1, 1024)
+        ' Flag 0 makes the second argument a command id, so this removes the Close entry (SC_CLOSE)
+        ' of the system menu.
+        Dim nAux = RemoveMenu(hMenu, &HF060, 0)
         Me.MaximizeBox = False
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedDialog
 
@@ -196,8 +196,14 @@ Partial Public Class frmRestaurante
 
         Try
             ' Eliminar controles anteriores
-            For Each ctr As Control In FlowLayoutPanel1.Controls
+            For i As Integer = FlowLayoutPanel1.Controls.Count - 1 To 0 Step -1
+                Dim ctr As Control = FlowLayoutPanel1.Controls(i)
+                Dim oldImage As Image = ctr.BackgroundImage
+                Dim oldFont As Drawing.Font = If(ctr.Font Is FlowLayoutPanel1.Font, Nothing, ctr.Font)
                 FlowLayoutPanel1.Controls.Remove(ctr)
+                ctr.Dispose()
+                If oldImage IsNot Nothing Then oldImage.Dispose()
+                If oldFont IsNot Nothing Then oldFont.Dispose()
             Next
             FlowLayoutPanel1.Controls.Clear()
 
@@ -447,6 +453,7 @@ Partial Public Class frmRestaurante
                                     g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
                                     g.DrawImage(img, 0, 0, size.Width, size.Height)
                                 End Using
+                                img.Dispose()
 
                                 ' Set the resized image as the button's image
                                 btn.Image = resizedImage
@@ -555,6 +562,14 @@ Partial Public Class frmRestaurante
         Dim strFolderForAdd As String = FolderSalida & "Fotos\"
 
         Try
+            For i As Integer = FlowLayoutPanel3.Controls.Count - 1 To 0 Step -1
+                Dim ctr As Control = FlowLayoutPanel3.Controls(i)
+                Dim oldImage As Image = If(TypeOf ctr Is Button, CType(ctr, Button).Image, Nothing)
+                Dim oldFont As Drawing.Font = If(ctr.Font Is FlowLayoutPanel3.Font, Nothing, ctr.Font)
+                ctr.Dispose()
+                If oldImage IsNot Nothing Then oldImage.Dispose()
+                If oldFont IsNot Nothing Then oldFont.Dispose()
+            Next
             FlowLayoutPanel3.Controls.Clear()
 
             ' Crear la consulta
@@ -617,6 +632,7 @@ Partial Public Class frmRestaurante
                                     g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
                                     g.DrawImage(img, 0, 0, size.Width, size.Height)
                                 End Using
+                                img.Dispose()
 
                                 ' Set the resized image as the button's image
                                 btn.Image = resizedImage
