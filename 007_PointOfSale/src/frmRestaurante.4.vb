@@ -29,23 +29,25 @@ Partial Public Class frmRestaurante
 
                 ' Consulta SQL para insertar el abono en la tabla AbonoVenta
                 Dim Consulta As String = "INSERT INTO AbonoVenta (IdFactura, Fecha, TipoDocumento, IdCliente, IdCaja, IdCajero, Abono, Saldo, MedioPago) VALUES (@IdFactura, @Fecha, @TipoDocumento, @IdCliente, @IdCaja, @IdCajero, @Abono, @Saldo, @MedioPago)"
-                Dim Comando As New MySqlCommand(Consulta, Conexion)
+                Using Comando As New MySqlCommand(Consulta, Conexion)
 
-                ' Parámetros para evitar SQL Injection
-                Comando.Parameters.AddWithValue("@IdFactura", Abono.IdFactura)
-                Comando.Parameters.AddWithValue("@Fecha", Abono.Fecha)
-                Comando.Parameters.AddWithValue("@TipoDocumento", Abono.TipoDocumento)
-                Comando.Parameters.AddWithValue("@IdCliente", Abono.IdCliente)
-                Comando.Parameters.AddWithValue("@IdCaja", Abono.IdCaja)
-                Comando.Parameters.AddWithValue("@IdCajero", Abono.IdCajero)
-                Comando.Parameters.AddWithValue("@Abono", Abono.Abono)
-                Comando.Parameters.AddWithValue("@Saldo", Abono.Saldo)
-                Comando.Parameters.AddWithValue("@MedioPago", Abono.MedioPago)
+                    ' Parámetros para evitar SQL Injection
+                    Comando.Parameters.AddWithValue("@IdFactura", Abono.IdFactura)
+                    Comando.Parameters.AddWithValue("@Fecha", Abono.Fecha)
+                    Comando.Parameters.AddWithValue("@TipoDocumento", Abono.TipoDocumento)
+                    Comando.Parameters.AddWithValue("@IdCliente", Abono.IdCliente)
+                    Comando.Parameters.AddWithValue("@IdCaja", Abono.IdCaja)
+                    Comando.Parameters.AddWithValue("@IdCajero", Abono.IdCajero)
+                    Comando.Parameters.AddWithValue("@Abono", Abono.Abono)
+                    Comando.Parameters.AddWithValue("@Saldo", Abono.Saldo)
+                    Comando.Parameters.AddWithValue("@MedioPago", Abono.MedioPago)
 
-                Comando.ExecuteNonQuery()
-                Desconectar()
+                    Comando.ExecuteNonQuery()
+                End Using
             Catch ex As MySqlException
                 MsgBox("Error al guardar el abono de la factura: " & ex.Message, CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, MsgBoxStyle))
+            Finally
+                Desconectar()
             End Try
         End If
     End Sub
@@ -76,9 +78,10 @@ Partial Public Class frmRestaurante
                     End Using
                 Next
 
-                Desconectar()
             Catch ex As MySqlException
                 MsgBox("Error al actualizar la existencia de los productos: " & ex.Message, CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, MsgBoxStyle))
+            Finally
+                Desconectar()
             End Try
         End If
     End Sub
@@ -112,15 +115,16 @@ Partial Public Class frmRestaurante
                         Kardex.IdProducto = fila.Cells(0).Value.ToString()
                         Kardex.Cantidad = Convert.ToDouble(fila.Cells(2).Value)
                         Dim Consulta As String = "SELECT Costo FROM productos WHERE Codigo = @Codigo"
-                        Dim Comando As New MySqlCommand(Consulta, Conexion)
-                        Comando.Parameters.AddWithValue("@Codigo", Kardex.IdProducto)
-                        ' This reader must be closed before ComandoI runs on the same Conexion,
-                        ' because a MySQL connection allows only one open reader. The Using block
-                        ' closes it.
-                        Using Adaptador As MySqlDataReader = Comando.ExecuteReader
-                            While Adaptador.Read
-                                Kardex.Costo = Convert.ToDouble(Adaptador.Item("Costo"))
-                            End While
+                        Using Comando As New MySqlCommand(Consulta, Conexion)
+                            Comando.Parameters.AddWithValue("@Codigo", Kardex.IdProducto)
+                            ' This reader must be closed before ComandoI runs on the same Conexion,
+                            ' because a MySQL connection allows only one open reader. The Using block
+                            ' closes it.
+                            Using Adaptador As MySqlDataReader = Comando.ExecuteReader
+                                While Adaptador.Read
+                                    Kardex.Costo = Convert.ToDouble(Adaptador.Item("Costo"))
+                                End While
+                            End Using
                         End Using
                         Kardex.Venta = Convert.ToDouble(fila.Cells(3).Value)
                         ' The line total is read from column 7, not computed from Cantidad and
@@ -143,10 +147,10 @@ Partial Public Class frmRestaurante
                         End Using
                     Next
 
-                    Desconectar()
-
                 Catch ex As MySqlException
                     MsgBox("Error al guardar Kardex: " & ex.Message, CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, MsgBoxStyle))
+                Finally
+                    Desconectar()
                 End Try
             End If
         End If
