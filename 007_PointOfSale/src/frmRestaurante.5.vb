@@ -150,6 +150,12 @@ Partial Public Class frmRestaurante
                 e.Graphics.DrawImage(picQRCode.Image, 60, Valorb)
 
                 e.HasMorePages = False
+                Arial16b.Dispose()
+                Arial10b.Dispose()
+                Arial8b.Dispose()
+                LineaDerecha.Dispose()
+                LineaCentro.Dispose()
+                LineaIzquierda.Dispose()
 
             Catch ex As Exception
                 MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -279,6 +285,12 @@ Partial Public Class frmRestaurante
                 e.Graphics.DrawImage(picQRCode.Image, 50, Valorb)
 
                 e.HasMorePages = False
+                Arial16b.Dispose()
+                Arial10b.Dispose()
+                Arial8b.Dispose()
+                LineaDerecha.Dispose()
+                LineaCentro.Dispose()
+                LineaIzquierda.Dispose()
 
             Catch ex As Exception
                 MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
