@@ -230,8 +230,8 @@ Partial Public Class frmRestaurante
             objeto.CodigoMoneda = Factura.CodigoMoneda
             objeto.CodigoPago = Factura.CodigoPago
             objeto.Plazo = Factura.Plazo
-            ' ImpServ is always written as 0, whatever Factura.ImpuestoServicio holds.
-            objeto.ImpServ = 0
+            ' ImpServ carries the service tax held in Factura.ImpuestoServicio.
+            objeto.ImpServ = Factura.ImpuestoServicio
 
             objeto.DetalleServicio = New Dictionary(Of Integer, Json.FacturaDetalle)
 
@@ -374,6 +374,7 @@ Partial Public Class frmRestaurante
 
         Dim frm As New frmAbrirCajon
         frm.ShowDialog()
+        frm.Dispose()
 
         txtCodigo.Focus()
 
