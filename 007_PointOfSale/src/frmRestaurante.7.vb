@@ -139,10 +139,12 @@ Partial Public Class frmRestaurante
             dgvDatos.Rows(e.RowIndex).Cells(5).Value = frm.txtTarifa.Text
             dgvDatos.Rows(e.RowIndex).Cells(6).Value = frm.txtMontoDescuento.Text
             dgvDatos.Rows(e.RowIndex).Cells(7).Value = frm.txtImporte.Text
+            frm.Dispose()
             SumarTotales()
             txtCodigo.Focus()
         Catch ex As Exception
-            ' No mostrar el mensaje de error
+            ' Mostrar el mensaje de error
+            MessageBox.Show("Error: " & ex.Message)
         End Try
     End Sub
 
@@ -361,7 +363,7 @@ Partial Public Class frmRestaurante
         ' Buscar la Comanda para esta mesa
         Comanda.Estado = 1
         Mesa.Id = lblCodigoMesa.Text.Trim
-        Zona.Id = lblCodigoMesa.Text.Trim
+        Zona.Id = lblCodigoZona.Text.Trim
         dgvDatos.Rows.Clear()
         ' Primera parte de la consulta: Obtener información de temp
         Dim sqlTemp = "SELECT temp.Id, temp.IdMesa, temp.IdZona, temp.IdMesero, temp.Estado, temp.Total " &
