@@ -88,6 +88,7 @@ Partial Public Class frmRestaurante
 
             e.Graphics.DrawString("¡Por favor, que se sirva rápido!", fuente, Brushes.Black, margenIzquierdo, margenSuperior)
             margenSuperior += lineHeight
+            fuente.Dispose()
 
             ' Especificar que no hay más páginas
             e.HasMorePages = False
@@ -162,6 +163,8 @@ Partial Public Class frmRestaurante
 
             e.Graphics.DrawString("¡Por favor, que se sirva rápido!", fuente7, Brushes.Black, margenIzquierdo, margenSuperior)
             margenSuperior += lineHeight
+            fuente.Dispose()
+            fuente7.Dispose()
 
             ' Especificar que no hay más páginas
             e.HasMorePages = False
@@ -366,13 +369,14 @@ Partial Public Class frmRestaurante
         ' Configurar fuentes
         Dim fuenteNormal As New Font("Arial", 8)
         Dim fuenteTotal As New Font("Arial", 12, FontStyle.Bold)
+        Dim fuenteEmpresa As New Font("Arial", 10, FontStyle.Bold)
 
         ' Área de impresión
         ' Definir el área de impresión para limitarla a 80 mm de ancho
         Dim printableArea As New RectangleF(0, 0, 226.8, e.MarginBounds.Height) ' 226.8 puntos = 80 mm
 
         ' Imprimir encabezado en la parte superior izquierda
-        e.Graphics.DrawString(nombreEmpresa, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, printableArea.Left, printableArea.Top)
+        e.Graphics.DrawString(nombreEmpresa, fuenteEmpresa, Brushes.Black, printableArea.Left, printableArea.Top)
 
         ' Imprimir datos de la factura
         e.Graphics.DrawString("FECHA : " & fechaHora, fuenteNormal, Brushes.Black, printableArea.Left, printableArea.Top + 20)
@@ -437,6 +441,9 @@ Partial Public Class frmRestaurante
         formatoItems.Alignment = StringAlignment.Far
         ' The total is the text shown in lblDispley, not a sum of the printed rows.
         e.Graphics.DrawString("TOTAL : ¢ " & lblDispley.Text, fuenteTotal, Brushes.Black, printableArea.Left + 250, posY, formatoItems)
+        fuenteNormal.Dispose()
+        fuenteTotal.Dispose()
+        fuenteEmpresa.Dispose()
 
         ' Especificar que no hay más páginas
         e.HasMorePages = False
