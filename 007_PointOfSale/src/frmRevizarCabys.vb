@@ -23,9 +23,9 @@ Public Class frmRevizarCabys
 
         'saco el ítem "Cerrar" del menú del sistema
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' Flag 1024 makes RemoveMenu read 1 as a zero-based position in the menu, not as a command
-        ' id.
-        iReturnValue = RemoveMenu(hMenu, 1, 1024)
+        ' Flag 0 makes RemoveMenu read &HF060 as the command id of Close, not as a position in the
+        ' menu.
+        iReturnValue = RemoveMenu(hMenu, &HF060, 0)
 
         rutaArchivo = ""
         ' An empty rutaArchivoXml means the file name comes from PasaCodigo and is looked for
@@ -189,6 +189,8 @@ Public Class frmRevizarCabys
                 Dim nodeLineaDetalle As XmlNodeList = CType(nodeLineas(0), XmlElement).GetElementsByTagName("LineaDetalle")
 
                 For Each lineaDetalle As XmlElement In nodeLineaDetalle
+                    CodigoCABYS = ""
+                    codigoArticulo = ""
                     ' In 4.3 the line's first Codigo element is taken as the CABYS code.
                     Dim nodeCodigoCABYS As XmlNodeList = lineaDetalle.GetElementsByTagName("Codigo")
                     If nodeCodigoCABYS.Count > 0 Then
@@ -336,6 +338,8 @@ Public Class frmRevizarCabys
                 Dim nodeLineaDetalle As XmlNodeList = CType(nodeLineas(0), XmlElement).GetElementsByTagName("LineaDetalle")
 
                 For Each lineaDetalle As XmlElement In nodeLineaDetalle
+                    CodigoCABYS = ""
+                    codigoArticulo = ""
                     Dim nodeCodigoCABYS As XmlNodeList = lineaDetalle.GetElementsByTagName("CodigoCABYS")
                     If nodeCodigoCABYS.Count > 0 Then
                         ' In 4.4 the CABYS code has its own CodigoCABYS element.
@@ -447,7 +451,7 @@ Public Class frmRevizarCabys
                         Try
                             da.Fill(dt)
                             Call Desconectar()
-                        Catch ex As OleDbException
+                        Catch ex As MySqlException
                             MessageBox.Show("Error de Conexión a la Base de Datos: " & ex.Message)
                         Finally
                             Call Desconectar()
