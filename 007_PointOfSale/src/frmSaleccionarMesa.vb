@@ -13,9 +13,9 @@ Public Class frmSaleccionarMesa
         Dim hMenu As Integer
         Dim dl2 As Integer
         hMenu = GetSystemMenu(Me.Handle, False)
-        ' 1024 is MF_BYPOSITION, so 1 is the zero-based position of the item removed from this
-        ' window's system menu, not a command id.
-        dl2 = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of the item removed from this window's
+        ' system menu (Close), not a position.
+        dl2 = RemoveMenu(hMenu, &HF060, 0)
 
         'Llenamos las mesas
         LlenarMapa()
@@ -203,7 +203,7 @@ Public Class frmSaleccionarMesa
 
             ConexionDB.Desconectar()
         Catch ex As Exception
-
+            ConexionDB.Desconectar()
         End Try
     End Sub
 
@@ -240,6 +240,7 @@ Public Class frmSaleccionarMesa
 
             ConexionDB.Desconectar()
         Catch ex As Exception
+            ConexionDB.Desconectar()
             MessageBox.Show("Error al conectar con la base de datos: " & ex.Message)
             Return
         End Try
@@ -284,6 +285,7 @@ Public Class frmSaleccionarMesa
 
                 ConexionDB.Desconectar()
             Catch ex As Exception
+                ConexionDB.Desconectar()
                 MessageBox.Show("Error al obtener las mesas de la base de datos: " & ex.Message)
                 ' Returning here abandons the remaining zones. This zone's panel has not been
                 ' added yet, so only earlier zones stay on screen.
