@@ -14,9 +14,9 @@ Public Class frmVerProducto
     Private Sub frmVerProducto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim Sistem_menu As Integer = GetSystemMenu(CInt(Me.Handle), 0)
-        ' 1024 is MF_BYPOSITION, so this removes the second entry of the window menu by its
-        ' position, whatever that entry is.
-        Dim resultadoSubstraccion As Integer = RemoveMenu(Sistem_menu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim resultadoSubstraccion As Integer = RemoveMenu(Sistem_menu, &HF060, 0)
 
         'Cargando la lista de fuentes
         directorioFuentes = My.Application.Info.DirectoryPath & "\Fuentes"
@@ -32,9 +32,9 @@ Public Class frmVerProducto
             If directorio.Exists Then
                 Dim archivos As System.IO.FileInfo() = directorio.GetFiles()
                 For Each elemento As System.IO.FileInfo In archivos
-                    ' This comparison is case-sensitive, so only files whose extension is exactly
-                    ' ".TTF" are listed.
-                    If elemento.Extension = ".TTF" Then
+                    ' This comparison ignores case, so files whose extension is ".TTF" in any
+                    ' casing are listed.
+                    If String.Equals(elemento.Extension, ".TTF", StringComparison.OrdinalIgnoreCase) Then
                         cbxCodigos.Items.Add(elemento.Name)
                     End If
                 Next
@@ -77,11 +77,15 @@ Public Class frmVerProducto
 
         ' FolderSalida must end with a separator. An empty photo name points at the folder, which
         ' File.Exists rejects, so the photo is cleared.
+        Dim imagenAnterior As Image = PicFoto.Image
         If IO.File.Exists(FolderDestino & txtFoto.Text) Then
-            PicFoto.Image = Image.FromFile(FolderDestino & txtFoto.Text)
+            Using imagenArchivo As Image = Image.FromFile(FolderDestino & txtFoto.Text)
+                PicFoto.Image = New Bitmap(imagenArchivo)
+            End Using
         Else
             PicFoto.Image = Nothing
         End If
+        If imagenAnterior IsNot Nothing Then imagenAnterior.Dispose()
 
         CrearBarcode()
         txtCodigo.SelectAll()
@@ -95,9 +99,9 @@ Public Class frmVerProducto
             If txtAlturaCodBar.Text = String.Empty Then
                 altura = 50
             Else
-                ' A non-numeric height throws here, and an empty box falls back to 50, the
+                ' A non-numeric height, like an empty box, falls back to 50, the
                 ' designer default.
-                altura = Convert.ToInt32(txtAlturaCodBar.Text)
+                If Not Integer.TryParse(txtAlturaCodBar.Text, altura) Then altura = 50
             End If
 
             Dim code128 As Zen.Barcode.Code128BarcodeDraw = Zen.Barcode.BarcodeDrawFactory.Code128WithChecksum
