@@ -22,9 +22,9 @@ Public Class frmVerXmlCompra
         Dim res As Integer
 
         hmenu = GetSystemMenu(Me.Handle, False)
-        ' Flag 1024 makes the 1 a zero-based position, so this removes the second item of the
-        ' window's system menu rather than a command by id.
-        res = RemoveMenu(hmenu, 1, 1024)
+        ' Flag 0 makes &HF060 a command id, so this removes the Close item (SC_CLOSE) of the
+        ' window's system menu rather than an item by position.
+        res = RemoveMenu(hmenu, &HF060, 0)
 
         rutaArchivo = ""
 
@@ -279,6 +279,10 @@ Public Class frmVerXmlCompra
             Call FormatoGrilla()
         Catch ex As Exception
             MessageBox.Show("Ocurrio un error....!!", "Error...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        Finally
+            ' An error after a line's Conectar skips that line's close; disconnecting here
+            ' closes its reader and connection.
+            ConexionDB.Desconectar()
         End Try
     End Sub
 
@@ -310,7 +314,7 @@ Public Class frmVerXmlCompra
 
             ' Extraer detalles y cargar el DataTable
             lblNombreProveedor.Text = doc.GetElementsByTagName("Emisor")(0)("Nombre").InnerText
-
+            lblClave.Text = doc.GetElementsByTagName("Clave")(0).InnerText
             txtSubTotal.Text = doc.GetElementsByTagName("ResumenFactura")(0)("TotalVenta").InnerText
 
             Dim lista As XmlNodeList = doc.GetElementsByTagName("TotalDescuentos")
@@ -417,6 +421,10 @@ Public Class frmVerXmlCompra
             Call FormatoGrilla()
         Catch ex As Exception
             MessageBox.Show("Ocurrio un error....!!", "Error...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        Finally
+            ' An error after a line's Conectar skips that line's close; disconnecting here
+            ' closes its reader and connection.
+            ConexionDB.Desconectar()
         End Try
     End Sub
 
