@@ -107,10 +107,10 @@ Public Class frmGraficoComprasXfecha
 
     Private Sub CargarGraficoComprasPorSemana(fechaDesde As Date, fechaHasta As Date)
         Try
-            ' LPAD keeps week numbers two digits wide so the text ORDER BY stays chronological,
+            ' YEARWEEK keeps week numbers two digits wide so the text ORDER BY stays chronological,
             ' e.g. "-W05" sorts before "-W12".
             Dim query As String = "
-                                    SELECT CONCAT(YEAR(Fecha), '-W', LPAD(WEEK(Fecha), 2, '0')) AS Semana, SUM(Total) AS TotalCompras
+                                    SELECT CONCAT(LEFT(YEARWEEK(Fecha), 4), '-W', RIGHT(YEARWEEK(Fecha), 2)) AS Semana, SUM(Total) AS TotalCompras
                                     FROM compra
                                     WHERE Fecha BETWEEN @desde AND @hasta
                                     GROUP BY Semana
