@@ -5,9 +5,9 @@ Public Class frmRegistroTerminales
 
     Private Sub frmRegistroTerminales_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' Flag 1024 selects the menu item by position, so this removes the second entry of this
-        ' window's system menu.
-        Dim result As Integer = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim result As Integer = RemoveMenu(hMenu, &HF060, 0)
 
         GettingIpaddress()
         CargarGilla()
@@ -25,10 +25,11 @@ Public Class frmRegistroTerminales
         Dim strIp() As System.Net.IPAddress
         'Get all the IPAddresses associated with that host name
         strIp = System.Net.Dns.GetHostAddresses(host)
-        ' Only the last address returned for the host is kept in HostIP. If none are returned,
-        ' HostIP keeps its previous value.
+        ' The first IPv4 address returned for the host is kept in HostIP (else the last one). If none
+        ' are returned, HostIP keeps its previous value.
         For cont = 0 To strIp.Length - 1
             HostIP = strIp(cont).ToString
+            If strIp(cont).AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork Then Exit For
         Next
         HostName = host
     End Sub
