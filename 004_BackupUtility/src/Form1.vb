@@ -78,7 +78,9 @@ Public Class Form1
     Private Sub btnOrigen_Click(sender As Object, e As EventArgs) Handles btnOrigen.Click
         Try
             Dim fb As New FolderBrowserDialog
-            fb.ShowDialog()
+            If fb.ShowDialog() <> DialogResult.OK Then
+                Exit Sub
+            End If
             txtOrigen.Text = fb.SelectedPath
             If Not txtOrigen.Text.EndsWith("\") Then
                 txtOrigen.Text &= "\"
@@ -91,7 +93,9 @@ Public Class Form1
     Private Sub btnDestino_Click(sender As Object, e As EventArgs) Handles btnDestino.Click
         Try
             Dim fb As New FolderBrowserDialog
-            fb.ShowDialog()
+            If fb.ShowDialog() <> DialogResult.OK Then
+                Exit Sub
+            End If
             txtDestino.Text = fb.SelectedPath
             If Not txtDestino.Text.EndsWith("\") Then
                 txtDestino.Text &= "\"
