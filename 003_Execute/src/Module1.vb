@@ -64,6 +64,8 @@ Module Module1
 
         Catch ex As Exception
             Console.WriteLine(ex.Message)
+        Finally
+            proceso.Dispose()
         End Try
 
     End Sub
