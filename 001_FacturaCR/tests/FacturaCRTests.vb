@@ -72,6 +72,28 @@ Public Class FacturaCRTests
     End Sub
 
     <Fact>
+    Public Sub CargarGenerarXML44_ClienteExonerado_TotalesConDescuentoYExento()
+        SinDocumentos()
+        Dim id = NuevoDocumento(1)
+        ' Cliente exonerado al 4 %: un servicio al 13 % con descuento de 100 y una mercancía exenta de 500.
+        Ejecutar("REPLACE INTO clientes (Id, NombreComercial, Representante, Cedula, TipoCedula, Telefono, CorreoElectronico, Exoneracion, TipoDocumentoEX, NumeroDocumentoEX, CodigoInstitucion, FechaEmisionEX, TarifaExonerada) VALUES (3, @p0, @p0, @p1, @p2, @p3, @p4, 1, @p5, @p6, @p7, @p8, @p9)",
+                 "CLIENTE EXONERADO", "101110222", "Cédula Física", "88887777", "exonerado@correo.cr", "04", "AL-123", "01", "2026-01-15", "4")
+        Ejecutar("REPLACE INTO productos (Codigo, Detalle, Cabys, UnidadMedida, CodigoTarifa, CodigoImpuesto, CodigoPs) VALUES ('S001', 'Servicio', '1234567890123', 'Sp', '08', '01', '04'), ('E001', 'Exento', '1234567890123', 'Unid', '01', '01', '04')")
+        Ejecutar("UPDATE factura SET IdCliente=3")
+        Ejecutar("UPDATE facturaelectronica SET IdCliente=3")
+        Ejecutar("DELETE FROM facturadetalle")
+        Ejecutar("INSERT INTO facturadetalle (IdFactura, IdProducto, Cantidad, Precio, Impuesto, Descuento, MontoDescuento, TotalLinea) VALUES (@p0, 'S001', 2, 1000, 13, 5, 100, 2071), (@p0, 'E001', 1, 500, 0, 0, 0, 500)", id)
+
+        Dim consecutivo = GenerarPendiente()
+
+        Dim n = Ns("facturaElectronica")
+        Dim resumen = XDocument.Load(Path.Combine(CarpetaDelPrograma("DocXmls"), consecutivo & ".xml")).Root.Element(n + "ResumenFactura")
+        Assert.Equal("615.38462", resumen.Element(n + "TotalServExonerado").Value)
+        Assert.Equal("2500.00000", resumen.Element(n + "TotalVenta").Value)
+        Assert.Equal("2571.00000", resumen.Element(n + "TotalComprobante").Value)
+    End Sub
+
+    <Fact>
     Public Sub CreaDocumentoPDF_TiqueteRecienGenerado_EscribeSuPdf()
         SinDocumentos()
         NuevoDocumento(4)
