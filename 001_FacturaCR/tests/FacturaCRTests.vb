@@ -248,4 +248,23 @@ Public Class FacturaCRTests
         Assert.Equal("recepcion@gmail.com", Valor("SELECT CorreoElectronicoRecepcion FROM hacienda WHERE Id=1"))
         Assert.Equal(salida, VariablesClases.Hac.FolderSalida)
     End Sub
+    <Fact>
+    Public Sub Configuracion_OtroTipoDeCedula_SeGuarda()
+        BaseDePrueba.Preparar()
+        Try
+            Using d As New Dialogs(), f As New Configuracion()
+                f.Show()
+                Assert.Equal("02", f.txtTipoCedula.Text)
+                ' Como el usuario: elige "01-Cedula Fisica" en la lista y pulsa Modificar.
+                f.cbCedula.SelectedIndex = 0
+                f.GetType().GetMethod("cbCedula_SelectionChangeCommitted", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {f.cbCedula, EventArgs.Empty})
+                f.btnModificar.PerformClick()
+                Assert.Contains("Actualización de registro exitosa !", d.Textos)
+                Assert.Equal("01", f.txtTipoCedula.Text)
+            End Using
+            Assert.Equal("01", Valor("SELECT TipoCedula FROM empresa WHERE Id=1"))
+        Finally
+            Ejecutar("UPDATE empresa SET TipoCedula=@p0 WHERE Id=1", "02")
+        End Try
+    End Sub
 End Class
