@@ -445,4 +445,43 @@ Public Class VentaTests
             Assert.Empty(d.Textos)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Factura_ClienteExoneradoPorEncimaDeLaTarifa_NoCobraImpuesto()
+        Preparar("1")
+        Ejecutar("INSERT INTO productos (Codigo, Detalle, Precio1, Precio2, Precio3, Pvp, Tarifa, Existencia, Estado, UnidadMedida) VALUES ('T24-P2', 'MEDICINA T24', 1000, 1000, 1000, 1020, 2, 100, 1, 'Unid') ON DUPLICATE KEY UPDATE Precio1 = 1000, Tarifa = 2, Existencia = 100, Estado = 1")
+        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio, Exoneracion, TarifaExonerada) VALUES ('CLIENTE T24 EXONERADO', 'Contado', 'Precio 1', 1, '4')")
+        Using d As New Dialogs
+            Dim f = Global.PointOfSale.My.MyProject.Forms.frmFactura
+            f.Show()
+            Variables.PasaCodigo = CInt(Escalar("SELECT MAX(Id) FROM clientes"))
+            f.CargarCliente()
+            Variables.PasaCodigo = "T24-P2"
+            f.CargarProducto()
+            f.txtCantidad.Text = "1"
+            f.AgregarLineaDetalle()
+            Assert.Equal("0.00", f.txtImpuesto.Text)
+            Assert.Equal("1,000.00", f.txtTotal.Text)
+            Assert.Empty(d.Textos)
+            f.dgvDatos.Rows.Clear()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GraficoVentas_PorSemana_UneLaSemanaQueCruzaElAnio()
+        Preparar("1")
+        Ejecutar("DELETE FROM factura WHERE YEAR(Fecha) IN (2031, 2032)")
+        Ejecutar("INSERT INTO factura (Fecha, Total) VALUES ('2031-12-31 10:00', 100), ('2032-01-01 10:00', 50)")
+        Using d As New Dialogs
+            Dim f = Global.PointOfSale.My.MyProject.Forms.frmGraficoVentasXfecha
+            f.Show()
+            f.dtpDesde.Value = #2031-12-29#
+            f.dtpHasta.Value = #2032-01-03#
+            f.cmbAgruparPor.SelectedIndex = 1
+            Assert.Equal({"2031-W52=150"}, f.ChartVentas.Series("Ventas").Points.Select(Function(p) p.AxisLabel & "=" & p.YValues(0)))
+            Assert.Empty(d.Textos)
+            f.Close()
+        End Using
+        Ejecutar("DELETE FROM factura WHERE YEAR(Fecha) IN (2031, 2032)")
+    End Sub
 End Class
