@@ -510,4 +510,38 @@ Public Class BackOfficeTests
         Ejecutar("DELETE FROM compra WHERE Id = @p0", idCompra)
         Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
     End Sub
+
+    <Fact>
+    Public Sub CompraXml_Version43_LineaSinProducto_NoGuardaLaCompraParcial()
+        Preparar("1")
+        Producto("T24-A", "T24 A", 5, 100)
+        Producto("T24-C", "T24 C", 5, 100)
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial, Cedula) VALUES ('T24 PROVEEDOR XML', 'T24CED')")
+        Ejecutar("INSERT INTO codigoproveedor (IdProveedor, CodigoProveedor, CodigoAlmacen) VALUES (@p0, 'PA', 'T24-A'), (@p0, 'PC', 'T24-C')", idProv)
+        Dim linea = Function(c As String) "<LineaDetalle><Codigo>1</Codigo><CodigoComercial><Tipo>01</Tipo><Codigo>" & c & "</Codigo></CodigoComercial>" &
+            "<Cantidad>1</Cantidad><Detalle>T24</Detalle><PrecioUnitario>100</PrecioUnitario><MontoTotal>100</MontoTotal></LineaDetalle>"
+        Dim xml = Path.Combine(Application.StartupPath, "T24compra.xml")
+        File.WriteAllText(xml, "<FacturaElectronica xmlns=""https://cdn.comprobanteselectronicos.go.cr/xml-schemas/v4.3/facturaElectronica""><Clave>T24CLAVE43</Clave>" &
+            "<Emisor><Nombre>T24</Nombre><Identificacion><Tipo>02</Tipo><Numero>T24CED</Numero></Identificacion></Emisor><CondicionVenta>01</CondicionVenta><MedioPago>01</MedioPago>" &
+            "<DetalleServicio>" & linea("PA") & linea("PB") & linea("PC") & "</DetalleServicio><ResumenFactura><TotalVenta>300</TotalVenta><TotalGravado>300</TotalGravado>" &
+            "<TotalImpuesto>0</TotalImpuesto><TotalComprobante>300</TotalComprobante></ResumenFactura></FacturaElectronica>")
+        Variables.rutaArchivoXml = xml
+        Using d As New Dialogs
+            Dim c = Mostrar(CType(Forms.frmCompraXml, frmCompraXml))
+            c.CheckBox2.Checked = True ' Permitir ajuste: la suma de las lineas no se compara
+            c.cmdGuardar.PerformClick()
+        End Using
+        ' La linea PB no tiene producto: no se guarda ninguna compra ni sube existencia.
+        Assert.Null(Escalar("SELECT Id FROM compraxml WHERE ClaveCompra = 'T24CLAVE43'"))
+        Assert.Equal(5.0, CDbl(Escalar("SELECT Existencia FROM productos WHERE Codigo = 'T24-C'")))
+        Variables.rutaArchivoXml = ""
+        File.Delete(xml)
+        Ejecutar("DELETE FROM compraxml WHERE ClaveCompra = 'T24CLAVE43'")
+        Ejecutar("DELETE FROM compradetalle WHERE IdCompra IN (SELECT Id FROM compra WHERE IdProveedor = @p0)", idProv)
+        Ejecutar("DELETE FROM compra WHERE IdProveedor = @p0", idProv)
+        Ejecutar("DELETE FROM kardex WHERE IdProducto IN ('T24-A', 'T24-C')")
+        Ejecutar("DELETE FROM productos WHERE Codigo IN ('T24-A', 'T24-C')")
+        Ejecutar("DELETE FROM codigoproveedor WHERE IdProveedor = @p0", idProv)
+        Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
+    End Sub
 End Class
