@@ -544,4 +544,20 @@ Public Class BackOfficeTests
         Ejecutar("DELETE FROM codigoproveedor WHERE IdProveedor = @p0", idProv)
         Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
     End Sub
+
+    <Fact>
+    Public Sub ReporteFacturaElectronica_DocumentoSinRespuesta_SeLista()
+        Preparar("1")
+        Dim id = Insertar("INSERT INTO factura (IdCliente, Fecha, Condicion, Total) VALUES (1, NOW(), 'Contado', 1130)")
+        Ejecutar("INSERT INTO facturaelectronica (ConsecutivoInterno, TipoDocumento, IdCliente, RespuestaHacienda) VALUES (@p0, 1, 1, NULL)", id)
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesVentas).btnListaFacuraElectronica.PerformClick()
+            Dim r As frmReporteFacturaElectronica = Forms.frmReporteFacturaElectronica
+            r.RadioButton1.Checked = True
+            r.btnBuscar.PerformClick()
+            Elegir(r.dgvLista, id)
+        End Using
+        Ejecutar("DELETE FROM facturaelectronica WHERE ConsecutivoInterno = @p0 AND TipoDocumento = 1", id)
+        Ejecutar("DELETE FROM factura WHERE Id = @p0", id)
+    End Sub
 End Class
