@@ -560,4 +560,24 @@ Public Class BackOfficeTests
         Ejecutar("DELETE FROM facturaelectronica WHERE ConsecutivoInterno = @p0 AND TipoDocumento = 1", id)
         Ejecutar("DELETE FROM factura WHERE Id = @p0", id)
     End Sub
+
+    <Fact>
+    Public Sub DescargaCorreos_LimpiezaDeAdjuntos_GuardaXmlYPdfConExtensionEnMayusculas()
+        Preparar("1")
+        Dim carpeta = Path.Combine(Application.StartupPath, "Email")
+        Directory.CreateDirectory(carpeta)
+        For Each nombre In {"T24DOC.XML", "T24DOC.Pdf", "T24DOC.txt"}
+            File.WriteAllText(Path.Combine(carpeta, nombre), "T24")
+        Next
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesCompras).btnDEscargas.PerformClick()
+            Dim f As frmDescargaCorreos = Forms.frmDescargaCorreos
+            f.BorrarArchivos() ' lo que hace la descarga tras guardar los adjuntos
+        End Using
+        Assert.True(File.Exists(Path.Combine(carpeta, "T24DOC.XML")))
+        Assert.True(File.Exists(Path.Combine(carpeta, "T24DOC.Pdf")))
+        Assert.False(File.Exists(Path.Combine(carpeta, "T24DOC.txt")))
+        File.Delete(Path.Combine(carpeta, "T24DOC.XML"))
+        File.Delete(Path.Combine(carpeta, "T24DOC.Pdf"))
+    End Sub
 End Class
