@@ -580,4 +580,71 @@ Public Class BackOfficeTests
         File.Delete(Path.Combine(carpeta, "T24DOC.XML"))
         File.Delete(Path.Combine(carpeta, "T24DOC.Pdf"))
     End Sub
+
+    <Fact>
+    Public Sub ReporteVentasXcaja_TiqueteDeMadrugada_EntraEnLaListaYElTotal()
+        Preparar("1")
+        Dim idCaja = Insertar("INSERT INTO terminales (Nombre) VALUES ('T14 CAJA MADRUGADA')")
+        Dim dia As New Date(2014, 6, 5)
+        Ejecutar("INSERT INTO tiquete (IdCliente, IdCaja, Fecha, MedioPago, Condicion, Total) VALUES (1, @p0, @p1, 'Efectivo', 'Contado', 300), (1, @p0, @p2, 'Efectivo', 'Contado', 150)", idCaja, dia.AddMinutes(30), dia.AddHours(10))
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesVentas).btnVentasXcaja.PerformClick()
+            Dim r As frmReporteVentasXcaja = Forms.frmReporteVentasXcaja
+            r.cmbCaja.SelectedValue = idCaja
+            r.datInicio.Value = dia
+            r.datFinal.Value = dia
+            r.cmdFiltrar.PerformClick()
+            Assert.Equal(2, r.dgvDatos.RowCount)
+            Assert.Equal(450.0, CDbl(r.txtTotalCosto.Text))
+            Assert.Empty(d.Textos)
+        End Using
+        Ejecutar("DELETE FROM tiquete WHERE IdCaja = @p0", idCaja)
+        Ejecutar("DELETE FROM terminales WHERE Id = @p0", idCaja)
+    End Sub
+
+    <Fact>
+    Public Sub ReporteComprasXiva_CompraDeMadrugada_SumaSuImpuesto()
+        Preparar("1")
+        Producto("T14-IVA", "T14 COMPRA IVA", 0, 1000)
+        Ejecutar("UPDATE productos SET CodigoTarifa = '08' WHERE Codigo = 'T14-IVA'")
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T14 PROVEEDOR IVA')")
+        Dim dia As New Date(2014, 6, 6)
+        Dim idCompra = Insertar("INSERT INTO compra (IdProveedor, Fecha, ImpVenta, SubTotal, Total) VALUES (@p0, @p1, 130, 1000, 1130)", idProv, dia.AddMinutes(30))
+        Ejecutar("INSERT INTO compradetalle (IdCompra, IdProducto, Cantidad, Precio, Impuesto, TotalLinea) VALUES (@p0, 'T14-IVA', 1, 1000, 13, 1000)", idCompra)
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesCompras).btnComprasXiva.PerformClick()
+            Dim r As frmReporteComprasXiva = Forms.frmReporteComprasXiva
+            r.datInicio.Value = dia
+            r.datFinal.Value = dia
+            r.cmdBuscarFacturas.PerformClick()
+            Assert.Equal(1, r.dgvDatos.RowCount)
+            Assert.Equal(130.0, CDbl(r.lblIva08.Text))
+            Assert.Equal(1130.0, CDbl(r.lblTotal.Text))
+            Assert.Empty(d.Textos)
+        End Using
+        Ejecutar("DELETE FROM compradetalle WHERE IdCompra = @p0", idCompra)
+        Ejecutar("DELETE FROM compra WHERE Id = @p0", idCompra)
+        Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-IVA'")
+    End Sub
+
+    <Fact>
+    Public Sub ReporteInventarioValor_ImprimirDesdeLaVistaPrevia_ImprimeLosProductos()
+        Preparar("1")
+        Producto("T14-VAL", "T14 VALOR IMPRESO", 3, 250)
+        Dim antes = LibreriasTests.PdfsAntes()
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesInventario).btnValorInventario.PerformClick()
+            Dim r As frmReporteInventarioValor = Forms.frmReporteInventarioValor
+            ' La vista previa dibuja las paginas; su boton de imprimir manda el mismo documento a la impresora.
+            r.PrintReporte.PrintController = New Drawing.Printing.PreviewPrintController
+            r.PrintReporte.Print()
+            r.PrintReporte.PrintController = New Drawing.Printing.StandardPrintController
+            r.PrintReporte.PrinterSettings.PrinterName = "PDF"
+            r.PrintReporte.Print()
+            Assert.Empty(d.Textos)
+        End Using
+        Assert.NotNull(LibreriasTests.TextoImpreso(antes, "T14 VALOR IMPRESO"))
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-VAL'")
+    End Sub
 End Class
