@@ -647,4 +647,19 @@ Public Class BackOfficeTests
         Assert.NotNull(LibreriasTests.TextoImpreso(antes, "T14 VALOR IMPRESO"))
         Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-VAL'")
     End Sub
+
+    <Fact>
+    Public Sub ReporteInventarioMaxyMin_TodosLosProductos_ListaSinElegirProveedor()
+        Preparar("1")
+        Producto("T14-MIN", "T14 BAJO MINIMO", 1, 100)
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesInventario).btnMaxYMin.PerformClick()
+            Dim r As frmReporteInventarioMaxyMin = Forms.frmReporteInventarioMaxyMin
+            Assert.True(r.RadioButton1.Checked)
+            r.btnFiltrar.PerformClick()
+            Elegir(r.dgvDatos, "T14-MIN")
+            Assert.Empty(d.Textos)
+        End Using
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-MIN'")
+    End Sub
 End Class
