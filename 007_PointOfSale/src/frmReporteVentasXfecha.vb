@@ -13,9 +13,9 @@ Public Class frmReporteVentasXfecha
         Dim hMenu As Integer
         Dim nCnt As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' Removes the system-menu item at index 1; &H400 makes RemoveMenu treat the second
-        ' argument as a position rather than a command id.
-        nCnt = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        nCnt = RemoveMenu(hMenu, &HF060, 0)
     End Sub
     Private Sub cmdBuscar_Click(sender As Object, e As EventArgs) Handles cmdBuscar.Click
         Call CargarDatos()
@@ -153,7 +153,7 @@ Public Class frmReporteVentasXfecha
             e.Graphics.DrawString(Mid(mFecha, 1, 10), point, Brushes.Black, 735, 215)
             e.Graphics.DrawString("==========================================================================================================================", point, Brushes.Black, 0, 230)
             e.Graphics.DrawString("ID", point, Brushes.Black, 0, 245)
-            e.Graphics.DrawString("PROVEEDOR", point, Brushes.Black, 100, 245)
+            e.Graphics.DrawString("CLIENTE", point, Brushes.Black, 100, 245)
             e.Graphics.DrawString("FECHA.", point, Brushes.Black, 450, 245)
             e.Graphics.DrawString("M.PAGO", point, Brushes.Black, 550, 245)
             e.Graphics.DrawString("CONDICION", point, Brushes.Black, 625, 245)
@@ -239,5 +239,10 @@ Public Class frmReporteVentasXfecha
     End Sub
     Private Sub btnVer_Click(sender As Object, e As EventArgs) Handles btnVer.Click
         Call PrintPreview()
+    End Sub
+
+    Private Sub PrintReporte_BeginPrint(sender As Object, e As PrintEventArgs) Handles PrintReporte.BeginPrint
+        Contador = 0
+        printLine = 0
     End Sub
 End Class
