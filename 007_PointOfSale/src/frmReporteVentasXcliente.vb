@@ -10,7 +10,7 @@ Public Class frmReporteVentasXcliente
 
     Private Sub frmReporteVentasXcliente_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        Dim nCnt As Integer = RemoveMenu(hMenu, 1, &H400)
+        Dim nCnt As Integer = RemoveMenu(hMenu, &HF060, 0)
     End Sub
 
     ''' <summary>
@@ -159,6 +159,11 @@ Public Class frmReporteVentasXcliente
         PrintPreviewDialog1.Document = PrintReporte
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.ShowDialog()
+    End Sub
+
+    Private Sub PrintReporte_BeginPrint(sender As Object, e As PrintEventArgs) Handles PrintReporte.BeginPrint
+        Contador = 0
+        printLine = 0
     End Sub
 
     Private Sub btnSalir_Click(sender As Object, e As EventArgs) Handles btnSalir.Click
