@@ -228,6 +228,31 @@ Public Class BackOfficeTests
     End Sub
 
     <Fact>
+    Public Sub RegistroProductos_CodigoNuevoSinVerificar_SeGuarda()
+        Preparar("1")
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-NUEVO'")
+        Using d As New Dialogs
+            Dim rp = Mostrar(CType(Forms.frmRegistroProductos, frmRegistroProductos))
+            rp.btnNuevo.PerformClick()
+            rp.txtCodigo.Text = "T14-NUEVO"
+            ' Enter en el código: la búsqueda no halla el producto nuevo.
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                Invoke(rp.txtCodigo, {New KeyPressEventArgs(ChrW(13))})
+            rp.chkVerificar.Checked = False
+            rp.txtDetalle.Text = "T14 NUEVO"
+            rp.txtCabys.Text = "2399999000000"
+            rp.txtIdProveedor.Text = "1"
+            rp.txtIdCategoria.Text = "1"
+            rp.txtTarifa.Text = "13"
+            rp.txtCosto.Text = "1000"
+            rp.btnGuardar.PerformClick()
+            Assert.DoesNotContain("Tarifa no coresponde al impuesto...", d.Textos)
+        End Using
+        Assert.Equal(1130.0, CDbl(Escalar("SELECT Pvp FROM productos WHERE Codigo = 'T14-NUEVO'")))
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-NUEVO'")
+    End Sub
+
+    <Fact>
     Public Sub RegistroProductos_ListaTarifas_DevuelveCodigoYTarifa()
         Preparar("1")
         Dim rp = Mostrar(CType(Forms.frmRegistroProductos, frmRegistroProductos))
