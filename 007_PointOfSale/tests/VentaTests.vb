@@ -432,6 +432,27 @@ Public Class VentaTests
     End Sub
 
     <Fact>
+    Public Sub FacturaPendienteSinAbonos_SaleEnLaLista_YSuSaldoEnElTotalImpreso()
+        Preparar("1")
+        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE T19 SIN ABONOS', 'Crédito', 'Precio 1')")
+        Dim idCliente = CInt(Escalar("SELECT MAX(Id) FROM clientes"))
+        Ejecutar("INSERT INTO factura (IdCliente, Fecha, MedioPago, Condicion, Estado, Total) VALUES (@p0, NOW(), 'Efectivo', 'Crédito', 'Pendiente', 500)", idCliente)
+        Dim id = CInt(Escalar("SELECT MAX(Id) FROM factura WHERE IdCliente = @p0", idCliente))
+        Dim antes = LibreriasTests.PdfsAntes()
+        Using d As New Dialogs
+            Variables.PasaCodigo = idCliente
+            Dim lista = Global.PointOfSale.My.MyProject.Forms.frmListaFacturasCredito
+            lista.Show()
+            lista.CargarCliente()
+            Assert.Equal({CStr(id)}, lista.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            lista.cmdImprimir.PerformClick()
+            Assert.Empty(d.Textos)
+        End Using
+        Assert.Matches("TOTAL SALDO +500\.00", LibreriasTests.TextoImpreso(antes, "CLIENTE T19 SIN ABONOS"))
+        Ejecutar("DELETE FROM factura WHERE Id = @p0", id)
+    End Sub
+
+    <Fact>
     Public Sub ReimprimirVenta_NombraAlClienteDelDocumento()
         Preparar("1")
         Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE T19 REIMPRIMIR', 'Contado', 'Precio 1')")
