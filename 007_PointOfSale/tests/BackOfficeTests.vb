@@ -516,6 +516,29 @@ Public Class BackOfficeTests
     End Sub
 
     <Fact>
+    Public Sub ListaComprasCredito_Imprimir_SumaSaldoYPagado()
+        Preparar("1")
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T19 PROVEEDOR CREDITO')")
+        Dim idCompra = Insertar("INSERT INTO compra (IdProveedor, Fecha, Estado, Total) VALUES (@p0, NOW(), 'Pendiente', 1000)", idProv)
+        Ejecutar("INSERT INTO abonocompra (IdCompra, Fecha, IdProveedor, Abono) VALUES (@p0, NOW(), @p1, 0), (@p0, NOW(), @p1, 200)", idCompra, idProv)
+        Dim antes = LibreriasTests.PdfsAntes()
+        Using d As New Dialogs
+            Variables.PasaCodigo = idProv
+            Dim lista = Mostrar(CType(Forms.frmListaComprasCredito, frmListaComprasCredito))
+            lista.CargarProveedor()
+            Assert.Equal("800.00", lista.ListView1.Items(0).SubItems(5).Text)
+            lista.cmdImprimir.PerformClick()
+            Assert.Empty(d.Textos)
+        End Using
+        Dim texto = LibreriasTests.TextoImpreso(antes, "PROVEEDOR CREDITO")
+        Assert.Matches("TOTAL SALDO +800\.00", texto)
+        Assert.Matches("TOTAL PAGADO +200\.00", texto)
+        Ejecutar("DELETE FROM abonocompra WHERE IdCompra = @p0", idCompra)
+        Ejecutar("DELETE FROM compra WHERE Id = @p0", idCompra)
+        Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
+    End Sub
+
+    <Fact>
     Public Sub ReimprimirCompra_Ticket_ImprimeLaCompraEnLaImpresoraDeLaTerminal()
         Preparar("1")
         Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T19 PROVEEDOR TICKET')")
