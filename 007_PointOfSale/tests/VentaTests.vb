@@ -453,6 +453,24 @@ Public Class VentaTests
     End Sub
 
     <Fact>
+    Public Sub AbonoFactura_SinMonto_AvisaYNoGuarda()
+        Preparar("1")
+        Dim antes = CLng(Escalar("SELECT COUNT(*) FROM abonoventa"))
+        Using d As New Dialogs
+            Dim f As New frmAbonoFactura
+            f.lblNumero.Text = "1"
+            f.lblCodigoCliente.Text = "1"
+            f.lblTotal.Text = "100.00"
+            f.Show()
+            f.txtAbono.Text = ""
+            f.cmdAbonos.PerformClick()
+            Assert.Contains("ABONO NO VALIDO: ", d.Textos)
+            f.Dispose()
+        End Using
+        Assert.Equal(antes, CLng(Escalar("SELECT COUNT(*) FROM abonoventa")))
+    End Sub
+
+    <Fact>
     Public Sub ReimprimirVenta_NombraAlClienteDelDocumento()
         Preparar("1")
         Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE T19 REIMPRIMIR', 'Contado', 'Precio 1')")
