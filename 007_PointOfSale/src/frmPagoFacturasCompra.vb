@@ -25,9 +25,9 @@ Public Class frmPagoFacturasCompra
         Dim hMenu As Integer
         Dim X As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' 1024 is MF_BYPOSITION, so this removes the system menu entry at position 1 by index, not
-        ' by command id.
-        X = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        X = RemoveMenu(hMenu, &HF060, 0)
         CargarPagos()
     End Sub
     ''' <summary>
@@ -53,8 +53,8 @@ Public Class frmPagoFacturasCompra
         TmpTotal = 0
         ConexionDB.Conectar()
         cadena =
-         "SELECT Compra.Id, Compra.MedioPago, Compra.Fecha, Compra.Estado, Compra.Total, Sum(AbonoCompra.Abono) AS SumaDeAbono, Proveedores.NombreComercial, Compra.IdProveedor
-                                     FROM Proveedores INNER JOIN (Compra INNER JOIN AbonoCompra ON Compra.Id = AbonoCompra.IdCompra) ON (Proveedores.Id = Compra.IdProveedor) AND (Proveedores.Id = AbonoCompra.IdProveedor)
+         "SELECT Compra.Id, Compra.MedioPago, Compra.Fecha, Compra.Estado, Compra.Total, IFNULL(Sum(AbonoCompra.Abono), 0) AS SumaDeAbono, Proveedores.NombreComercial, Compra.IdProveedor
+                                     FROM Proveedores INNER JOIN (Compra LEFT JOIN AbonoCompra ON (Compra.Id = AbonoCompra.IdCompra) AND (Compra.IdProveedor = AbonoCompra.IdProveedor)) ON (Proveedores.Id = Compra.IdProveedor)
                                      GROUP BY Compra.Id, Compra.MedioPago, Compra.Fecha, Compra.Estado, Compra.Total, Proveedores.NombreComercial, Compra.IdProveedor
                                      HAVING (((Compra.Estado)=@Estado) AND ((Compra.IdProveedor)=@IdProveedor));"
         comando = New MySqlCommand(cadena, Conexion)
@@ -109,10 +109,10 @@ Public Class frmPagoFacturasCompra
         ConexionDB.Conectar()
         cadena =
          "SELECT Compra.Id, Compra.MedioPago, Compra.Fecha, Compra.Estado, Compra.Total, 
-                                     SUM(AbonoCompra.Abono) AS SumaDeAbono, Proveedores.NombreComercial, Compra.IdProveedor
+                                     IFNULL(SUM(AbonoCompra.Abono), 0) AS SumaDeAbono, Proveedores.NombreComercial, Compra.IdProveedor
                                      FROM Proveedores 
-                                     INNER JOIN (Compra INNER JOIN AbonoCompra ON Compra.Id = AbonoCompra.IdCompra) 
-                                     ON Proveedores.Id = Compra.IdProveedor AND Proveedores.Id = AbonoCompra.IdProveedor
+                                     INNER JOIN (Compra LEFT JOIN AbonoCompra ON Compra.Id = AbonoCompra.IdCompra AND Compra.IdProveedor = AbonoCompra.IdProveedor) 
+                                     ON Proveedores.Id = Compra.IdProveedor
                                      WHERE Compra.Estado = @Estado AND Compra.IdProveedor = @IdProveedor
                                      GROUP BY Compra.Id, Compra.MedioPago, Compra.Fecha, Compra.Estado, Compra.Total, 
                                      Proveedores.NombreComercial, Compra.IdProveedor;"
