@@ -507,6 +507,23 @@ Public Class VentaTests
     End Sub
 
     <Fact>
+    Public Sub GestionTactil_CantidadFraccionariaConComaDecimal_NoVendeLaUnidadPorFraccion()
+        Preparar("3")
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Using d As New Dialogs
+            Dim f = Tactil()
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-CR")
+            Try
+                AgregarLinea(1.5)
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = cultura
+            End Try
+            Assert.Contains("Este Artículo no se puede vender por fracción...!!!", d.Textos)
+            Assert.Equal(0, f.dgvDatos.RowCount)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GraficoVentas_PorSemana_UneLaSemanaQueCruzaElAnio()
         Preparar("1")
         Ejecutar("DELETE FROM factura WHERE YEAR(Fecha) IN (2031, 2032)")
@@ -522,5 +539,33 @@ Public Class VentaTests
             f.Close()
         End Using
         Ejecutar("DELETE FROM factura WHERE YEAR(Fecha) IN (2031, 2032)")
+    End Sub
+
+    <Fact>
+    Public Sub ReimprimirVenta_ImprimirTrasLaVistaPrevia_LlevaLasLineas()
+        Preparar("1")
+        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE T19 VISTA', 'Contado', 'Precio 1')")
+        Ejecutar("INSERT INTO tiquete (IdCliente, MedioPago, Fecha, Hora, Condicion, Estado, IdCaja, IdCajero, SubTotal, DescTotal, Exento, Gravado, ImpVenta, Total, CodigoReferencia, ClaveReferencia, CodigoMoneda, CodigoPago, Plazo) VALUES (@p0, 'Efectivo', NOW(), '10:00:00', 'Contado', 'Cancelado', 1, 1, 1000, 0, 0, 1000, 130, 1130, '', '', 'CRC', '01', '0')", CInt(Escalar("SELECT MAX(Id) FROM clientes")))
+        Dim id = CInt(Escalar("SELECT MAX(Id) FROM tiquete"))
+        Ejecutar("INSERT INTO tiquetedetalle (IdTiquete, IdProducto, Cantidad, Precio, Impuesto, Descuento, MontoDescuento, TotalLinea) VALUES (@p0, 'T13-P1', 1, 1000, 13, 0, 0, 1130)", id)
+        Ejecutar("INSERT INTO facturaelectronica (ConsecutivoInterno, TipoDocumento, ConsecutivoHacienda, ClaveHacienda) VALUES (@p0, 4, '00100001040000000001', '')", id)
+        Variables.PasaCodigo = CStr(id)
+        Variables.PasaTipoDocumento = "4"
+        Dim antes = LibreriasTests.PdfsAntes()
+        Using d As New Dialogs
+            Dim f = Global.PointOfSale.My.MyProject.Forms.frmImprimirDocumentoVenta
+            f.Show()
+            Using Responder(Of PrintPreviewDialog)(Sub(p)
+                                                       Application.DoEvents()
+                                                       p.Close()
+                                                   End Sub)
+                f.btnFactura.PerformClick()
+            End Using
+            ' Lo que hace el botón imprimir de la vista previa: mandar el documento a la impresora.
+            f.printFactura.PrintController = New System.Drawing.Printing.StandardPrintController()
+            f.printFactura.Print()
+            Assert.Empty(d.Textos)
+        End Using
+        Assert.Contains("CAFE T13", LibreriasTests.TextoImpreso(antes, "CLIENTE T19 VISTA"))
     End Sub
 End Class
