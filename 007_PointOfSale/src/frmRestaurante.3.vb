@@ -147,7 +147,7 @@ Partial Public Class frmRestaurante
         Dim Respuesta As Boolean
         ' A quantity counts as fractional when its text form contains "."; such a quantity is
         ' refused for items measured in "Unid".
-        Respuesta = DetalleLinea.Cantidad.ToString().Contains(".")
+        Respuesta = DetalleLinea.Cantidad.ToString(System.Globalization.CultureInfo.InvariantCulture).Contains(".")
 
         Try
 
