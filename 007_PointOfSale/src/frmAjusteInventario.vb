@@ -6,7 +6,7 @@ Public Class frmAjusteInventario
 
     Private Sub frmAjusteInventario_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        Dim x As Integer = RemoveMenu(hMenu, 1, 1024)
+        Dim x As Integer = RemoveMenu(hMenu, &HF060, 0)
         PrepararGrilla()
     End Sub
 
