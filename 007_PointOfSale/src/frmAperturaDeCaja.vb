@@ -40,9 +40,9 @@ Public Class frmAperturaDeCaja
         'Para deshabilitar el botón (x)
         '*******************************
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' &H400 makes 1 a zero-based position in the window menu rather than a command id, so the
-        ' item removed depends on the menu's order.
-        Dim result As Integer = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim result As Integer = RemoveMenu(hMenu, &HF060, 0)
         '********************************
 
         btnGuardar.Enabled = False
