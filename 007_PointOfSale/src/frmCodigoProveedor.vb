@@ -10,7 +10,7 @@ Public Class frmCodigoProveedor
     ''' </summary>
     Private Sub frmCodigoProveedor_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        Dim x As Integer = RemoveMenu(hMenu, 1, 1024)
+        Dim x As Integer = RemoveMenu(hMenu, &HF060, 0)
         CargarDatosProducto()
         lblCodigoAlmacen.Text = Producto.Codigo
         lblDetalle.Text = Producto.Detalle
