@@ -6,7 +6,7 @@ Public Class frmCompraManual
 
     Private Sub frmCompraManual_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        Dim x As Integer = RemoveMenu(hMenu, 1, 1024)
+        Dim x As Integer = RemoveMenu(hMenu, &HF060, 0)
         ' Item 0 is code "01" (contado) and item 1 code "02" (credito), as frmCompraXml maps them.
         cmbCondicion.Items.Clear()
         cmbCondicion.Items.Add("Contado")
