@@ -9,7 +9,7 @@ Public Class frmConfiguracionTpv
         Dim hMenu As Integer
         Dim result As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        result = RemoveMenu(hMenu, 1, 1024)
+        result = RemoveMenu(hMenu, &HF060, 0)
 
         ' CargarCMB must run before CargarDatos so that the 58MM and 80MM items already exist when
         ' the saved paper size is assigned to cmdMedida.Text. CargarDatos must run before
