@@ -16,7 +16,7 @@ Public Class frmDownloadEstimados
 
     Private Sub frmDownloadEstimados_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        Dim x As Integer = RemoveMenu(hMenu, 1, &H400)
+        Dim x As Integer = RemoveMenu(hMenu, &HF060, 0)
         txtCarpeta.Text = FolderSalida & "NubeXml"
         CargarArchivos()
     End Sub
