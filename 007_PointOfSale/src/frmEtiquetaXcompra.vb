@@ -22,9 +22,9 @@ Public Class frmEtiquetaXcompra
 
         'Desactivamos el boton lateral derecho
         Dim hMenu = GetSystemMenu(Me.Handle, False)
-        ' The &H400 flag makes 1 a zero-based position, so this removes the second entry of the
-        ' window's system menu.
-        Dim result = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim result = RemoveMenu(hMenu, &HF060, 0)
 
         directorioFuentes = My.Application.Info.DirectoryPath & "\Fuentes"
 
