@@ -13,10 +13,10 @@ Public Class frmImportarClientes
         Dim hMenu As Integer
         Const MF_BYPOSITION = &H400
         hwnd = Me.Handle
-        ' Passing 0 returns the window's own copy of the system menu for editing. &H400 makes the
-        ' 1 a zero-based position rather than a command ID.
+        ' Passing 0 returns the window's own copy of the system menu for editing. 0 (MF_BYCOMMAND)
+        ' makes &HF060 the command id of Close (SC_CLOSE) rather than a position.
         hMenu = GetSystemMenu(hwnd, 0)
-        lResMenu = RemoveMenu(hMenu, 1, MF_BYPOSITION)
+        lResMenu = RemoveMenu(hMenu, &HF060, 0)
     End Sub
 
 #Region "Import Excell"
