@@ -19,8 +19,8 @@ Public Class frmImportarProductos
     Private Sub frmImportarProductos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim SGet As Integer = GetSystemMenu(Me.Handle, 0)
 
-        ' &H400 is MF_BYPOSITION, so the item at index 1 of the window's system menu is removed.
-        Dim iRemove As Integer = RemoveMenu(SGet, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE), not a position.
+        Dim iRemove As Integer = RemoveMenu(SGet, &HF060, 0)
     End Sub
 
     ''' <summary>
