@@ -7,9 +7,9 @@ Public Class frmListaCategorias
         Dim lMenu As Integer
 
         lMenu = GetSystemMenu(CInt(Me.Handle), 0)
-        ' The 1024 flag makes 1 a position index, so the second item of the window's system menu
-        ' is removed.
-        lRetorno = RemoveMenu(lMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        lRetorno = RemoveMenu(lMenu, &HF060, 0)
 
         Call Conectar()
         Call cargarGrid("Categorias", "Id,Nombre", "order by Id", dvgDatos)
