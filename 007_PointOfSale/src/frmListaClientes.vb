@@ -8,7 +8,7 @@ Public Class frmListaClientes
         Dim lRetval As Integer
 
         hMenu = GetSystemMenu(Me.Handle, 0)
-        lRetval = RemoveMenu(hMenu, 1, 1024)
+        lRetval = RemoveMenu(hMenu, &HF060, 0)
 
         ConexionDB.Conectar()
         ConexionDB.cargarGrid("Clientes", "Id,NombreComercial,Telefono,CorreoElectronico", "order by Id", dvgDatos)
