@@ -8,7 +8,7 @@ Public Class frmListaCompras
 
     Private Sub frmListaCompras_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        Dim x As Integer = RemoveMenu(hMenu, 1, 1024)
+        Dim x As Integer = RemoveMenu(hMenu, &HF060, 0)
         ' The purchases of the current month are listed on opening.
         datInicio.Value = New Date(Now.Year, Now.Month, 1)
         datFinal.Value = Now
