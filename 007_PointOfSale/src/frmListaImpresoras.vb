@@ -8,9 +8,9 @@ Public Class frmListaImpresoras
     Private Sub frmListaImpresoras_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim lngHwnd As Int32
         lngHwnd = GetSystemMenu(Me.Handle, 0&)
-        ' &H400 is MF_BYPOSITION, so this removes the second system menu entry by position,
-        ' normally Move.
-        Dim lRetVal As Int32 = RemoveMenu(lngHwnd, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim lRetVal As Int32 = RemoveMenu(lngHwnd, &HF060, 0)
         CargarImpresoras()
     End Sub
     Private Sub CargarImpresoras()
