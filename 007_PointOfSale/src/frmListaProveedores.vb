@@ -5,9 +5,9 @@ Public Class frmListaProveedores
     Private Sub frmListaProveedores_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'OCULTAR EL CONTROL MENU DEL FORMULARIO QUE LLAMA EL PROCEDIMIENTO
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' 1024 is the Win32 MF_BYPOSITION flag, so 1 is the zero-based position of the system-menu
-        ' item removed, not a command id.
-        Dim dwResult As Integer = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim dwResult As Integer = RemoveMenu(hMenu, &HF060, 0)
         Call ConexionDB.Conectar
         ConexionDB.cargarGrid("Proveedores", "Id,NombreComercial,Telefono,CorreoElectronico", "order by Id", dvgDatos)
         ConexionDB.Desconectar()
