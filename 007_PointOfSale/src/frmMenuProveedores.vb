@@ -13,9 +13,9 @@ Public Class frmMenuProveedores
         Dim hMenu As Integer
         Dim lngResult As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' The flag &H400 (MF_BYPOSITION) makes 1 a zero-based position, so this removes the second
-        ' entry of the window's system menu.
-        lngResult = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        lngResult = RemoveMenu(hMenu, &HF060, 0)
 
         CargarProveedores()
     End Sub
