@@ -9,9 +9,9 @@ Public Class frmMenuReportesCompras
         ' Passing 0 for bRevert returns this window's own system menu, so the change affects this
         ' form only.
         hmenu = GetSystemMenu(Me.Handle, 0)
-        ' &H400 is MF_BYPOSITION, so 1 is a zero-based position in the system menu rather than a
-        ' command ID; reordering the menu changes which item is removed.
-        iresultado = RemoveMenu(hmenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        iresultado = RemoveMenu(hmenu, &HF060, 0)
 
         ' Type 3 hides every button; the checks in each handler still deny other types.
         If Usuario.Tipo = 3 Then
