@@ -8,9 +8,9 @@ Public Class frmMenuReportesInventario
         ' A bRevert of 0 returns the window's own editable copy of the system menu rather than
         ' resetting it.
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' &H400 selects by position, so this removes whatever item sits at index 1 of the system
-        ' menu, not a command by ID.
-        Dim A As Integer = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim A As Integer = RemoveMenu(hMenu, &HF060, 0)
         ' Type 3 gets no report buttons at all; only Salir, which sits outside Panel2, stays
         ' usable.
         If Usuario.Tipo = 3 Then
