@@ -7,10 +7,10 @@ Public Class frmMenuReportesVentas
         Dim SysMenu As Integer
         Dim Success As Integer
 
-        ' Removes the second item of the window's system menu, counted by position (&H400 is
-        ' MF_BYPOSITION), so it runs on every load.
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
         SysMenu = GetSystemMenu(Me.Handle, False) 'recupera el menu
-        Success = RemoveMenu(SysMenu, 1, &H400)
+        Success = RemoveMenu(SysMenu, &HF060, 0)
     End Sub
 
     ''' <summary>
