@@ -16,10 +16,9 @@ Public Class frmRegistroActividadEmisor
         Dim MF_BYPOSITION As Integer = &H400&
 
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' GetSystemMenu with bRevert 0 returns the window menu for changing, and MF_BYPOSITION
-        ' makes RemoveMenu drop the entry at index 1 (the second item), not one found by command
-        ' ID.
-        nCount = RemoveMenu(hMenu, 1, MF_BYPOSITION)
+        ' GetSystemMenu with bRevert 0 returns the window menu for changing, and 0 (MF_BYCOMMAND)
+        ' makes &HF060 the command id of Close (SC_CLOSE), not a position.
+        nCount = RemoveMenu(hMenu, &HF060, 0)
         Call CargarGilla()
     End Sub
     Private Sub btnNuevo_Click(sender As Object, e As EventArgs) Handles btnNuevo.Click
