@@ -9,8 +9,8 @@ Public Class frmRegistroCategorias
 
     Private Sub frmRegistroCategorias_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' 1024 is MF_BYPOSITION: the second item of the window menu is removed by position.
-        Dim x As Integer = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE), not a position.
+        Dim x As Integer = RemoveMenu(hMenu, &HF060, 0)
         CargarGrilla()
     End Sub
 
