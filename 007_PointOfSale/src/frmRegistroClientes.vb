@@ -15,9 +15,9 @@ Public Class frmRegistroClientes
     Private Sub frmRegistroClientes_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'Elimina un elemento del menu del sistema del formulario
         Dim n_sysmenu As Integer = GetSystemMenu(CInt(Me.Handle), 0)
-        ' Flag 1024 (MF_BYPOSITION) makes position 1 mean the second item of the system menu, not
-        ' a command id.
-        Dim n_result As Integer = RemoveMenu(n_sysmenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dim n_result As Integer = RemoveMenu(n_sysmenu, &HF060, 0)
 
         'Carga Tarifas
         CargarTarifa()
