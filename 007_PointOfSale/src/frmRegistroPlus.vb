@@ -9,7 +9,7 @@ Public Class frmRegistroPlus
     ''' </summary>
     Private Sub frmRegistroPlus_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        Dim x As Integer = RemoveMenu(hMenu, 1, 1024)
+        Dim x As Integer = RemoveMenu(hMenu, &HF060, 0)
     End Sub
 
     Private Sub txtCodigo_TextChanged(sender As Object, e As EventArgs) Handles txtCodigo.TextChanged
