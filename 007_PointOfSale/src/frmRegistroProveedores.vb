@@ -13,10 +13,9 @@ Public Class frmRegistroProveedores
         Dim menuitemCount As Integer
 
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' The flag value 1024 selects the system-menu entry by position rather than by command id,
-        ' so the second entry (position 1) is removed. The result is nonzero on success, not an
-        ' item count.
-        menuItemCount = RemoveMenu(hMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position. The result is nonzero on success, not an item count.
+        menuItemCount = RemoveMenu(hMenu, &HF060, 0)
 
         CargarPlazo()
         CargarMedioPago()
