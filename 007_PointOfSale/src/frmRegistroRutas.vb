@@ -10,9 +10,9 @@ Public Class frmRegistroRutas
         Dim intEstadoMenu As Integer
         hwndMenu = GetSystemMenu(Me.Handle, False)
 
-        ' 1024 is MF_BYPOSITION, so the entry at index 1 of the window menu is removed by
-        ' position, not by command id.
-        intEstadoMenu = RemoveMenu(hwndMenu, 1, 1024)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        intEstadoMenu = RemoveMenu(hwndMenu, &HF060, 0)
         'Cargando Gilla
         CargarGilla()
     End Sub
