@@ -8,9 +8,9 @@ Public Class frmSaleccionarMesero
         Dim hMenu As Integer
         Dim Dic As Integer
         hMenu = GetSystemMenu(Me.Handle, False)
-        ' &H400 is MF_BYPOSITION, so 1 is a zero-based position in the system menu, not a command
-        ' id.
-        Dic = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE) in the system menu,
+        ' not a position.
+        Dic = RemoveMenu(hMenu, &HF060, 0)
         LlenaBotonMesero()
     End Sub
     ''' <summary>
