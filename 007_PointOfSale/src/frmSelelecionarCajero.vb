@@ -8,8 +8,8 @@ Public Class frmSelelecionarCajero
         Dim hMenu As Integer
         Dim Dic As Integer
         hMenu = GetSystemMenu(Me.Handle, False)
-        ' &H400 is MF_BYPOSITION, so 1 is a zero-based menu position.
-        Dic = RemoveMenu(hMenu, 1, &H400)
+        ' 0 is MF_BYCOMMAND, so &HF060 is the command id of Close (SC_CLOSE), not a position.
+        Dic = RemoveMenu(hMenu, &HF060, 0)
         Conectar()
         cargarCombo("Cajeros", "Id,Nombre", "order by Id", cmbCajeros)
         Desconectar()
