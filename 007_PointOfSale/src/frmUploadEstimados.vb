@@ -13,7 +13,7 @@ Public Class frmUploadEstimados
 
     Private Sub frmUploadEstimados_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        Dim x As Integer = RemoveMenu(hMenu, 1, &H400)
+        Dim x As Integer = RemoveMenu(hMenu, &HF060, 0)
         datInicio.Value = Now.Date
         datFinal.Value = Now
         txtCarpeta.Text = FolderSalida & "NubeXml"
