@@ -22,10 +22,10 @@ Public Class frmVerXmlVenta
 
 
     Private Sub frmVerXmlVenta_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Removes one item from the window's system menu. &H400 is MF_BYPOSITION, so &H1 is a menu
-        ' position, not a command ID.
+        ' Removes Close from the window's system menu. 0 is MF_BYCOMMAND, so &HF060 is the command
+        ' id of Close (SC_CLOSE), not a position.
         Dim sysMenu As Integer = GetSystemMenu(Me.Handle.ToInt32, 0)
-        Dim cerrarForm As Integer = RemoveMenu(sysMenu, &H1, &H400)
+        Dim cerrarForm As Integer = RemoveMenu(sysMenu, &HF060, 0)
         ' Both loaders build their file paths from this label, so it has to be filled before they
         ' run.
         lblArchivo.Text = PasaCodigo
