@@ -6,7 +6,7 @@ Public Class frmlistaArqueos
 
     Private Sub frmlistaArqueos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        Dim x As Integer = RemoveMenu(hMenu, 1, &H400)
+        Dim x As Integer = RemoveMenu(hMenu, &HF060, 0)
         datInicio.Value = New Date(Now.Year, Now.Month, 1)
         datFinal.Value = Now
         CargarDatos()
