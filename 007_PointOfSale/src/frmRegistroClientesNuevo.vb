@@ -297,22 +297,8 @@ Public Class frmRegistroClientesNuevo
         ' Doubling the quote escapes it inside the expression literal. For example, O'NEIL becomes
         ' 'O''NEIL%', a prefix match on Representante. A *, %, [ or ] typed in the filter is
         ' matched literally.
-        dv.RowFilter = "Representante LIKE '" & EscaparLike(txtFiltro.Text) & "%'"
+        dv.RowFilter = "Representante LIKE '" & System.Text.RegularExpressions.Regex.Replace(txtFiltro.Text.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%'"
     End Sub
-
-    Private Function EscaparLike(valor As String) As String
-        Dim sb As New System.Text.StringBuilder
-        For Each c As Char In valor
-            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
-                sb.Append("[").Append(c).Append("]")
-            ElseIf c = "'"c Then
-                sb.Append("''")
-            Else
-                sb.Append(c)
-            End If
-        Next
-        Return sb.ToString()
-    End Function
 
     Private Sub dgvDatos_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvDatos.CellClick
         If Not dgvDatos.RowCount > 0 Then Exit Sub
