@@ -209,24 +209,8 @@ Public Class HaciendaTests
 
         ' Sin Internet aquí: CompruebaConexionInternet pide http://www.google.cl a través de un
         ' proxy local que contesta 200 (localhost no pasa por el proxy).
-        Dim proxy As New TcpListener(IPAddress.Loopback, 0)
-        proxy.Start()
-        Dim hilo As New Threading.Thread(Sub()
-                                             Try
-                                                 While True
-                                                     Using c = proxy.AcceptTcpClient(), s = c.GetStream()
-                                                         Dim buf(4095) As Byte
-                                                         s.Read(buf, 0, buf.Length)
-                                                         Dim r = Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 0" & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
-                                                         s.Write(r, 0, r.Length)
-                                                     End Using
-                                                 End While
-                                             Catch
-                                             End Try
-                                         End Sub) With {.IsBackground = True}
-        hilo.Start()
         Dim anterior = WebRequest.DefaultWebProxy
-        WebRequest.DefaultWebProxy = New WebProxy("http://localhost:" & CType(proxy.LocalEndpoint, IPEndPoint).Port, True)
+        Dim proxy = ProxyQueContesta200()
         Try
             Using d As New Dialogs()
                 Dim f As New FacturaCR.ConsultaDeCompras()
@@ -247,23 +231,8 @@ Public Class HaciendaTests
         Assert.True(File.Exists(Path.Combine(respEmail, "proveedor.xml")))
         Assert.False(File.Exists(Path.Combine(email, "proveedor.xml")))
     End Sub
-    <Fact>
-    Public Sub ConsultaDeCompras_AceptarTrasTocarOtraFila_GuardaYMueveElDocumentoAbierto()
-        BaseDePrueba.Ejecutar("DELETE FROM respuestas")
-        Dim email = BaseDePrueba.Carpeta("Email"), respEmail = BaseDePrueba.Carpeta("RespEmail")
-        Dim enlace = Path.Combine(FacturaCR.My.MyProject.Application.Info.DirectoryPath, "Respuesta")
-        If Directory.Exists(enlace) Then Directory.Delete(enlace, True)
-        Process.Start("ln", "-sfn """ & BaseDePrueba.Carpeta("Respuesta") & """ """ & enlace & """").WaitForExit()
-        File.Delete(Path.Combine(respEmail, "compraA.xml"))
-        Dim claveA = "50615122600310199999900100001010000000124199999999"
-        For Each d In {New String() {"A", claveA, "3101999999"}, New String() {"B", "50615122600310188888800100001010000000125199999999", "3101888888"}}
-            File.WriteAllText(Path.Combine(email, "compra" & d(0) & ".xml"),
-                "<?xml version=""1.0"" encoding=""utf-8""?><FacturaElectronica xmlns=""https://cdn.comprobanteselectronicos.go.cr/xml-schemas/v4.4/facturaElectronica""><Clave>" & d(1) & "</Clave>" &
-                "<FechaEmision>2026-12-14T09:00:00-06:00</FechaEmision><Emisor><Nombre>PROVEEDOR " & d(0) & "</Nombre><Identificacion><Tipo>02</Tipo><Numero>" & d(2) & "</Numero></Identificacion></Emisor>" &
-                "<Receptor><Nombre>COMERCIO PRUEBA</Nombre><Identificacion><Tipo>02</Tipo><Numero>3101123456</Numero></Identificacion></Receptor>" &
-                "<ResumenFactura><TotalImpuesto>13.00</TotalImpuesto><TotalComprobante>113.00</TotalComprobante></ResumenFactura></FacturaElectronica>")
-        Next
-        ' Internet: el mismo proxy local de la prueba anterior, que contesta 200.
+    ''' <summary>Un proxy local que contesta 200 a todo, puesto como proxy de WebRequest; Stop lo cierra.</summary>
+    Private Shared Function ProxyQueContesta200() As TcpListener
         Dim proxy As New TcpListener(IPAddress.Loopback, 0)
         proxy.Start()
         Dim hilo As New Threading.Thread(Sub()
@@ -280,8 +249,29 @@ Public Class HaciendaTests
                                              End Try
                                          End Sub) With {.IsBackground = True}
         hilo.Start()
-        Dim anterior = WebRequest.DefaultWebProxy
         WebRequest.DefaultWebProxy = New WebProxy("http://localhost:" & CType(proxy.LocalEndpoint, IPEndPoint).Port, True)
+        Return proxy
+    End Function
+
+    <Fact>
+    Public Sub ConsultaDeCompras_AceptarTrasTocarOtraFila_GuardaYMueveElDocumentoAbierto()
+        BaseDePrueba.Ejecutar("DELETE FROM respuestas")
+        Dim email = BaseDePrueba.Carpeta("Email"), respEmail = BaseDePrueba.Carpeta("RespEmail")
+        Dim enlace = Path.Combine(FacturaCR.My.MyProject.Application.Info.DirectoryPath, "Respuesta")
+        If Directory.Exists(enlace) Then Directory.Delete(enlace, True)
+        Process.Start("ln", "-sfn """ & BaseDePrueba.Carpeta("Respuesta") & """ """ & enlace & """").WaitForExit()
+        File.Delete(Path.Combine(respEmail, "compraA.xml"))
+        Dim claveA = "50615122600310199999900100001010000000124199999999"
+        For Each d In {New String() {"A", claveA, "3101999999"}, New String() {"B", "50615122600310188888800100001010000000125199999999", "3101888888"}}
+            File.WriteAllText(Path.Combine(email, "compra" & d(0) & ".xml"),
+                "<?xml version=""1.0"" encoding=""utf-8""?><FacturaElectronica xmlns=""https://cdn.comprobanteselectronicos.go.cr/xml-schemas/v4.4/facturaElectronica""><Clave>" & d(1) & "</Clave>" &
+                "<FechaEmision>2026-12-14T09:00:00-06:00</FechaEmision><Emisor><Nombre>PROVEEDOR " & d(0) & "</Nombre><Identificacion><Tipo>02</Tipo><Numero>" & d(2) & "</Numero></Identificacion></Emisor>" &
+                "<Receptor><Nombre>COMERCIO PRUEBA</Nombre><Identificacion><Tipo>02</Tipo><Numero>3101123456</Numero></Identificacion></Receptor>" &
+                "<ResumenFactura><TotalImpuesto>13.00</TotalImpuesto><TotalComprobante>113.00</TotalComprobante></ResumenFactura></FacturaElectronica>")
+        Next
+        ' Internet: el mismo proxy local de la prueba anterior.
+        Dim anterior = WebRequest.DefaultWebProxy
+        Dim proxy = ProxyQueContesta200()
         Dim quedaB As Boolean
         Try
             Using d As New Dialogs()
