@@ -97,12 +97,13 @@ Public Class frmVerXmlVenta
 
             Dim xDoc As XmlDocument
             xDoc = New XmlDocument
-            xDoc.Load(folder & lblArchivo.Text & "_02_Firmado.xml")
+            xDoc.Load(rutaArchivo)
 
-            ' Only tickets skip the Receptor lookup. For other types, a missing Receptor or
-            ' NombreComercial throws into the Catch.
+            ' Only tickets skip the Receptor lookup. For other types, a missing Receptor throws
+            ' into the Catch, and Nombre is shown when NombreComercial is absent.
             If tipoComprobante <> "TiqueteElectronico" Then
-                lblNombreCliente.Text = xDoc.GetElementsByTagName("Receptor")(0)("NombreComercial").InnerText
+                Dim receptor As XmlNode = xDoc.GetElementsByTagName("Receptor")(0)
+                lblNombreCliente.Text = If(receptor("NombreComercial"), receptor("Nombre")).InnerText
             Else
                 lblNombreCliente.Text = "Cliente Genérico"
             End If

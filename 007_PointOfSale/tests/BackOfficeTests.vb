@@ -516,6 +516,31 @@ Public Class BackOfficeTests
     End Sub
 
     <Fact>
+    Public Sub ReporteFacturaElectronica_VerXmlConReceptorSinNombreComercial_MuestraSuNombreYTotal()
+        Preparar("1")
+        Dim id = Insertar("INSERT INTO factura (IdCliente, Fecha, Condicion, Total) VALUES (1, NOW(), 'Contado', 1130)")
+        Ejecutar("INSERT INTO facturaelectronica (ConsecutivoInterno, TipoDocumento, IdCliente, ConsecutivoHacienda) VALUES (@p0, 1, 1, @p1)", id, "T26XML" & id)
+        Dim xml = Path.Combine(Application.StartupPath, "Respaldos", "T26XML" & id & "_02_Firmado.xml")
+        Directory.CreateDirectory(Path.GetDirectoryName(xml))
+        File.WriteAllText(xml, "<FacturaElectronica><Clave>T26CLAVE</Clave><Receptor><Nombre>T26 RECEPTOR</Nombre></Receptor><ResumenFactura><TotalVenta>1000</TotalVenta>" &
+            "<TotalGravado>1000</TotalGravado><TotalImpuesto>130</TotalImpuesto><TotalComprobante>1130</TotalComprobante></ResumenFactura></FacturaElectronica>")
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesVentas).btnListaFacuraElectronica.PerformClick()
+            Dim r As frmReporteFacturaElectronica = Forms.frmReporteFacturaElectronica
+            r.RadioButton1.Checked = True
+            r.btnBuscar.PerformClick()
+            Elegir(r.dgvLista, id)
+            CType(r.Controls.Find("cmdVerXml", True)(0), Button).PerformClick()
+            Dim v As frmVerXmlVenta = Forms.frmVerXmlVenta
+            Assert.Equal("T26 RECEPTOR", v.lblNombreCliente.Text)
+            Assert.Equal("1130", v.txtTotal.Text)
+        End Using
+        File.Delete(xml)
+        Ejecutar("DELETE FROM facturaelectronica WHERE ConsecutivoInterno = @p0 AND TipoDocumento = 1", id)
+        Ejecutar("DELETE FROM factura WHERE Id = @p0", id)
+    End Sub
+
+    <Fact>
     Public Sub ListaComprasCredito_Imprimir_SumaSaldoYPagado()
         Preparar("1")
         Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T19 PROVEEDOR CREDITO')")
