@@ -488,17 +488,14 @@ Public Class BackOfficeTests
         Ejecutar("DELETE FROM proveedores WHERE Id = @p0", conCompra)
     End Sub
 
-    <Fact>
-    Public Sub ReporteFacturaElectronica_VerXmlDeUnaFactura_MuestraSusLineas()
+    ' Abre Ver XML de una factura, cuyo firmado es cuerpo, desde el reporte de facturas electrónicas; revisar mira la pantalla.
+    Private Sub VerXmlDeFactura(codigo As String, cuerpo As String, revisar As Action(Of frmVerXmlVenta))
         Preparar("1")
         Dim id = Insertar("INSERT INTO factura (IdCliente, Fecha, Condicion, Total) VALUES (1, NOW(), 'Contado', 1130)")
-        Ejecutar("INSERT INTO facturaelectronica (ConsecutivoInterno, TipoDocumento, IdCliente, ConsecutivoHacienda) VALUES (@p0, 1, 1, @p1)", id, "T19XML" & id)
-        Dim xml = Path.Combine(Application.StartupPath, "Respaldos", "T19XML" & id & "_02_Firmado.xml")
+        Ejecutar("INSERT INTO facturaelectronica (ConsecutivoInterno, TipoDocumento, IdCliente, ConsecutivoHacienda) VALUES (@p0, 1, 1, @p1)", id, codigo & id)
+        Dim xml = Path.Combine(Application.StartupPath, "Respaldos", codigo & id & "_02_Firmado.xml")
         Directory.CreateDirectory(Path.GetDirectoryName(xml))
-        File.WriteAllText(xml, "<FacturaElectronica><Clave>T19CLAVE</Clave><Receptor><NombreComercial>T19 RECEPTOR</NombreComercial></Receptor>" &
-            "<DetalleServicio><LineaDetalle><Codigo>T19-X</Codigo><CodigoCABYS>1</CodigoCABYS><Detalle>T19 LINEA XML</Detalle><Cantidad>1</Cantidad>" &
-            "<UnidadMedida>Unid</UnidadMedida><PrecioUnitario>1000</PrecioUnitario><MontoTotal>1000</MontoTotal></LineaDetalle></DetalleServicio>" &
-            "<ResumenFactura><TotalVenta>1000</TotalVenta><TotalGravado>1000</TotalGravado><TotalImpuesto>130</TotalImpuesto><TotalComprobante>1130</TotalComprobante></ResumenFactura></FacturaElectronica>")
+        File.WriteAllText(xml, cuerpo)
         Using d As New Dialogs
             Mostrar(Forms.frmMenuReportesVentas).btnListaFacuraElectronica.PerformClick()
             Dim r As frmReporteFacturaElectronica = Forms.frmReporteFacturaElectronica
@@ -506,9 +503,7 @@ Public Class BackOfficeTests
             r.btnBuscar.PerformClick()
             Elegir(r.dgvLista, id)
             CType(r.Controls.Find("cmdVerXml", True)(0), Button).PerformClick()
-            Dim v As frmVerXmlVenta = Forms.frmVerXmlVenta
-            Assert.Equal("T19 RECEPTOR", v.lblNombreCliente.Text)
-            Assert.Equal("T19 LINEA XML", v.dvgLista.Item(2, 0).Value)
+            revisar(Forms.frmVerXmlVenta)
         End Using
         File.Delete(xml)
         Ejecutar("DELETE FROM facturaelectronica WHERE ConsecutivoInterno = @p0 AND TipoDocumento = 1", id)
@@ -516,28 +511,25 @@ Public Class BackOfficeTests
     End Sub
 
     <Fact>
+    Public Sub ReporteFacturaElectronica_VerXmlDeUnaFactura_MuestraSusLineas()
+        VerXmlDeFactura("T19XML", "<FacturaElectronica><Clave>T19CLAVE</Clave><Receptor><NombreComercial>T19 RECEPTOR</NombreComercial></Receptor>" &
+            "<DetalleServicio><LineaDetalle><Codigo>T19-X</Codigo><CodigoCABYS>1</CodigoCABYS><Detalle>T19 LINEA XML</Detalle><Cantidad>1</Cantidad>" &
+            "<UnidadMedida>Unid</UnidadMedida><PrecioUnitario>1000</PrecioUnitario><MontoTotal>1000</MontoTotal></LineaDetalle></DetalleServicio>" &
+            "<ResumenFactura><TotalVenta>1000</TotalVenta><TotalGravado>1000</TotalGravado><TotalImpuesto>130</TotalImpuesto><TotalComprobante>1130</TotalComprobante></ResumenFactura></FacturaElectronica>",
+            Sub(v)
+                Assert.Equal("T19 RECEPTOR", v.lblNombreCliente.Text)
+                Assert.Equal("T19 LINEA XML", v.dvgLista.Item(2, 0).Value)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ReporteFacturaElectronica_VerXmlConReceptorSinNombreComercial_MuestraSuNombreYTotal()
-        Preparar("1")
-        Dim id = Insertar("INSERT INTO factura (IdCliente, Fecha, Condicion, Total) VALUES (1, NOW(), 'Contado', 1130)")
-        Ejecutar("INSERT INTO facturaelectronica (ConsecutivoInterno, TipoDocumento, IdCliente, ConsecutivoHacienda) VALUES (@p0, 1, 1, @p1)", id, "T26XML" & id)
-        Dim xml = Path.Combine(Application.StartupPath, "Respaldos", "T26XML" & id & "_02_Firmado.xml")
-        Directory.CreateDirectory(Path.GetDirectoryName(xml))
-        File.WriteAllText(xml, "<FacturaElectronica><Clave>T26CLAVE</Clave><Receptor><Nombre>T26 RECEPTOR</Nombre></Receptor><ResumenFactura><TotalVenta>1000</TotalVenta>" &
-            "<TotalGravado>1000</TotalGravado><TotalImpuesto>130</TotalImpuesto><TotalComprobante>1130</TotalComprobante></ResumenFactura></FacturaElectronica>")
-        Using d As New Dialogs
-            Mostrar(Forms.frmMenuReportesVentas).btnListaFacuraElectronica.PerformClick()
-            Dim r As frmReporteFacturaElectronica = Forms.frmReporteFacturaElectronica
-            r.RadioButton1.Checked = True
-            r.btnBuscar.PerformClick()
-            Elegir(r.dgvLista, id)
-            CType(r.Controls.Find("cmdVerXml", True)(0), Button).PerformClick()
-            Dim v As frmVerXmlVenta = Forms.frmVerXmlVenta
-            Assert.Equal("T26 RECEPTOR", v.lblNombreCliente.Text)
-            Assert.Equal("1130", v.txtTotal.Text)
-        End Using
-        File.Delete(xml)
-        Ejecutar("DELETE FROM facturaelectronica WHERE ConsecutivoInterno = @p0 AND TipoDocumento = 1", id)
-        Ejecutar("DELETE FROM factura WHERE Id = @p0", id)
+        VerXmlDeFactura("T26XML", "<FacturaElectronica><Clave>T26CLAVE</Clave><Receptor><Nombre>T26 RECEPTOR</Nombre></Receptor><ResumenFactura><TotalVenta>1000</TotalVenta>" &
+            "<TotalGravado>1000</TotalGravado><TotalImpuesto>130</TotalImpuesto><TotalComprobante>1130</TotalComprobante></ResumenFactura></FacturaElectronica>",
+            Sub(v)
+                Assert.Equal("T26 RECEPTOR", v.lblNombreCliente.Text)
+                Assert.Equal("1130", v.txtTotal.Text)
+            End Sub)
     End Sub
 
     <Fact>
