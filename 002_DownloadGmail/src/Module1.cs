@@ -1,7 +1,6 @@
 using System;
 using System.Data;
 using System.IO;
-using System.Net.Mime;
 using System.Timers;
 using Microsoft.VisualBasic;
 using MySql.Data.MySqlClient;
@@ -109,7 +108,7 @@ namespace DownloadGmail
         public static void TimerElapsed(object sender, ElapsedEventArgs e)
         {
             // Cambia o intervalo do timer para 3600000 ms (1 hora)
-            ((Timer)sender).Interval = Convert.ToDouble("3600000");
+            ((Timer)sender).Interval = 3600000;
             DateTime eventTime = e.SignalTime;
             ConexionDB.LeerConfiguracion();
             BuscarDatosGmail();
@@ -195,8 +194,6 @@ namespace DownloadGmail
                     foreach (OpenPop.Mime.MessagePart attachment in Message.FindAllAttachments())
                     {
                         string fileName = attachment.FileName;
-                        ContentType contentType = attachment?.ContentType;
-                        string contentId = attachment.ContentId;
                         string nombreAdjunto = Path.GetFileName(fileName ?? string.Empty);
                         if (string.IsNullOrEmpty(nombreAdjunto))
                             continue;
@@ -236,7 +233,6 @@ namespace DownloadGmail
                     int longitud = Numero.Length;
                     var Derecha = 6;
                     int des = Derecha - longitud;
-                    des = Derecha - longitud;
                     Numero = Numero.PadRight(des + longitud);
 
                     longitud = from.Length;
@@ -293,8 +289,8 @@ namespace DownloadGmail
                 foreach (string temp in My.MyProject.Computer.FileSystem.GetFiles(outputPath, Microsoft.VisualBasic.FileIO.SearchOption.SearchAllSubDirectories))
                 {
                     FileInfo filesApp = new FileInfo(temp);
-                    string nombreArchivo = filesApp.Name.ToString();
-                    string extensionArchivo = filesApp.Extension.ToString();
+                    string nombreArchivo = filesApp.Name;
+                    string extensionArchivo = filesApp.Extension;
 
                     if (!string.Equals(extensionArchivo, ".xml", StringComparison.OrdinalIgnoreCase) && !string.Equals(extensionArchivo, ".pdf", StringComparison.OrdinalIgnoreCase))
                     {
@@ -403,7 +399,6 @@ namespace DownloadGmail
                 int longitud = Numero.Length;
                 var Derecha = 6;
                 int des = Derecha - longitud;
-                des = Derecha - longitud;
                 Numero = Numero.PadRight(des + longitud, '\0');
 
                 longitud = from.Length;
