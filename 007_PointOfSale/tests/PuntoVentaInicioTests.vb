@@ -102,8 +102,8 @@ Public Class PuntoVentaInicioTests
     ' Factura con una linea: 2 x 1000, 10% de descuento, 13% de impuesto = 2034.00.
     Private Shared Function CrearFactura(detalle As String) As Integer
         Dim id = Ejecutar("INSERT INTO factura (IdCliente, Fecha, Hora) VALUES (1, @p0, '10:20:30')", New DateTime(2026, 12, 14, 10, 20, 30))
-        Ejecutar("INSERT INTO productos (Codigo, Detalle) VALUES (@p0, @p1) ON DUPLICATE KEY UPDATE Detalle = @p1", "T11-" & id, detalle)
-        Ejecutar("INSERT INTO facturadetalle (IdFactura, IdProducto, Cantidad, Precio, Impuesto, Descuento, MontoDescuento, TotalLinea) VALUES (@p0, @p1, 2, 1000, 13, 10, 200, 2034)", id, "T11-" & id)
+        Ejecutar("INSERT INTO productos (Codigo, Detalle) VALUES (@p0, @p1) ON DUPLICATE KEY UPDATE Detalle = @p1", "INICIO-" & id, detalle)
+        Ejecutar("INSERT INTO facturadetalle (IdFactura, IdProducto, Cantidad, Precio, Impuesto, Descuento, MontoDescuento, TotalLinea) VALUES (@p0, @p1, 2, 1000, 13, 10, 200, 2034)", id, "INICIO-" & id)
         Return id
     End Function
 
@@ -151,22 +151,22 @@ Public Class PuntoVentaInicioTests
 
     <Fact>
     Public Sub GestionTactil_MuestraCategoriasYAlTocarUnaSusProductos()
-        Ejecutar("DELETE FROM codigoplus WHERE Codigo LIKE 'T11-%'")
-        Ejecutar("DELETE FROM categorias WHERE Nombre = 'T11 BEBIDAS'")
-        Dim cat = Ejecutar("INSERT INTO categorias (Nombre, Foto) VALUES ('T11 BEBIDAS', '')")
-        Ejecutar("INSERT INTO productos (Codigo, Detalle, IdCategoria) VALUES ('T11-CAFE', 'CAFE NEGRO', @p0) ON DUPLICATE KEY UPDATE IdCategoria = @p0", cat)
-        Ejecutar("INSERT INTO codigoplus (Codigo, Detalle, Foto) VALUES ('T11-CAFE', 'CAFE NEGRO GRANDE CON LECHE', '')")
+        Ejecutar("DELETE FROM codigoplus WHERE Codigo LIKE 'INICIO-%'")
+        Ejecutar("DELETE FROM categorias WHERE Nombre = 'INICIO BEBIDAS'")
+        Dim cat = Ejecutar("INSERT INTO categorias (Nombre, Foto) VALUES ('INICIO BEBIDAS', '')")
+        Ejecutar("INSERT INTO productos (Codigo, Detalle, IdCategoria) VALUES ('INICIO-CAFE', 'CAFE NEGRO', @p0) ON DUPLICATE KEY UPDATE IdCategoria = @p0", cat)
+        Ejecutar("INSERT INTO codigoplus (Codigo, Detalle, Foto) VALUES ('INICIO-CAFE', 'CAFE NEGRO GRANDE CON LECHE', '')")
         VariablesClases.Empresa = New clsEmpresa With {.CodigoActividad = "523501"}
         Using d As New Dialogs
             Dim f = Abrir(Of frmGestionTactil)()
             Assert.Empty(d.Textos)
             Assert.Equal("CLIENTE GENERICO", f.txtNombreCliente.Text)
             Assert.Equal("523501", f.lblActividadEmisor.Text)
-            Dim boton = f.FlowLayoutPanel2.Controls.OfType(Of Button).Single(Function(b) b.Text = "T11 BEBIDAS")
+            Dim boton = f.FlowLayoutPanel2.Controls.OfType(Of Button).Single(Function(b) b.Text = "INICIO BEBIDAS")
             boton.PerformClick()
             Dim producto = f.FlowLayoutPanel3.Controls.OfType(Of Button).Single()
             Assert.Equal("CAFE NEGRO GRANDE ", producto.Text)
-            Assert.Equal("T11-CAFE", producto.Tag)
+            Assert.Equal("INICIO-CAFE", producto.Tag)
         End Using
     End Sub
 
