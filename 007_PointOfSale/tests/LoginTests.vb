@@ -7,9 +7,9 @@ Public Class LoginTests
     Public Sub New()
         Preparar("3")
         Variables.Seccion = 0
-        Ejecutar("DELETE FROM usuarios WHERE Nombre LIKE 'T12%'")
-        Ejecutar("INSERT INTO usuarios (Nombre, Clave, Tipo, Facturacion, Clientes, ReportesVentas) VALUES ('T12CAJA', 'clave12', 2, 1, 1, 1)")
-        Ejecutar("INSERT INTO terminales (Nombre, NombreEquipo, Impresora, IdBodega) VALUES ('CAJA T12', 'EQUIPO T12', 'PDF', 1)")
+        Ejecutar("DELETE FROM usuarios WHERE Nombre LIKE 'LOGIN%'")
+        Ejecutar("INSERT INTO usuarios (Nombre, Clave, Tipo, Facturacion, Clientes, ReportesVentas) VALUES ('LOGINCAJA', 'clavelogin', 2, 1, 1, 1)")
+        Ejecutar("INSERT INTO terminales (Nombre, NombreEquipo, Impresora, IdBodega) VALUES ('CAJA LOGIN', 'EQUIPO LOGIN', 'PDF', 1)")
         Variables.TerminalTXT = CInt(Escalar("SELECT MAX(Id) FROM terminales"))
     End Sub
 
@@ -35,7 +35,7 @@ Public Class LoginTests
         VariablesClases.Usuario = New clsUsuario
         Try
             Using d As New Dialogs
-                Dim f = Login("T12CAJA", "clave12")
+                Dim f = Login("LOGINCAJA", "clavelogin")
                 f.btnAceptar.PerformClick()
                 Assert.Contains(d.Textos, Function(t) t.StartsWith("Licencia vencida o no válida"))
                 Assert.False(Variables.Licencia)
@@ -52,7 +52,7 @@ Public Class LoginTests
     <Fact>
     Public Sub Login_ClaveIncorrecta_SeRechaza()
         Using d As New Dialogs
-            Dim f = Login("T12CAJA", "otra")
+            Dim f = Login("LOGINCAJA", "otra")
             f.IniciarSeccion()
             Assert.Contains("Clave incorrecta!", d.Textos)
             Assert.Equal(0, Variables.Seccion)
@@ -65,12 +65,12 @@ Public Class LoginTests
     <Fact>
     Public Sub Login_ConClave_CargaLaSesion_EligeCajero_YAbreElMenu()
         Using d As New Dialogs
-            Dim f = Login("t12caja", "CLAVE12")
+            Dim f = Login("logincaja", "CLAVELOGIN")
             f.IniciarSeccion()
             Assert.Empty(d.Textos)
             Assert.True(f.IsDisposed)
             Assert.Equal(1, Variables.Seccion)
-            Assert.Equal("T12CAJA", VariablesClases.Usuario.Nombre)
+            Assert.Equal("LOGINCAJA", VariablesClases.Usuario.Nombre)
             Assert.Equal("2", VariablesClases.Usuario.Tipo)
             Assert.True(VariablesClases.Usuario.Facturacion)
             Assert.False(VariablesClases.Usuario.Parametros)
@@ -91,7 +91,7 @@ Public Class LoginTests
 
     <Fact>
     Public Sub Menu_MuestraSoloLasAreasDelUsuario()
-        VariablesClases.Usuario = New clsUsuario With {.Nombre = "T12CAJA", .Facturacion = True, .Clientes = True}
+        VariablesClases.Usuario = New clsUsuario With {.Nombre = "LOGINCAJA", .Facturacion = True, .Clientes = True}
         Using d As New Dialogs
             Dim m As New frmMenuPrincipal
             m.Show()
@@ -105,8 +105,8 @@ Public Class LoginTests
 
     <Fact>
     Public Sub Menu_Ventas_PideCajaAbierta_YAbreLaPantallaDelModoDeUso()
-        VariablesClases.Terminal = New clsTerminales With {.Id = Variables.TerminalTXT, .Nombre = "CAJA T12", .ImpPtoVenta = "PDF"}
-        VariablesClases.Usuario = New clsUsuario With {.Nombre = "T12CAJA", .Tipo = "2", .Facturacion = True}
+        VariablesClases.Terminal = New clsTerminales With {.Id = Variables.TerminalTXT, .Nombre = "CAJA LOGIN", .ImpPtoVenta = "PDF"}
+        VariablesClases.Usuario = New clsUsuario With {.Nombre = "LOGINCAJA", .Tipo = "2", .Facturacion = True}
         Using d As New Dialogs
             Dim m As New frmMenuPrincipal
             m.Show()
@@ -128,8 +128,8 @@ Public Class LoginTests
 
     <Fact>
     Public Sub Menu_ConTodosLosPermisos_CadaBotonAbreSuPantalla()
-        VariablesClases.Terminal = New clsTerminales With {.Id = Variables.TerminalTXT, .Nombre = "CAJA T12", .ImpPtoVenta = "PDF"}
-        Dim u As New clsUsuario With {.Nombre = "T12CAJA", .Tipo = "1"}
+        VariablesClases.Terminal = New clsTerminales With {.Id = Variables.TerminalTXT, .Nombre = "CAJA LOGIN", .ImpPtoVenta = "PDF"}
+        Dim u As New clsUsuario With {.Nombre = "LOGINCAJA", .Tipo = "1"}
         For Each prop In GetType(clsUsuario).GetProperties().Where(Function(x) x.PropertyType Is GetType(Boolean))
             prop.SetValue(u, True)
         Next
@@ -167,9 +167,9 @@ Public Class LoginTests
 
     <Fact>
     Public Sub Menu_TerminalesYRutas_ConTablaVacia_AbrenYGuardanLaPrimeraFila()
-        VariablesClases.Usuario = New clsUsuario With {.Nombre = "T12CAJA", .Parametros = True}
+        VariablesClases.Usuario = New clsUsuario With {.Nombre = "LOGINCAJA", .Parametros = True}
         ' Como en una base nueva: ambas tablas vacías; sus filas vuelven al final.
-        Ejecutar("DROP TABLE IF EXISTS t19terminales, t19rutas; CREATE TABLE t19terminales SELECT * FROM terminales; CREATE TABLE t19rutas SELECT * FROM rutas; DELETE FROM terminales; DELETE FROM rutas")
+        Ejecutar("DROP TABLE IF EXISTS copiaterminales, copiarutas; CREATE TABLE copiaterminales SELECT * FROM terminales; CREATE TABLE copiarutas SELECT * FROM rutas; DELETE FROM terminales; DELETE FROM rutas")
         Try
             Using d As New Dialogs
                 Dim m As New frmMenuPrincipal
@@ -177,26 +177,26 @@ Public Class LoginTests
                 m.btnTerminales.PerformClick()
                 Dim t = Global.PointOfSale.My.MyProject.Forms.frmRegistroTerminales
                 t.btnNuevo.PerformClick()
-                t.txtNombre.Text = "CAJA T19"
-                t.txtDispositivo.Text = "EQUIPO T19"
+                t.txtNombre.Text = "CAJA NUEVA"
+                t.txtDispositivo.Text = "EQUIPO NUEVO"
                 t.txtImpresora.Text = "PDF"
                 t.GetType().GetMethod("cmbBodega_SelectionChangeCommitted", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(t, {t.cmbBodega, EventArgs.Empty})
                 t.btnGuardar.PerformClick()
                 Assert.Equal("Nombre", t.dvgDatos.Columns(1).HeaderText)
-                Assert.Equal("CAJA T19", t.dvgDatos.Item(1, 0).Value)
+                Assert.Equal("CAJA NUEVA", t.dvgDatos.Item(1, 0).Value)
 
                 m.btnRutas.PerformClick()
                 Dim r = Global.PointOfSale.My.MyProject.Forms.frmRegistroRutas
-                r.txtNombre.Text = "RUTA T19"
+                r.txtNombre.Text = "RUTA NUEVA"
                 r.btnGuardar.PerformClick()
-                Assert.Equal("RUTA T19", r.dvgDatos.Item(1, 0).Value)
+                Assert.Equal("RUTA NUEVA", r.dvgDatos.Item(1, 0).Value)
                 Assert.Equal({"Registro con éxito. Cierre el programa y vuelva a abrirlo para que los cambios tengan efecto..!"}, d.Textos)
                 m.Dispose()
             End Using
-            Assert.Equal("PDF", Escalar("SELECT Impresora FROM terminales WHERE Nombre = 'CAJA T19' AND IdBodega = 1"))
-            Assert.Equal(1L, CLng(Escalar("SELECT COUNT(*) FROM rutas WHERE Nombre = 'RUTA T19'")))
+            Assert.Equal("PDF", Escalar("SELECT Impresora FROM terminales WHERE Nombre = 'CAJA NUEVA' AND IdBodega = 1"))
+            Assert.Equal(1L, CLng(Escalar("SELECT COUNT(*) FROM rutas WHERE Nombre = 'RUTA NUEVA'")))
         Finally
-            Ejecutar("DELETE FROM terminales; INSERT INTO terminales SELECT * FROM t19terminales; DELETE FROM rutas; INSERT INTO rutas SELECT * FROM t19rutas; DROP TABLE t19terminales, t19rutas")
+            Ejecutar("DELETE FROM terminales; INSERT INTO terminales SELECT * FROM copiaterminales; DELETE FROM rutas; INSERT INTO rutas SELECT * FROM copiarutas; DROP TABLE copiaterminales, copiarutas")
         End Try
     End Sub
 End Class
