@@ -347,7 +347,7 @@ Public Class BackOfficeTests
         Preparar("1")
         ConsultasSQL.CargarDatosEmisor() ' la empresa, como la carga el login
         Dim id = Insertar("INSERT INTO estimado (IdCliente, Fecha, Hora, Estado, IdCaja, IdCajero, SubTotal, ImpVenta, Total) VALUES (1, NOW(), '10:00:00', 'Pendiente', 914, 1, 1000, 130, 1130)")
-        Ejecutar("INSERT INTO estimadodetalle (IdProducto, IdEstimado, Cantidad, Precio, Impuesto, TotalLinea) VALUES ('T13-P1', @p0, 1, 1000, 13, 1130)", id)
+        Ejecutar("INSERT INTO estimadodetalle (IdProducto, IdEstimado, Cantidad, Precio, Impuesto, TotalLinea) VALUES ('VENTA-P1', @p0, 1, 1000, 13, 1130)", id)
         ' Lo que guarda el sustituto de smtp.gmail.com (stubs/servers/start-mail.sh).
         Dim enviados = Path.Combine(If(Environment.GetEnvironmentVariable("MAIL_ROOT"), "/var/mail-standin"), "sent")
         Dim antes = Directory.GetFiles(enviados)
@@ -560,7 +560,7 @@ Public Class BackOfficeTests
         Preparar("1")
         Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T19 PROVEEDOR TICKET')")
         Dim idCompra = Insertar("INSERT INTO compra (IdProveedor, Fecha, Total) VALUES (@p0, NOW(), 1130)", idProv)
-        Ejecutar("INSERT INTO compradetalle (IdCompra, IdProducto, Cantidad, Precio, TotalLinea) VALUES (@p0, 'T13-P1', 1, 1000, 1130)", idCompra)
+        Ejecutar("INSERT INTO compradetalle (IdCompra, IdProducto, Cantidad, Precio, TotalLinea) VALUES (@p0, 'VENTA-P1', 1, 1000, 1130)", idCompra)
         VariablesClases.Factura = New clsFactura With {.Consecutivo = CStr(idCompra), .TipoDocumento = "01"}
         VariablesClases.Usuario.Compras = True
         Dim antes = LibreriasTests.PdfsAntes()

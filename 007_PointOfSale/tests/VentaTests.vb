@@ -60,11 +60,11 @@ Public Module Pos
         VariablesClases.Cajero = New clsCajeros With {.Id = 1, .Nombre = "CAJERO 1"}
         VariablesClases.Empresa = New clsEmpresa With {.CodigoActividad = "523501", .Cedula = "3101123456", .CodigoPais = "506", .Terminal = "00001", .CasaMatriz = "001", .NombreComercial = "MI TIENDA"}
         VariablesClases.Ticket = New clsTicket With {.Medida = "80MM", .Encabezado1 = "MI TIENDA"}
-        VariablesClases.Usuario = New clsUsuario With {.Nombre = "T13ADMIN", .Tipo = "1"}
+        VariablesClases.Usuario = New clsUsuario With {.Nombre = "VENTAADMIN", .Tipo = "1"}
         AbrirForm1()
         Variables.ModoUso = modo
         Variables.ImpresoraCocina = "PDF"
-        Ejecutar("INSERT INTO productos (Codigo, Detalle, Precio1, Precio2, Precio3, Pvp, Tarifa, Existencia, Estado, UnidadMedida) VALUES ('T13-P1', 'CAFE T13', 1000, 1000, 1000, 1130, 13, 100, 1, 'Unid') ON DUPLICATE KEY UPDATE Precio1 = 1000, Tarifa = 13, Existencia = 100, Estado = 1")
+        Ejecutar("INSERT INTO productos (Codigo, Detalle, Precio1, Precio2, Precio3, Pvp, Tarifa, Existencia, Estado, UnidadMedida) VALUES ('VENTA-P1', 'CAFE VENTA', 1000, 1000, 1000, 1130, 13, 100, 1, 'Unid') ON DUPLICATE KEY UPDATE Precio1 = 1000, Tarifa = 13, Existencia = 100, Estado = 1")
     End Sub
 
     ' Las pantallas se abren como hijas MDI de Form1, que debe estar a la vista para que carguen.
@@ -120,7 +120,7 @@ Public Class VentaTests
     End Function
 
     Private Shared Sub AgregarLinea(cantidad As Double)
-        Variables.PasaCodigo = "T13-P1"
+        Variables.PasaCodigo = "VENTA-P1"
         Variables.PasaCantidad = cantidad
         Global.PointOfSale.My.MyProject.Forms.frmGestionTactil.CargarProducto()
     End Sub
@@ -128,13 +128,13 @@ Public Class VentaTests
     <Fact>
     Public Sub GestionTactil_CantidadPorInputBox_CobroTactil_GuardaTiquetePendiente_YMuestraCambio()
         Preparar("3")
-        Ejecutar("DELETE FROM codigoplus WHERE Codigo = 'T13-P1'")
-        Ejecutar("INSERT INTO codigoplus (Codigo, Detalle, Foto) VALUES ('T13-P1', 'CAFE T13', '')")
+        Ejecutar("DELETE FROM codigoplus WHERE Codigo = 'VENTA-P1'")
+        Ejecutar("INSERT INTO codigoplus (Codigo, Detalle, Foto) VALUES ('VENTA-P1', 'CAFE VENTA', '')")
         Dim antes = CInt(Escalar("SELECT IFNULL(MAX(Id), 0) FROM tiquete"))
         Using d As New Dialogs
             Dim f = Tactil()
             ' El botón del producto abre frmInputBox; su cantidad entra a la línea.
-            Dim boton As New Button With {.Tag = "T13-P1"}
+            Dim boton As New Button With {.Tag = "VENTA-P1"}
             Using Responder(Of frmInputBox)(Sub(i)
                                                 i.txtCantidad.Text = "2"
                                                 i.btnAceptar.PerformClick()
@@ -156,7 +156,7 @@ Public Class VentaTests
             Dim id = CInt(Escalar("SELECT MAX(Id) FROM tiquete"))
             Assert.True(id > antes)
             Assert.Equal(2260.0, CDbl(Escalar("SELECT Total FROM tiquete WHERE Id = @p0", id)))
-            Assert.Equal(2.0, CDbl(Escalar("SELECT Cantidad FROM tiquetedetalle WHERE IdTiquete = @p0 AND IdProducto = 'T13-P1'", id)))
+            Assert.Equal(2.0, CDbl(Escalar("SELECT Cantidad FROM tiquetedetalle WHERE IdTiquete = @p0 AND IdProducto = 'VENTA-P1'", id)))
             Assert.Equal("Pendiente", Escalar("SELECT EstadoEnvio FROM facturaelectronica WHERE ConsecutivoInterno = @p0 AND TipoDocumento = 4", id))
 
             Dim cambio = Global.PointOfSale.My.MyProject.Forms.frmCambio
@@ -245,22 +245,22 @@ Public Class VentaTests
     <Fact>
     Public Sub ListaActividadEmisor_TrasClaveDeAdministrador_CambiaLaActividadDeLaVenta()
         Preparar("3")
-        Ejecutar("DELETE FROM usuarios WHERE Nombre = 'T13ADMIN'")
-        Ejecutar("INSERT INTO usuarios (Nombre, Clave, Tipo) VALUES ('T13ADMIN', 'clave13', 1)")
-        Ejecutar("DELETE FROM actividadesemisor WHERE Codigo = '13T001'")
-        Ejecutar("INSERT INTO actividadesemisor (Codigo, Descripcion) VALUES ('13T001', 'ACTIVIDAD T13')")
+        Ejecutar("DELETE FROM usuarios WHERE Nombre = 'VENTAADMIN'")
+        Ejecutar("INSERT INTO usuarios (Nombre, Clave, Tipo) VALUES ('VENTAADMIN', 'claveventa', 1)")
+        Ejecutar("DELETE FROM actividadesemisor WHERE Codigo = 'EMI001'")
+        Ejecutar("INSERT INTO actividadesemisor (Codigo, Descripcion) VALUES ('EMI001', 'ACTIVIDAD VENTA')")
         Using d As New Dialogs
             Dim f = Tactil()
             f.btnActividadEmisor.PerformClick()
             Dim login = Global.PointOfSale.My.MyProject.Forms.frmLoginAdministracion
-            login.txtClave.Text = "CLAVE13"
+            login.txtClave.Text = "CLAVEVENTA"
             login.btnAceptar.PerformClick()
             Dim lista = Global.PointOfSale.My.MyProject.Forms.frmListaActividadEmisor
             Assert.True(lista.Visible)
-            Dim fila = lista.dvgDatos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = "13T001")
+            Dim fila = lista.dvgDatos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = "EMI001")
             lista.dvgDatos.CurrentCell = fila.Cells(0)
             lista.btnAceptar.PerformClick()
-            Assert.Equal("13T001", f.lblActividadEmisor.Text)
+            Assert.Equal("EMI001", f.lblActividadEmisor.Text)
             Assert.Empty(d.Textos)
         End Using
     End Sub
@@ -268,21 +268,21 @@ Public Class VentaTests
     <Fact>
     Public Sub ListaActividadReceptor_MuestraSoloLasDelCliente_YPasaLaElegida()
         Preparar("3")
-        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE T13', 'Contado', 'Precio 1')")
+        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE VENTA', 'Contado', 'Precio 1')")
         Dim idCliente = CInt(Escalar("SELECT MAX(Id) FROM clientes"))
-        Ejecutar("INSERT INTO actividadesreceptor (IdCliente, Codigo, Descripcion) VALUES (@p0, '13R001', 'UNA'), (@p0, '13R002', 'DOS'), (1, '13R999', 'OTRO CLIENTE')", idCliente)
+        Ejecutar("INSERT INTO actividadesreceptor (IdCliente, Codigo, Descripcion) VALUES (@p0, 'REC001', 'UNA'), (@p0, 'REC002', 'DOS'), (1, 'REC999', 'OTRO CLIENTE')", idCliente)
         Using d As New Dialogs
             Dim f = Tactil()
             VariablesClases.Cliente.Id = idCliente
             f.btnActividadReceptor.PerformClick()
             Dim lista = Global.PointOfSale.My.MyProject.Forms.frmListaActividadReceptor
-            Assert.Equal({"13R001", "13R002"}, lista.dvgDatos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+            Assert.Equal({"REC001", "REC002"}, lista.dvgDatos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
             lista.dvgDatos.CurrentCell = lista.dvgDatos.Item(0, 1)
             lista.btnAceptar.PerformClick()
-            Assert.Equal("13R002", f.lblActividadReceptor.Text)
+            Assert.Equal("REC002", f.lblActividadReceptor.Text)
             Assert.Empty(d.Textos)
         End Using
-        Ejecutar("DELETE FROM actividadesreceptor WHERE Codigo LIKE '13R%'")
+        Ejecutar("DELETE FROM actividadesreceptor WHERE Codigo LIKE 'REC%'")
     End Sub
 
     <Fact>
@@ -306,7 +306,7 @@ Public Class VentaTests
     Public Sub Restaurante_ImprimirComanda_GuardaLaOrdenDeLaMesa_YLaImprimeEnCocina()
         Preparar("2")
         Variables.ImpresoraCocina = "PDF"
-        Ejecutar("INSERT INTO mesas (Nombre, Estado, IdZona) VALUES ('MESA T13', 0, 1)")
+        Ejecutar("INSERT INTO mesas (Nombre, Estado, IdZona) VALUES ('MESA VENTA', 0, 1)")
         Dim mesa = CInt(Escalar("SELECT MAX(Id) FROM mesas"))
         Using d As New Dialogs
             Dim r = Global.PointOfSale.My.MyProject.Forms.frmRestaurante
@@ -316,7 +316,7 @@ Public Class VentaTests
             r.lblCodigoMesa.Text = mesa.ToString()
             r.lblCodigoMesero.Text = "1"
             r.txtImpServ.Text = "0"
-            Variables.PasaCodigo = "T13-P1"
+            Variables.PasaCodigo = "VENTA-P1"
             Variables.PasaCantidad = 2
             r.CargarProducto()
             Assert.Equal(1, r.dgvDatos.RowCount)
@@ -329,7 +329,7 @@ Public Class VentaTests
             Assert.Equal(0, r.dgvDatos.RowCount)
         End Using
         Dim orden = CInt(Escalar("SELECT Id FROM temp WHERE IdMesa = @p0 AND Estado = 1 AND Nota = 'SIN AZUCAR'", mesa))
-        Assert.Equal(2.0, CDbl(Escalar("SELECT Cantidad FROM tempdetalle WHERE IdTemp = @p0 AND IdProducto = 'T13-P1'", orden)))
+        Assert.Equal(2.0, CDbl(Escalar("SELECT Cantidad FROM tempdetalle WHERE IdTemp = @p0 AND IdProducto = 'VENTA-P1'", orden)))
         Assert.Equal(1, CInt(Escalar("SELECT Estado FROM mesas WHERE Id = @p0", mesa)))
     End Sub
     <Fact>
@@ -339,7 +339,7 @@ Public Class VentaTests
         Using d As New Dialogs
             Dim f = Global.PointOfSale.My.MyProject.Forms.frmFactura
             f.Show()
-            Variables.PasaCodigo = "T13-P1"
+            Variables.PasaCodigo = "VENTA-P1"
             f.CargarProducto()
             f.txtCantidad.Text = "1"
             f.AgregarLineaDetalle()
@@ -365,7 +365,7 @@ Public Class VentaTests
     <Fact>
     Public Sub Restaurante_CobroTactilImprime_GuardaElTiquete()
         Preparar("2")
-        Ejecutar("INSERT INTO mesas (Nombre, Estado, IdZona) VALUES ('MESA T13', 0, 1)")
+        Ejecutar("INSERT INTO mesas (Nombre, Estado, IdZona) VALUES ('MESA VENTA', 0, 1)")
         Dim mesa = CInt(Escalar("SELECT MAX(Id) FROM mesas"))
         Dim antes = CInt(Escalar("SELECT IFNULL(MAX(Id), 0) FROM tiquete"))
         Using d As New Dialogs
@@ -377,7 +377,7 @@ Public Class VentaTests
             r.lblCodigoMesa.Text = mesa.ToString()
             r.lblCodigoMesero.Text = "1"
             r.txtImpServ.Text = "0"
-            Variables.PasaCodigo = "T13-P1"
+            Variables.PasaCodigo = "VENTA-P1"
             Variables.PasaCantidad = 1
             r.CargarProducto()
             r.btnCobro.PerformClick()
@@ -393,14 +393,14 @@ Public Class VentaTests
         Assert.Equal(1130.0, CDbl(Escalar("SELECT Total FROM tiquete WHERE Id = @p0", id)))
     End Sub
 
-    ' Vende en frmFactura una factura electrónica de un T13-P1 al cliente y acepta el cambio; devuelve su Id.
+    ' Vende en frmFactura una factura electrónica de un VENTA-P1 al cliente y acepta el cambio; devuelve su Id.
     Private Shared Function VenderFactura(idCliente As Integer) As Integer
         Dim f = Global.PointOfSale.My.MyProject.Forms.frmFactura
         f.Show()
         Variables.PasaCodigo = idCliente
         f.CargarCliente()
         f.cmbDocumento.SelectedIndex = 0
-        Variables.PasaCodigo = "T13-P1"
+        Variables.PasaCodigo = "VENTA-P1"
         f.CargarProducto()
         f.txtCantidad.Text = "1"
         f.AgregarLineaDetalle()
@@ -413,7 +413,7 @@ Public Class VentaTests
     <Fact>
     Public Sub Factura_ACredito_SaleEnLaListaDeFacturasDeCredito()
         Preparar("1")
-        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio, Plazo, CreditoMaximo) VALUES ('CLIENTE T19 CREDITO', 'Crédito', 'Precio 1', '30', 100000)")
+        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio, Plazo, CreditoMaximo) VALUES ('CLIENTE VENTA CREDITO', 'Crédito', 'Precio 1', '30', 100000)")
         Dim idCliente = CInt(Escalar("SELECT MAX(Id) FROM clientes"))
         Using d As New Dialogs
             Dim id = VenderFactura(idCliente)
@@ -434,7 +434,7 @@ Public Class VentaTests
     <Fact>
     Public Sub FacturaPendienteSinAbonos_SaleEnLaLista_YSuSaldoEnElTotalImpreso()
         Preparar("1")
-        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE T19 SIN ABONOS', 'Crédito', 'Precio 1')")
+        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE VENTA SIN ABONOS', 'Crédito', 'Precio 1')")
         Dim idCliente = CInt(Escalar("SELECT MAX(Id) FROM clientes"))
         Ejecutar("INSERT INTO factura (IdCliente, Fecha, MedioPago, Condicion, Estado, Total) VALUES (@p0, NOW(), 'Efectivo', 'Crédito', 'Pendiente', 500)", idCliente)
         Dim id = CInt(Escalar("SELECT MAX(Id) FROM factura WHERE IdCliente = @p0", idCliente))
@@ -448,7 +448,7 @@ Public Class VentaTests
             lista.cmdImprimir.PerformClick()
             Assert.Empty(d.Textos)
         End Using
-        Assert.Matches("TOTAL SALDO +500\.00", LibreriasTests.TextoImpreso(antes, "CLIENTE T19 SIN ABONOS"))
+        Assert.Matches("TOTAL SALDO +500\.00", LibreriasTests.TextoImpreso(antes, "CLIENTE VENTA SIN ABONOS"))
         Ejecutar("DELETE FROM factura WHERE Id = @p0", id)
     End Sub
 
@@ -473,14 +473,14 @@ Public Class VentaTests
     <Fact>
     Public Sub ReimprimirVenta_NombraAlClienteDelDocumento()
         Preparar("1")
-        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE T19 REIMPRIMIR', 'Contado', 'Precio 1')")
+        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE VENTA REIMPRIMIR', 'Contado', 'Precio 1')")
         VariablesClases.Usuario.Facturacion = True
         Using d As New Dialogs
             VenderFactura(CInt(Escalar("SELECT MAX(Id) FROM clientes")))
             Dim menu = Global.PointOfSale.My.MyProject.Forms.frmMenuPrincipal
             menu.Show()
             menu.btnReimprimirVenta.PerformClick()
-            Assert.Equal("CLIENTE T19 REIMPRIMIR", Global.PointOfSale.My.MyProject.Forms.frmImprimirDocumentoVenta.txtNombreCliente.Text)
+            Assert.Equal("CLIENTE VENTA REIMPRIMIR", Global.PointOfSale.My.MyProject.Forms.frmImprimirDocumentoVenta.txtNombreCliente.Text)
             Assert.Empty(d.Textos)
         End Using
     End Sub
@@ -488,14 +488,14 @@ Public Class VentaTests
     <Fact>
     Public Sub Factura_ClienteExoneradoPorEncimaDeLaTarifa_NoCobraImpuesto()
         Preparar("1")
-        Ejecutar("INSERT INTO productos (Codigo, Detalle, Precio1, Precio2, Precio3, Pvp, Tarifa, Existencia, Estado, UnidadMedida) VALUES ('T24-P2', 'MEDICINA T24', 1000, 1000, 1000, 1020, 2, 100, 1, 'Unid') ON DUPLICATE KEY UPDATE Precio1 = 1000, Tarifa = 2, Existencia = 100, Estado = 1")
-        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio, Exoneracion, TarifaExonerada) VALUES ('CLIENTE T24 EXONERADO', 'Contado', 'Precio 1', 1, '4')")
+        Ejecutar("INSERT INTO productos (Codigo, Detalle, Precio1, Precio2, Precio3, Pvp, Tarifa, Existencia, Estado, UnidadMedida) VALUES ('VENTA-P2', 'MEDICINA VENTA', 1000, 1000, 1000, 1020, 2, 100, 1, 'Unid') ON DUPLICATE KEY UPDATE Precio1 = 1000, Tarifa = 2, Existencia = 100, Estado = 1")
+        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio, Exoneracion, TarifaExonerada) VALUES ('CLIENTE VENTA EXONERADO', 'Contado', 'Precio 1', 1, '4')")
         Using d As New Dialogs
             Dim f = Global.PointOfSale.My.MyProject.Forms.frmFactura
             f.Show()
             Variables.PasaCodigo = CInt(Escalar("SELECT MAX(Id) FROM clientes"))
             f.CargarCliente()
-            Variables.PasaCodigo = "T24-P2"
+            Variables.PasaCodigo = "VENTA-P2"
             f.CargarProducto()
             f.txtCantidad.Text = "1"
             f.AgregarLineaDetalle()
@@ -544,10 +544,10 @@ Public Class VentaTests
     <Fact>
     Public Sub ReimprimirVenta_ImprimirTrasLaVistaPrevia_LlevaLasLineas()
         Preparar("1")
-        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE T19 VISTA', 'Contado', 'Precio 1')")
+        Ejecutar("INSERT INTO clientes (NombreComercial, Condicion, Precio) VALUES ('CLIENTE VENTA VISTA', 'Contado', 'Precio 1')")
         Ejecutar("INSERT INTO tiquete (IdCliente, MedioPago, Fecha, Hora, Condicion, Estado, IdCaja, IdCajero, SubTotal, DescTotal, Exento, Gravado, ImpVenta, Total, CodigoReferencia, ClaveReferencia, CodigoMoneda, CodigoPago, Plazo) VALUES (@p0, 'Efectivo', NOW(), '10:00:00', 'Contado', 'Cancelado', 1, 1, 1000, 0, 0, 1000, 130, 1130, '', '', 'CRC', '01', '0')", CInt(Escalar("SELECT MAX(Id) FROM clientes")))
         Dim id = CInt(Escalar("SELECT MAX(Id) FROM tiquete"))
-        Ejecutar("INSERT INTO tiquetedetalle (IdTiquete, IdProducto, Cantidad, Precio, Impuesto, Descuento, MontoDescuento, TotalLinea) VALUES (@p0, 'T13-P1', 1, 1000, 13, 0, 0, 1130)", id)
+        Ejecutar("INSERT INTO tiquetedetalle (IdTiquete, IdProducto, Cantidad, Precio, Impuesto, Descuento, MontoDescuento, TotalLinea) VALUES (@p0, 'VENTA-P1', 1, 1000, 13, 0, 0, 1130)", id)
         Ejecutar("INSERT INTO facturaelectronica (ConsecutivoInterno, TipoDocumento, ConsecutivoHacienda, ClaveHacienda) VALUES (@p0, 4, '00100001040000000001', '')", id)
         Variables.PasaCodigo = CStr(id)
         Variables.PasaTipoDocumento = "4"
@@ -566,6 +566,6 @@ Public Class VentaTests
             f.printFactura.Print()
             Assert.Empty(d.Textos)
         End Using
-        Assert.Contains("CAFE T13", LibreriasTests.TextoImpreso(antes, "CLIENTE T19 VISTA"))
+        Assert.Contains("CAFE VENTA", LibreriasTests.TextoImpreso(antes, "CLIENTE VENTA VISTA"))
     End Sub
 End Class
