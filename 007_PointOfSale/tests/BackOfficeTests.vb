@@ -2,7 +2,7 @@ Imports MySql.Data.MySqlClient
 Imports PointOfSale
 
 ' Pantallas de administración abiertas desde sus llamadoras, detrás del login (Pos.Preparar fija la sesión).
-' Base de datos: `pos`; cada prueba usa códigos T14 y borra lo que inserta.
+' Base de datos: `pos`; cada prueba usa códigos OFICINA y borra lo que inserta.
 Public Class BackOfficeTests
     Implements IDisposable
 
@@ -45,17 +45,17 @@ Public Class BackOfficeTests
     <Fact>
     Public Sub RegistroCategorias_DesdeMenuInventario_AgregaLaCategoria()
         Preparar("1")
-        Dim nombre = "T14 CATEGORIA " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim nombre = "OFICINA CATEGORIA " & Guid.NewGuid().ToString("N").Substring(0, 6)
         Using d As New Dialogs
             Mostrar(Forms.frmMenuInventario).cmdFamilia.PerformClick()
             Dim f As frmRegistroCategorias = Forms.frmRegistroCategorias
             Assert.True(f.Visible)
             f.btnNuevo.PerformClick()
             f.txtNombre.Text = nombre
-            f.txtFoto.Text = "t14.png"
+            f.txtFoto.Text = "oficina.png"
             f.btnGuardar.PerformClick()
             Assert.Empty(d.Textos)
-            Assert.Equal("t14.png", Escalar("SELECT Foto FROM categorias WHERE Nombre = @p0", nombre))
+            Assert.Equal("oficina.png", Escalar("SELECT Foto FROM categorias WHERE Nombre = @p0", nombre))
             f.txtBuscar.Text = nombre
             Assert.Equal(1, f.dvgDatos.RowCount)
             Assert.Equal(nombre, f.dvgDatos.Item(1, 0).Value)
@@ -66,27 +66,27 @@ Public Class BackOfficeTests
     <Fact>
     Public Sub AjusteInventario_ProductoDeLaLista_AjustaExistencia_YSeVeEnElKardex()
         Preparar("1")
-        Producto("T14-AJ", "T14 AJUSTE", 10, 500)
+        Producto("OFICINA-AJ", "OFICINA AJUSTE", 10, 500)
         Using d As New Dialogs
             Mostrar(Forms.frmMenuReportesInventario).btnAjusteInventario.PerformClick()
             Dim f As frmAjusteInventario = Forms.frmAjusteInventario
             f.cmdProducto.PerformClick()
             Dim lista As frmListaProductos = Forms.frmListaProductos
-            lista.txtFiltro.Text = "T14 AJUSTE"
-            Elegir(lista.dvgDatos, "T14-AJ")
+            lista.txtFiltro.Text = "OFICINA AJUSTE"
+            Elegir(lista.dvgDatos, "OFICINA-AJ")
             lista.btnAceptar.PerformClick()
             Assert.Equal(1, f.dvgDatos.RowCount)
             Assert.Equal(10.0, CDbl(f.dvgDatos.Item(2, 0).Value))
 
             f.dvgDatos.Item(3, 0).Value = "7"
-            f.txtNota.Text = "Conteo T14"
+            f.txtNota.Text = "Conteo OFICINA"
             f.btnGuardar.PerformClick()
             Assert.Contains("Ajuste guardado con éxito (1 productos)", d.Textos)
-            Assert.Equal(7.0, CDbl(Escalar("SELECT Existencia FROM productos WHERE Codigo = 'T14-AJ'")))
+            Assert.Equal(7.0, CDbl(Escalar("SELECT Existencia FROM productos WHERE Codigo = 'OFICINA-AJ'")))
 
             Mostrar(Forms.frmMenuInventario).cmdKardex.PerformClick()
             Dim k As frmKardex = Forms.frmKardex
-            k.txtCodigo.Text = "T14-AJ"
+            k.txtCodigo.Text = "OFICINA-AJ"
             k.cmdBuscar.PerformClick()
             Assert.Equal("7.00", k.lblExistencia.Text)
             Assert.Equal(1, k.dgvDatos.RowCount)
@@ -94,18 +94,18 @@ Public Class BackOfficeTests
             Assert.Equal(0.0, CDbl(k.dgvDatos.Item(3, 0).Value))
             Assert.Equal(3.0, CDbl(k.dgvDatos.Item(4, 0).Value))
             Assert.Equal(1500.0, CDbl(k.dgvDatos.Item(7, 0).Value))
-            Assert.Equal("Conteo T14", k.dgvDatos.Item(8, 0).Value)
+            Assert.Equal("Conteo OFICINA", k.dgvDatos.Item(8, 0).Value)
         End Using
-        Ejecutar("DELETE FROM kardex WHERE IdProducto = 'T14-AJ'")
-        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-AJ'")
+        Ejecutar("DELETE FROM kardex WHERE IdProducto = 'OFICINA-AJ'")
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'OFICINA-AJ'")
     End Sub
 
     <Fact>
     Public Sub AjusteInventario_ConteoNoNumerico_NoAjustaNada()
         Preparar("1")
-        Producto("T14-AJ2", "T14 AJUSTE DOS", 4, 100)
-        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T14 PROVEEDOR AJUSTE')")
-        Ejecutar("UPDATE productos SET IdProveedor = @p0 WHERE Codigo = 'T14-AJ2'", idProv)
+        Producto("OFICINA-AJ2", "OFICINA AJUSTE DOS", 4, 100)
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('OFICINA PROVEEDOR AJUSTE')")
+        Ejecutar("UPDATE productos SET IdProveedor = @p0 WHERE Codigo = 'OFICINA-AJ2'", idProv)
         Using d As New Dialogs
             Dim f = Mostrar(CType(Forms.frmAjusteInventario, frmAjusteInventario))
             ' El proveedor elegido trae todos sus productos para el conteo.
@@ -116,19 +116,19 @@ Public Class BackOfficeTests
             Assert.Equal(1, f.dvgDatos.RowCount)
             f.dvgDatos.Item(3, 0).Value = "cinco"
             f.btnGuardar.PerformClick()
-            Assert.Contains("Conteo no valido para el producto T14-AJ2", d.Textos)
+            Assert.Contains("Conteo no valido para el producto OFICINA-AJ2", d.Textos)
         End Using
-        Assert.Equal(4.0, CDbl(Escalar("SELECT Existencia FROM productos WHERE Codigo = 'T14-AJ2'")))
-        Assert.Equal(0L, CLng(Escalar("SELECT COUNT(*) FROM kardex WHERE IdProducto = 'T14-AJ2'")))
-        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-AJ2'")
+        Assert.Equal(4.0, CDbl(Escalar("SELECT Existencia FROM productos WHERE Codigo = 'OFICINA-AJ2'")))
+        Assert.Equal(0L, CLng(Escalar("SELECT COUNT(*) FROM kardex WHERE IdProducto = 'OFICINA-AJ2'")))
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'OFICINA-AJ2'")
         Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
     End Sub
 
     <Fact>
     Public Sub CompraManual_ACredito_SubeExistencia_RegistraCompraKardexYAbono()
         Preparar("1")
-        Producto("T14-CM", "T14 COMPRA MANUAL", 5, 100)
-        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial, Plazo) VALUES ('T14 PROVEEDOR COMPRA', '30')")
+        Producto("OFICINA-CM", "OFICINA COMPRA MANUAL", 5, 100)
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial, Plazo) VALUES ('OFICINA PROVEEDOR COMPRA', '30')")
         Dim idCompra As Integer
         Using d As New Dialogs
             Dim c = Mostrar(CType(Forms.frmCompraManual, frmCompraManual))
@@ -141,10 +141,10 @@ Public Class BackOfficeTests
 
             c.cmdProducto.PerformClick()
             Dim productos As frmListaProductos = Forms.frmListaProductos
-            productos.txtFiltro.Text = "T14 COMPRA"
-            Elegir(productos.dvgDatos, "T14-CM")
+            productos.txtFiltro.Text = "OFICINA COMPRA"
+            Elegir(productos.dvgDatos, "OFICINA-CM")
             productos.btnAceptar.PerformClick()
-            Assert.Equal("T14 COMPRA MANUAL", c.lblDetalle.Text)
+            Assert.Equal("OFICINA COMPRA MANUAL", c.lblDetalle.Text)
             c.txtCantidad.Text = "4"
             c.txtCosto.Text = "120"
             c.cmdAgregar.PerformClick()
@@ -154,12 +154,12 @@ Public Class BackOfficeTests
             Assert.Contains("Compra guardada con éxito", d.Textos)
         End Using
         idCompra = CInt(Escalar("SELECT MAX(Id) FROM compra WHERE IdProveedor = @p0", idProv))
-        Assert.Equal(9.0, CDbl(Escalar("SELECT Existencia FROM productos WHERE Codigo = 'T14-CM'")))
-        Assert.Equal(120.0, CDbl(Escalar("SELECT Costo FROM productos WHERE Codigo = 'T14-CM'")))
+        Assert.Equal(9.0, CDbl(Escalar("SELECT Existencia FROM productos WHERE Codigo = 'OFICINA-CM'")))
+        Assert.Equal(120.0, CDbl(Escalar("SELECT Costo FROM productos WHERE Codigo = 'OFICINA-CM'")))
         Assert.Equal(542.4, CDbl(Escalar("SELECT Total FROM compra WHERE Id = @p0", idCompra)), 2)
         Assert.Equal("Pendiente", Escalar("SELECT Estado FROM compra WHERE Id = @p0", idCompra))
-        Assert.Equal(4.0, CDbl(Escalar("SELECT Cantidad FROM compradetalle WHERE IdCompra = @p0 AND IdProducto = 'T14-CM'", idCompra)))
-        Assert.Equal(4.0, CDbl(Escalar("SELECT Cantidad FROM kardex WHERE IdFactura = @p0 AND Doc = 'Compra' AND IdTransaccion = 1 AND IdProducto = 'T14-CM'", idCompra)))
+        Assert.Equal(4.0, CDbl(Escalar("SELECT Cantidad FROM compradetalle WHERE IdCompra = @p0 AND IdProducto = 'OFICINA-CM'", idCompra)))
+        Assert.Equal(4.0, CDbl(Escalar("SELECT Cantidad FROM kardex WHERE IdFactura = @p0 AND Doc = 'Compra' AND IdTransaccion = 1 AND IdProducto = 'OFICINA-CM'", idCompra)))
         Assert.Equal(1L, CLng(Escalar("SELECT COUNT(*) FROM abonocompra WHERE IdCompra = @p0", idCompra)))
 
         ' La compra guardada se elige en la lista de compras de las etiquetas.
@@ -174,8 +174,8 @@ Public Class BackOfficeTests
         Ejecutar("DELETE FROM abonocompra WHERE IdCompra = @p0", idCompra)
         Ejecutar("DELETE FROM compradetalle WHERE IdCompra = @p0", idCompra)
         Ejecutar("DELETE FROM compra WHERE Id = @p0", idCompra)
-        Ejecutar("DELETE FROM kardex WHERE IdProducto = 'T14-CM'")
-        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-CM'")
+        Ejecutar("DELETE FROM kardex WHERE IdProducto = 'OFICINA-CM'")
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'OFICINA-CM'")
         Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
     End Sub
 
@@ -194,52 +194,52 @@ Public Class BackOfficeTests
     <Fact>
     Public Sub RegistroProductos_CodigoProveedor_YTeclaPlus_SeGuardan()
         Preparar("1")
-        Producto("T14-RP", "T14 REGISTRO", 1, 1)
-        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T14 PROVEEDOR CODIGO')")
+        Producto("OFICINA-RP", "OFICINA REGISTRO", 1, 1)
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('OFICINA PROVEEDOR CODIGO')")
         Using d As New Dialogs
             Dim rp = Mostrar(CType(Forms.frmRegistroProductos, frmRegistroProductos))
-            rp.txtCodigo.Text = "T14-RP"
-            rp.txtDetalle.Text = "T14 REGISTRO"
-            rp.txtFoto.Text = "t14rp.jpg"
+            rp.txtCodigo.Text = "OFICINA-RP"
+            rp.txtDetalle.Text = "OFICINA REGISTRO"
+            rp.txtFoto.Text = "oficina.jpg"
 
             rp.btnCodigosProveedor.PerformClick()
             Dim cp As frmCodigoProveedor = Forms.frmCodigoProveedor
-            Assert.Equal("T14-RP", cp.lblCodigoAlmacen.Text)
+            Assert.Equal("OFICINA-RP", cp.lblCodigoAlmacen.Text)
             cp.cmdBuscar.PerformClick()
             Dim lista As frmListaProveedores = Forms.frmListaProveedores
             Elegir(lista.dvgDatos, idProv)
             lista.btnAceptar.PerformClick()
             cp.txtCodigoProveedor.Text = "PRV-77"
             cp.btnGuardar.PerformClick()
-            Assert.Equal("T14-RP", Escalar("SELECT CodigoAlmacen FROM codigoproveedor WHERE IdProveedor = @p0 AND CodigoProveedor = 'PRV-77'", idProv))
+            Assert.Equal("OFICINA-RP", Escalar("SELECT CodigoAlmacen FROM codigoproveedor WHERE IdProveedor = @p0 AND CodigoProveedor = 'PRV-77'", idProv))
             Assert.Equal(1, cp.dvgDatos.RowCount)
 
             rp.btnPlus.PerformClick()
             Dim plus As frmRegistroPlus = Forms.frmRegistroPlus
-            Assert.Equal("T14 REGISTRO", plus.txtDetalle.Text)
+            Assert.Equal("OFICINA REGISTRO", plus.txtDetalle.Text)
             plus.btnGuardar.PerformClick()
-            Assert.Equal("t14rp.jpg", Escalar("SELECT Foto FROM codigoplus WHERE Codigo = 'T14-RP' AND Detalle = 'T14 REGISTRO'"))
+            Assert.Equal("oficina.jpg", Escalar("SELECT Foto FROM codigoplus WHERE Codigo = 'OFICINA-RP' AND Detalle = 'OFICINA REGISTRO'"))
             Assert.Empty(d.Textos.Where(Function(t) t.Contains("Error")))
         End Using
-        Ejecutar("DELETE FROM codigoplus WHERE Codigo = 'T14-RP'")
+        Ejecutar("DELETE FROM codigoplus WHERE Codigo = 'OFICINA-RP'")
         Ejecutar("DELETE FROM codigoproveedor WHERE IdProveedor = @p0", idProv)
-        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-RP'")
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'OFICINA-RP'")
         Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
     End Sub
 
     <Fact>
     Public Sub RegistroProductos_CodigoNuevoSinVerificar_SeGuarda()
         Preparar("1")
-        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-NUEVO'")
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'OFICINA-NUEVO'")
         Using d As New Dialogs
             Dim rp = Mostrar(CType(Forms.frmRegistroProductos, frmRegistroProductos))
             rp.btnNuevo.PerformClick()
-            rp.txtCodigo.Text = "T14-NUEVO"
+            rp.txtCodigo.Text = "OFICINA-NUEVO"
             ' Enter en el código: la búsqueda no halla el producto nuevo.
             GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
                 Invoke(rp.txtCodigo, {New KeyPressEventArgs(ChrW(13))})
             rp.chkVerificar.Checked = False
-            rp.txtDetalle.Text = "T14 NUEVO"
+            rp.txtDetalle.Text = "OFICINA NUEVO"
             rp.txtCabys.Text = "2399999000000"
             rp.txtIdProveedor.Text = "1"
             rp.txtIdCategoria.Text = "1"
@@ -248,8 +248,8 @@ Public Class BackOfficeTests
             rp.btnGuardar.PerformClick()
             Assert.DoesNotContain("Tarifa no coresponde al impuesto...", d.Textos)
         End Using
-        Assert.Equal(1130.0, CDbl(Escalar("SELECT Pvp FROM productos WHERE Codigo = 'T14-NUEVO'")))
-        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-NUEVO'")
+        Assert.Equal(1130.0, CDbl(Escalar("SELECT Pvp FROM productos WHERE Codigo = 'OFICINA-NUEVO'")))
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'OFICINA-NUEVO'")
     End Sub
 
     <Fact>
@@ -269,7 +269,7 @@ Public Class BackOfficeTests
     <Fact>
     Public Sub ReporteVentasXcliente_DesdeListaClientes_ListaSoloSusFacturas()
         Preparar("1")
-        Dim idCli = Insertar("INSERT INTO clientes (NombreComercial) VALUES ('T14 CLIENTE REPORTE')")
+        Dim idCli = Insertar("INSERT INTO clientes (NombreComercial) VALUES ('OFICINA CLIENTE REPORTE')")
         Dim hoy = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss")
         Ejecutar("INSERT INTO factura (IdCliente, Fecha, MedioPago, Condicion, Total) VALUES (@p0, @p1, 'Efectivo', 'Contado', 100), (@p0, @p1, 'Tarjeta', 'Contado', 250.5), (1, @p1, 'Efectivo', 'Contado', 999)", idCli, hoy)
         Using d As New Dialogs
@@ -279,7 +279,7 @@ Public Class BackOfficeTests
             Dim lista As frmListaClientes = Forms.frmListaClientes
             Elegir(lista.dvgDatos, idCli)
             lista.btnAceptar.PerformClick()
-            Assert.Equal("T14 CLIENTE REPORTE", r.txtNombreCliente.Text)
+            Assert.Equal("OFICINA CLIENTE REPORTE", r.txtNombreCliente.Text)
             r.cmdBuscar.PerformClick()
             Assert.Equal(2, r.dgvDatos.RowCount)
             Assert.Equal(350.5, CDbl(r.txtTotalCosto.Text))
@@ -306,10 +306,10 @@ Public Class BackOfficeTests
     <Fact>
     Public Sub Estimados_SeSuben_YSeBajanComoEstimadoNuevo()
         Preparar("1")
-        Dim carpeta = Path.Combine(Path.GetTempPath(), "t14nube")
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "oficinanube")
         If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
         Dim id = Insertar("INSERT INTO estimado (IdCliente, Fecha, Hora, Estado, IdCaja, IdCajero, Total) VALUES (1, NOW(), '10:00:00', 'Pendiente', 914, 1, 226)")
-        Ejecutar("INSERT INTO estimadodetalle (IdProducto, IdEstimado, Cantidad, Precio, Impuesto, TotalLinea) VALUES ('T14-ES', @p0, 2, 100, 13, 226)", id)
+        Ejecutar("INSERT INTO estimadodetalle (IdProducto, IdEstimado, Cantidad, Precio, Impuesto, TotalLinea) VALUES ('OFICINA-ES', @p0, 2, 100, 13, 226)", id)
         Using d As New Dialogs
             Dim menu = Mostrar(CType(Forms.frmMenuEstimados, frmMenuEstimados))
             menu.btnSubir.PerformClick()
@@ -336,7 +336,7 @@ Public Class BackOfficeTests
         Dim nuevo = CInt(Escalar("SELECT MAX(Id) FROM estimado WHERE IdCaja = 914"))
         Assert.NotEqual(id, nuevo)
         Assert.Equal(226.0, CDbl(Escalar("SELECT Total FROM estimado WHERE Id = @p0", nuevo)))
-        Assert.Equal(2.0, CDbl(Escalar("SELECT Cantidad FROM estimadodetalle WHERE IdEstimado = @p0 AND IdProducto = 'T14-ES'", nuevo)))
+        Assert.Equal(2.0, CDbl(Escalar("SELECT Cantidad FROM estimadodetalle WHERE IdEstimado = @p0 AND IdProducto = 'OFICINA-ES'", nuevo)))
         Ejecutar("DELETE estimadodetalle FROM estimadodetalle JOIN estimado ON estimado.Id = estimadodetalle.IdEstimado WHERE estimado.IdCaja = 914")
         Ejecutar("DELETE FROM estimado WHERE IdCaja = 914")
         Directory.Delete(carpeta, True)
@@ -374,7 +374,7 @@ Public Class BackOfficeTests
     <Fact>
     Public Sub RespaldoDatos_CreaLaCopia_YLaRestaura()
         Preparar("1")
-        Dim bd = "pos_t14respaldo"
+        Dim bd = "pos_respaldoprueba"
         Dim raiz = "server=localhost;user id=pos;password=pos;port=3306;"
         Using cn As New MySqlConnection(raiz)
             cn.Open()
@@ -382,7 +382,7 @@ Public Class BackOfficeTests
                                   "CREATE TABLE clientes (Id INT PRIMARY KEY, Nombre VARCHAR(50), Saldo DOUBLE, Alta DATETIME NULL);" &
                                   "INSERT INTO clientes VALUES (1, 'José; O''Neil \\ x', 0.1, '2026-12-15 08:30:00'), (2, NULL, -3.25, NULL);", cn).ExecuteNonQuery()
         End Using
-        Dim archivo = Path.Combine(Path.GetTempPath(), "t14respaldo.sql")
+        Dim archivo = Path.Combine(Path.GetTempPath(), "respaldoprueba.sql")
         File.Delete(archivo)
         Try
             ConexionDB.CadenaConexion = raiz & "database=" & bd
@@ -468,8 +468,8 @@ Public Class BackOfficeTests
     <Fact>
     Public Sub RegistroProveedores_Borrar_RechazaAlProveedorConCompras_YBorraAlQueNoLasTiene()
         Preparar("1")
-        Dim conCompra = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T19 PROVEEDOR CON COMPRA')")
-        Dim sinCompra = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T19 PROVEEDOR SIN COMPRA')")
+        Dim conCompra = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('OFICINA PROVEEDOR CON COMPRA')")
+        Dim sinCompra = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('OFICINA PROVEEDOR SIN COMPRA')")
         Dim idCompra = Insertar("INSERT INTO compra (IdProveedor, Fecha, Total) VALUES (@p0, NOW(), 100)", conCompra)
         Using d As New Dialogs
             Mostrar(Forms.frmMenuProveedores).cmdProductos.PerformClick()
@@ -512,22 +512,22 @@ Public Class BackOfficeTests
 
     <Fact>
     Public Sub ReporteFacturaElectronica_VerXmlDeUnaFactura_MuestraSusLineas()
-        VerXmlDeFactura("T19XML", "<FacturaElectronica><Clave>T19CLAVE</Clave><Receptor><NombreComercial>T19 RECEPTOR</NombreComercial></Receptor>" &
-            "<DetalleServicio><LineaDetalle><Codigo>T19-X</Codigo><CodigoCABYS>1</CodigoCABYS><Detalle>T19 LINEA XML</Detalle><Cantidad>1</Cantidad>" &
+        VerXmlDeFactura("XMLLINEAS", "<FacturaElectronica><Clave>CLAVELINEAS</Clave><Receptor><NombreComercial>RECEPTOR COMERCIAL</NombreComercial></Receptor>" &
+            "<DetalleServicio><LineaDetalle><Codigo>LINEA-X</Codigo><CodigoCABYS>1</CodigoCABYS><Detalle>LINEA DEL XML</Detalle><Cantidad>1</Cantidad>" &
             "<UnidadMedida>Unid</UnidadMedida><PrecioUnitario>1000</PrecioUnitario><MontoTotal>1000</MontoTotal></LineaDetalle></DetalleServicio>" &
             "<ResumenFactura><TotalVenta>1000</TotalVenta><TotalGravado>1000</TotalGravado><TotalImpuesto>130</TotalImpuesto><TotalComprobante>1130</TotalComprobante></ResumenFactura></FacturaElectronica>",
             Sub(v)
-                Assert.Equal("T19 RECEPTOR", v.lblNombreCliente.Text)
-                Assert.Equal("T19 LINEA XML", v.dvgLista.Item(2, 0).Value)
+                Assert.Equal("RECEPTOR COMERCIAL", v.lblNombreCliente.Text)
+                Assert.Equal("LINEA DEL XML", v.dvgLista.Item(2, 0).Value)
             End Sub)
     End Sub
 
     <Fact>
     Public Sub ReporteFacturaElectronica_VerXmlConReceptorSinNombreComercial_MuestraSuNombreYTotal()
-        VerXmlDeFactura("T26XML", "<FacturaElectronica><Clave>T26CLAVE</Clave><Receptor><Nombre>T26 RECEPTOR</Nombre></Receptor><ResumenFactura><TotalVenta>1000</TotalVenta>" &
+        VerXmlDeFactura("XMLNOMBRE", "<FacturaElectronica><Clave>CLAVENOMBRE</Clave><Receptor><Nombre>RECEPTOR SOLO NOMBRE</Nombre></Receptor><ResumenFactura><TotalVenta>1000</TotalVenta>" &
             "<TotalGravado>1000</TotalGravado><TotalImpuesto>130</TotalImpuesto><TotalComprobante>1130</TotalComprobante></ResumenFactura></FacturaElectronica>",
             Sub(v)
-                Assert.Equal("T26 RECEPTOR", v.lblNombreCliente.Text)
+                Assert.Equal("RECEPTOR SOLO NOMBRE", v.lblNombreCliente.Text)
                 Assert.Equal("1130", v.txtTotal.Text)
             End Sub)
     End Sub
@@ -535,7 +535,7 @@ Public Class BackOfficeTests
     <Fact>
     Public Sub ListaComprasCredito_Imprimir_SumaSaldoYPagado()
         Preparar("1")
-        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T19 PROVEEDOR CREDITO')")
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('OFICINA PROVEEDOR CREDITO')")
         Dim idCompra = Insertar("INSERT INTO compra (IdProveedor, Fecha, Estado, Total) VALUES (@p0, NOW(), 'Pendiente', 1000)", idProv)
         Ejecutar("INSERT INTO abonocompra (IdCompra, Fecha, IdProveedor, Abono) VALUES (@p0, NOW(), @p1, 0), (@p0, NOW(), @p1, 200)", idCompra, idProv)
         Dim antes = LibreriasTests.PdfsAntes()
@@ -558,7 +558,7 @@ Public Class BackOfficeTests
     <Fact>
     Public Sub ReimprimirCompra_Ticket_ImprimeLaCompraEnLaImpresoraDeLaTerminal()
         Preparar("1")
-        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T19 PROVEEDOR TICKET')")
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('OFICINA PROVEEDOR TICKET')")
         Dim idCompra = Insertar("INSERT INTO compra (IdProveedor, Fecha, Total) VALUES (@p0, NOW(), 1130)", idProv)
         Ejecutar("INSERT INTO compradetalle (IdCompra, IdProducto, Cantidad, Precio, TotalLinea) VALUES (@p0, 'VENTA-P1', 1, 1000, 1130)", idCompra)
         VariablesClases.Factura = New clsFactura With {.Consecutivo = CStr(idCompra), .TipoDocumento = "01"}
@@ -570,7 +570,7 @@ Public Class BackOfficeTests
             r.btnTicket.PerformClick()
             Assert.Empty(d.Textos)
         End Using
-        Assert.NotNull(LibreriasTests.TextoImpreso(antes, "T19 PROVEEDOR TICKET"))
+        Assert.NotNull(LibreriasTests.TextoImpreso(antes, "OFICINA PROVEEDOR TICKET"))
         Ejecutar("DELETE FROM compradetalle WHERE IdCompra = @p0", idCompra)
         Ejecutar("DELETE FROM compra WHERE Id = @p0", idCompra)
         Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
@@ -579,15 +579,15 @@ Public Class BackOfficeTests
     <Fact>
     Public Sub CompraXml_Version43_LineaSinProducto_NoGuardaLaCompraParcial()
         Preparar("1")
-        Producto("T24-A", "T24 A", 5, 100)
-        Producto("T24-C", "T24 C", 5, 100)
-        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial, Cedula) VALUES ('T24 PROVEEDOR XML', 'T24CED')")
-        Ejecutar("INSERT INTO codigoproveedor (IdProveedor, CodigoProveedor, CodigoAlmacen) VALUES (@p0, 'PA', 'T24-A'), (@p0, 'PC', 'T24-C')", idProv)
+        Producto("OFICINA-A", "OFICINA A", 5, 100)
+        Producto("OFICINA-C", "OFICINA C", 5, 100)
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial, Cedula) VALUES ('OFICINA PROVEEDOR XML', 'CEDULAXML')")
+        Ejecutar("INSERT INTO codigoproveedor (IdProveedor, CodigoProveedor, CodigoAlmacen) VALUES (@p0, 'PA', 'OFICINA-A'), (@p0, 'PC', 'OFICINA-C')", idProv)
         Dim linea = Function(c As String) "<LineaDetalle><Codigo>1</Codigo><CodigoComercial><Tipo>01</Tipo><Codigo>" & c & "</Codigo></CodigoComercial>" &
-            "<Cantidad>1</Cantidad><Detalle>T24</Detalle><PrecioUnitario>100</PrecioUnitario><MontoTotal>100</MontoTotal></LineaDetalle>"
-        Dim xml = Path.Combine(Application.StartupPath, "T24compra.xml")
-        File.WriteAllText(xml, "<FacturaElectronica xmlns=""https://cdn.comprobanteselectronicos.go.cr/xml-schemas/v4.3/facturaElectronica""><Clave>T24CLAVE43</Clave>" &
-            "<Emisor><Nombre>T24</Nombre><Identificacion><Tipo>02</Tipo><Numero>T24CED</Numero></Identificacion></Emisor><CondicionVenta>01</CondicionVenta><MedioPago>01</MedioPago>" &
+            "<Cantidad>1</Cantidad><Detalle>OFICINA</Detalle><PrecioUnitario>100</PrecioUnitario><MontoTotal>100</MontoTotal></LineaDetalle>"
+        Dim xml = Path.Combine(Application.StartupPath, "oficinacompra.xml")
+        File.WriteAllText(xml, "<FacturaElectronica xmlns=""https://cdn.comprobanteselectronicos.go.cr/xml-schemas/v4.3/facturaElectronica""><Clave>CLAVECOMPRA43</Clave>" &
+            "<Emisor><Nombre>OFICINA</Nombre><Identificacion><Tipo>02</Tipo><Numero>CEDULAXML</Numero></Identificacion></Emisor><CondicionVenta>01</CondicionVenta><MedioPago>01</MedioPago>" &
             "<DetalleServicio>" & linea("PA") & linea("PB") & linea("PC") & "</DetalleServicio><ResumenFactura><TotalVenta>300</TotalVenta><TotalGravado>300</TotalGravado>" &
             "<TotalImpuesto>0</TotalImpuesto><TotalComprobante>300</TotalComprobante></ResumenFactura></FacturaElectronica>")
         Variables.rutaArchivoXml = xml
@@ -597,15 +597,15 @@ Public Class BackOfficeTests
             c.cmdGuardar.PerformClick()
         End Using
         ' La linea PB no tiene producto: no se guarda ninguna compra ni sube existencia.
-        Assert.Null(Escalar("SELECT Id FROM compraxml WHERE ClaveCompra = 'T24CLAVE43'"))
-        Assert.Equal(5.0, CDbl(Escalar("SELECT Existencia FROM productos WHERE Codigo = 'T24-C'")))
+        Assert.Null(Escalar("SELECT Id FROM compraxml WHERE ClaveCompra = 'CLAVECOMPRA43'"))
+        Assert.Equal(5.0, CDbl(Escalar("SELECT Existencia FROM productos WHERE Codigo = 'OFICINA-C'")))
         Variables.rutaArchivoXml = ""
         File.Delete(xml)
-        Ejecutar("DELETE FROM compraxml WHERE ClaveCompra = 'T24CLAVE43'")
+        Ejecutar("DELETE FROM compraxml WHERE ClaveCompra = 'CLAVECOMPRA43'")
         Ejecutar("DELETE FROM compradetalle WHERE IdCompra IN (SELECT Id FROM compra WHERE IdProveedor = @p0)", idProv)
         Ejecutar("DELETE FROM compra WHERE IdProveedor = @p0", idProv)
-        Ejecutar("DELETE FROM kardex WHERE IdProducto IN ('T24-A', 'T24-C')")
-        Ejecutar("DELETE FROM productos WHERE Codigo IN ('T24-A', 'T24-C')")
+        Ejecutar("DELETE FROM kardex WHERE IdProducto IN ('OFICINA-A', 'OFICINA-C')")
+        Ejecutar("DELETE FROM productos WHERE Codigo IN ('OFICINA-A', 'OFICINA-C')")
         Ejecutar("DELETE FROM codigoproveedor WHERE IdProveedor = @p0", idProv)
         Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
     End Sub
@@ -631,25 +631,25 @@ Public Class BackOfficeTests
         Preparar("1")
         Dim carpeta = Path.Combine(Application.StartupPath, "Email")
         Directory.CreateDirectory(carpeta)
-        For Each nombre In {"T24DOC.XML", "T24DOC.Pdf", "T24DOC.txt"}
-            File.WriteAllText(Path.Combine(carpeta, nombre), "T24")
+        For Each nombre In {"ADJUNTO.XML", "ADJUNTO.Pdf", "ADJUNTO.txt"}
+            File.WriteAllText(Path.Combine(carpeta, nombre), "ADJUNTO")
         Next
         Using d As New Dialogs
             Mostrar(Forms.frmMenuReportesCompras).btnDEscargas.PerformClick()
             Dim f As frmDescargaCorreos = Forms.frmDescargaCorreos
             f.BorrarArchivos() ' lo que hace la descarga tras guardar los adjuntos
         End Using
-        Assert.True(File.Exists(Path.Combine(carpeta, "T24DOC.XML")))
-        Assert.True(File.Exists(Path.Combine(carpeta, "T24DOC.Pdf")))
-        Assert.False(File.Exists(Path.Combine(carpeta, "T24DOC.txt")))
-        File.Delete(Path.Combine(carpeta, "T24DOC.XML"))
-        File.Delete(Path.Combine(carpeta, "T24DOC.Pdf"))
+        Assert.True(File.Exists(Path.Combine(carpeta, "ADJUNTO.XML")))
+        Assert.True(File.Exists(Path.Combine(carpeta, "ADJUNTO.Pdf")))
+        Assert.False(File.Exists(Path.Combine(carpeta, "ADJUNTO.txt")))
+        File.Delete(Path.Combine(carpeta, "ADJUNTO.XML"))
+        File.Delete(Path.Combine(carpeta, "ADJUNTO.Pdf"))
     End Sub
 
     <Fact>
     Public Sub ReporteVentasXcaja_TiqueteDeMadrugada_EntraEnLaListaYElTotal()
         Preparar("1")
-        Dim idCaja = Insertar("INSERT INTO terminales (Nombre) VALUES ('T14 CAJA MADRUGADA')")
+        Dim idCaja = Insertar("INSERT INTO terminales (Nombre) VALUES ('OFICINA CAJA MADRUGADA')")
         Dim dia As New Date(2014, 6, 5)
         Ejecutar("INSERT INTO tiquete (IdCliente, IdCaja, Fecha, MedioPago, Condicion, Total) VALUES (1, @p0, @p1, 'Efectivo', 'Contado', 300), (1, @p0, @p2, 'Efectivo', 'Contado', 150)", idCaja, dia.AddMinutes(30), dia.AddHours(10))
         Using d As New Dialogs
@@ -670,12 +670,12 @@ Public Class BackOfficeTests
     <Fact>
     Public Sub ReporteComprasXiva_CompraDeMadrugada_SumaSuImpuesto()
         Preparar("1")
-        Producto("T14-IVA", "T14 COMPRA IVA", 0, 1000)
-        Ejecutar("UPDATE productos SET CodigoTarifa = '08' WHERE Codigo = 'T14-IVA'")
-        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('T14 PROVEEDOR IVA')")
+        Producto("OFICINA-IVA", "OFICINA COMPRA IVA", 0, 1000)
+        Ejecutar("UPDATE productos SET CodigoTarifa = '08' WHERE Codigo = 'OFICINA-IVA'")
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial) VALUES ('OFICINA PROVEEDOR IVA')")
         Dim dia As New Date(2014, 6, 6)
         Dim idCompra = Insertar("INSERT INTO compra (IdProveedor, Fecha, ImpVenta, SubTotal, Total) VALUES (@p0, @p1, 130, 1000, 1130)", idProv, dia.AddMinutes(30))
-        Ejecutar("INSERT INTO compradetalle (IdCompra, IdProducto, Cantidad, Precio, Impuesto, TotalLinea) VALUES (@p0, 'T14-IVA', 1, 1000, 13, 1000)", idCompra)
+        Ejecutar("INSERT INTO compradetalle (IdCompra, IdProducto, Cantidad, Precio, Impuesto, TotalLinea) VALUES (@p0, 'OFICINA-IVA', 1, 1000, 13, 1000)", idCompra)
         Using d As New Dialogs
             Mostrar(Forms.frmMenuReportesCompras).btnComprasXiva.PerformClick()
             Dim r As frmReporteComprasXiva = Forms.frmReporteComprasXiva
@@ -690,13 +690,13 @@ Public Class BackOfficeTests
         Ejecutar("DELETE FROM compradetalle WHERE IdCompra = @p0", idCompra)
         Ejecutar("DELETE FROM compra WHERE Id = @p0", idCompra)
         Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
-        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-IVA'")
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'OFICINA-IVA'")
     End Sub
 
     <Fact>
     Public Sub ReporteInventarioValor_ImprimirDesdeLaVistaPrevia_ImprimeLosProductos()
         Preparar("1")
-        Producto("T14-VAL", "T14 VALOR IMPRESO", 3, 250)
+        Producto("OFICINA-VAL", "OFICINA VALOR IMPRESO", 3, 250)
         Dim antes = LibreriasTests.PdfsAntes()
         Using d As New Dialogs
             Mostrar(Forms.frmMenuReportesInventario).btnValorInventario.PerformClick()
@@ -709,22 +709,22 @@ Public Class BackOfficeTests
             r.PrintReporte.Print()
             Assert.Empty(d.Textos)
         End Using
-        Assert.NotNull(LibreriasTests.TextoImpreso(antes, "T14 VALOR IMPRESO"))
-        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-VAL'")
+        Assert.NotNull(LibreriasTests.TextoImpreso(antes, "OFICINA VALOR IMPRESO"))
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'OFICINA-VAL'")
     End Sub
 
     <Fact>
     Public Sub ReporteInventarioMaxyMin_TodosLosProductos_ListaSinElegirProveedor()
         Preparar("1")
-        Producto("T14-MIN", "T14 BAJO MINIMO", 1, 100)
+        Producto("OFICINA-MIN", "OFICINA BAJO MINIMO", 1, 100)
         Using d As New Dialogs
             Mostrar(Forms.frmMenuReportesInventario).btnMaxYMin.PerformClick()
             Dim r As frmReporteInventarioMaxyMin = Forms.frmReporteInventarioMaxyMin
             Assert.True(r.RadioButton1.Checked)
             r.btnFiltrar.PerformClick()
-            Elegir(r.dgvDatos, "T14-MIN")
+            Elegir(r.dgvDatos, "OFICINA-MIN")
             Assert.Empty(d.Textos)
         End Using
-        Ejecutar("DELETE FROM productos WHERE Codigo = 'T14-MIN'")
+        Ejecutar("DELETE FROM productos WHERE Codigo = 'OFICINA-MIN'")
     End Sub
 End Class
