@@ -59,7 +59,7 @@ Module Module1
         Try
 
             ' The path is built from this program's own folder, not the working directory.
-            proceso.StartInfo.FileName = My.Application.Info.DirectoryPath.ToString() + "\FacturaCR.exe"
+            proceso.StartInfo.FileName = My.Application.Info.DirectoryPath + "\FacturaCR.exe"
             proceso.Start()
 
         Catch ex As Exception
