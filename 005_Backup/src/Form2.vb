@@ -180,7 +180,7 @@ Public Class Form2
                         ArchivoRes = open.FileName
                         Dim mb As MySqlBackup = New MySqlBackup(NuevaCadena)
                         mb.ImportInfo.FileName = ArchivoRes
-                        mb.ImportInfo.SetTargetDatabase(modFunciones.Bd, CType(35, MySql.Data.MySqlClient.ImportInformations.CharSet))
+                        mb.ImportInfo.SetTargetDatabase(modFunciones.Bd, MySql.Data.MySqlClient.ImportInformations.CharSet.utf8)
                         ' Import runs on the UI thread, so the form does not respond until it
                         ' finishes.
                         mb.Import()
