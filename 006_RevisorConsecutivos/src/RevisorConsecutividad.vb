@@ -261,7 +261,6 @@ Module RevisorConsecutividad
                 MsgBox("El archivo JSON no existe.")
                 Exit Sub
             End If
-            Dim IdTiq As String = IdGlobal
             WriteLine("Procesando factura. : " & Convert.ToString(IdGlobal))
             ' Leer el contenido del archivo JSON
             Dim jsonContent As String = File.ReadAllText(jsonPath)
