@@ -270,7 +270,7 @@ Module RevisorConsecutividad
 
             ' Variables calculadas
             Dim idCliente As Integer = factura.IdCliente
-            Dim EmailCliente As String = factura.Email?.ToString()
+            Dim EmailCliente As String = factura.Email
             Dim idCaja As Integer = factura.IdCaja
             Dim idcajero As Integer = factura.IdCajero
             Dim MedioPagoFac As String = factura.MedioPago
