@@ -126,7 +126,7 @@ Public Class ConsultaDeCompras
         '-Buscar todos los archivo TXT para borrar en el directorio
         For Each foundFile As String In Directory.GetFiles(Application.StartupPath & "\Email\", "*.txt", SearchOption.TopDirectoryOnly)
             Dim myFile As New IO.FileInfo(foundFile)
-            NombreArchivo = myFile.Name.ToString()
+            NombreArchivo = myFile.Name
             PathFolderName = Application.StartupPath & "\Email\" & NombreArchivo.Trim()
             If File.Exists(PathFolderName) Then File.Delete(PathFolderName)
         Next
@@ -134,7 +134,7 @@ Public Class ConsultaDeCompras
         '-Buscar todos los archivo JPG para borrar en el directorio
         For Each foundFile As String In Directory.GetFiles(Application.StartupPath & "\Email\", "*.jpg", SearchOption.TopDirectoryOnly)
             Dim myFile As New IO.FileInfo(foundFile)
-            NombreArchivo = myFile.Name.ToString()
+            NombreArchivo = myFile.Name
             PathFolderName = Application.StartupPath & "\Email\" & NombreArchivo.Trim()
             If File.Exists(PathFolderName) Then File.Delete(PathFolderName)
         Next
@@ -142,7 +142,7 @@ Public Class ConsultaDeCompras
         '-Buscar todos los archivo RTF para borrar en el directorio
         For Each foundFile As String In Directory.GetFiles(Application.StartupPath & "\Email\", "*.rtf", SearchOption.TopDirectoryOnly)
             Dim myFile As New IO.FileInfo(foundFile)
-            NombreArchivo = myFile.Name.ToString()
+            NombreArchivo = myFile.Name
             PathFolderName = Application.StartupPath & "\Email\" & NombreArchivo.Trim()
             If File.Exists(PathFolderName) Then File.Delete(PathFolderName)
         Next
@@ -150,7 +150,7 @@ Public Class ConsultaDeCompras
         '-Buscar todos los archivo XLS para borrar en el directorio
         For Each foundFile As String In Directory.GetFiles(Application.StartupPath & "\Email\", "*.XLS", SearchOption.TopDirectoryOnly)
             Dim myFile As New IO.FileInfo(foundFile)
-            NombreArchivo = myFile.Name.ToString()
+            NombreArchivo = myFile.Name
             PathFolderName = Application.StartupPath & "\Email\" & NombreArchivo.Trim()
             If File.Exists(PathFolderName) Then File.Delete(PathFolderName)
         Next
@@ -158,7 +158,7 @@ Public Class ConsultaDeCompras
         '-Buscar todos los archivo HTML para borrar en el directorio
         For Each foundFile As String In Directory.GetFiles(Application.StartupPath & "\Email\", "*.HTML", SearchOption.TopDirectoryOnly)
             Dim myFile As New IO.FileInfo(foundFile)
-            NombreArchivo = myFile.Name.ToString()
+            NombreArchivo = myFile.Name
             PathFolderName = Application.StartupPath & "\Email\" & NombreArchivo.Trim()
             If File.Exists(PathFolderName) Then File.Delete(PathFolderName)
         Next
@@ -166,14 +166,14 @@ Public Class ConsultaDeCompras
         '-Buscar todos los archivo PNG para borrar en el directorio
         For Each foundFile As String In Directory.GetFiles(Application.StartupPath & "\Email\", "*.png", SearchOption.TopDirectoryOnly)
             Dim myFile As New IO.FileInfo(foundFile)
-            NombreArchivo = myFile.Name.ToString()
+            NombreArchivo = myFile.Name
             PathFolderName = Application.StartupPath & "\Email\" & NombreArchivo.Trim()
             If File.Exists(PathFolderName) Then File.Delete(PathFolderName)
         Next
         '-Buscar todos los archivo JPEG para borrar en el directorio
         For Each foundFile As String In Directory.GetFiles(Application.StartupPath & "\Email\", "*.jpeg", SearchOption.TopDirectoryOnly)
             Dim myFile As New IO.FileInfo(foundFile)
-            NombreArchivo = myFile.Name.ToString()
+            NombreArchivo = myFile.Name
             PathFolderName = Application.StartupPath & "\Email\" & NombreArchivo.Trim()
             If File.Exists(PathFolderName) Then File.Delete(PathFolderName)
         Next
@@ -190,10 +190,10 @@ Public Class ConsultaDeCompras
         Try
             For Each foundFile As String In Directory.GetFiles(Application.StartupPath & "\Email\", "*.xml", SearchOption.TopDirectoryOnly)
                 Dim myFile As New IO.FileInfo(foundFile)
-                NombreArchivo = myFile.Name.ToString()
+                NombreArchivo = myFile.Name
                 Dim xmlDoc As New XmlDocument
-                xmlDoc.Load(Application.StartupPath & "\Email\" & NombreArchivo.Trim().ToString())
-                If xmlDoc.GetElementsByTagName("Clave").Count > 0 Then ClaveCompra = xmlDoc.GetElementsByTagName("Clave")(0).InnerText.ToString
+                xmlDoc.Load(Application.StartupPath & "\Email\" & NombreArchivo.Trim())
+                If xmlDoc.GetElementsByTagName("Clave").Count > 0 Then ClaveCompra = xmlDoc.GetElementsByTagName("Clave")(0).InnerText
                 ConexionBD.Conectar()
                 Dim cmd As MySqlCommand
                 Dim dr As MySqlDataReader
@@ -495,7 +495,7 @@ Public Class ConsultaDeCompras
         txtXMLSinFirma.Clear()
         ' Reads the message just generated. Both this reader and the document loaded below use the
         ' Respuesta file named after NumeroConsecutivo.
-        Dim xmlrdr As New XmlTextReader(Application.StartupPath & "\Respuesta\" & NumeroConsecutivo.ToString() & ".xml")
+        Dim xmlrdr As New XmlTextReader(Application.StartupPath & "\Respuesta\" & NumeroConsecutivo & ".xml")
         While xmlrdr.Read
             txtXMLSinFirma.Text = txtXMLSinFirma.Text + xmlrdr.ReadOuterXml
         End While
@@ -503,9 +503,9 @@ Public Class ConsultaDeCompras
 
         Dim xmlDoc1 As XmlDocument
         Dim Archivo As String = Application.StartupPath & "\Respuesta\" & NumeroConsecutivo.Trim() & ".xml"
-        If File.Exists(Archivo.ToString()) Then
+        If File.Exists(Archivo) Then
             xmlDoc1 = New XmlDocument
-            xmlDoc1.Load(Archivo.ToString)
+            xmlDoc1.Load(Archivo)
             If xmlDoc1.GetElementsByTagName("Clave").Count > 0 Then
 
                 ' Copies the form into the fields Procesa reads for the emisor, the receptor and
@@ -517,7 +517,7 @@ Public Class ConsultaDeCompras
                 NombreReceptor = txtNombreRector.Text.Trim
                 TipoIdentificacionReceptor = txtTipoIdentReceptor.Text.Trim
                 NumeroCedulaReceptor = txtCedulaReceptor.Text.Trim
-                FechaDelDocumento = xmlDoc1.GetElementsByTagName("FechaEmisionDoc")(0).InnerText.ToString
+                FechaDelDocumento = xmlDoc1.GetElementsByTagName("FechaEmisionDoc")(0).InnerText
 
             End If
         End If
@@ -529,7 +529,7 @@ Public Class ConsultaDeCompras
     Private Sub CargarXmlMensajeReceptorRenviar()
 
         txtXMLSinFirma.Clear()
-        Dim xmlrdr As New XmlTextReader(Application.StartupPath & "\Respuesta\" & NumeroConsecutivo2.ToString() & ".xml")
+        Dim xmlrdr As New XmlTextReader(Application.StartupPath & "\Respuesta\" & NumeroConsecutivo2 & ".xml")
         While xmlrdr.Read
             txtXMLSinFirma.Text = txtXMLSinFirma.Text + xmlrdr.ReadOuterXml
         End While
@@ -537,9 +537,9 @@ Public Class ConsultaDeCompras
 
         Dim xmlDoc1 As XmlDocument
         Dim Archivo As String = Application.StartupPath & "\Respuesta\" & NumeroConsecutivo2.Trim() & ".xml"
-        If File.Exists(Archivo.ToString()) Then
+        If File.Exists(Archivo) Then
             xmlDoc1 = New XmlDocument
-            xmlDoc1.Load(Archivo.ToString)
+            xmlDoc1.Load(Archivo)
             If xmlDoc1.GetElementsByTagName("Clave").Count > 0 Then
 
                 ClaveCompra = txtClave.Text.Trim
@@ -549,7 +549,7 @@ Public Class ConsultaDeCompras
                 NombreReceptor = txtNombreRector.Text.Trim
                 TipoIdentificacionReceptor = txtTipoIdentReceptor.Text.Trim
                 NumeroCedulaReceptor = txtCedulaReceptor.Text.Trim
-                FechaDelDocumento = xmlDoc1.GetElementsByTagName("FechaEmisionDoc")(0).InnerText.ToString
+                FechaDelDocumento = xmlDoc1.GetElementsByTagName("FechaEmisionDoc")(0).InnerText
 
             End If
         End If
@@ -794,11 +794,11 @@ Public Class ConsultaDeCompras
         ' is already there, then deleted from Email, and nothing is sent.
         If EstadoEnvio.Trim = "aceptado" And CompraEnviada = True Then
             MsgBox("YA ESTA ENVIADO Y  ECEPTADO EN  HACIENDA.......")
-            Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
+            Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text + ".xml"
             If Not System.IO.File.Exists(NombreDeCopiada) Then
-                My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml")
+                My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text + ".xml")
             End If
-            Dim ArchivoS As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
+            Dim ArchivoS As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text + ".xml"
             If File.Exists(ArchivoS) Then File.Delete(ArchivoS)
             Exit Sub
         End If
@@ -829,11 +829,11 @@ Public Class ConsultaDeCompras
                 If EstadoEnvioCompra_DGT = "aceptado" Then
                     If ItemSeleccionado IsNot Nothing Then
 
-                        Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
+                        Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text + ".xml"
                         If Not System.IO.File.Exists(NombreDeCopiada) Then
-                            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml")
+                            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text + ".xml")
                         End If
-                        Dim ArchivoE As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
+                        Dim ArchivoE As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text + ".xml"
                         If File.Exists(ArchivoE) Then File.Delete(ArchivoE)
                         LvAcuse.Items.Remove(ItemSeleccionado)
                     End If
@@ -886,11 +886,11 @@ Public Class ConsultaDeCompras
         RevizarDocumentoEnviadoHacienda()
         If EstadoEnvio.Trim = "aceptado" And CompraEnviada = True Then
             MsgBox("YA ESTA ENVIADO Y  ECEPTADO EN  HACIENDA.......")
-            Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
+            Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text + ".xml"
             If Not System.IO.File.Exists(NombreDeCopiada) Then
-                My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml")
+                My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text + ".xml")
             End If
-            Dim ArchivoS As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
+            Dim ArchivoS As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text + ".xml"
             If File.Exists(ArchivoS) Then File.Delete(ArchivoS)
             Exit Sub
         End If
@@ -911,11 +911,11 @@ Public Class ConsultaDeCompras
                 If EstadoEnvioCompra_DGT = "aceptado" Then
                     If ItemSeleccionado IsNot Nothing Then
 
-                        Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
+                        Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text + ".xml"
                         If Not System.IO.File.Exists(NombreDeCopiada) Then
-                            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml")
+                            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text + ".xml")
                         End If
-                        Dim ArchivoE As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
+                        Dim ArchivoE As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text + ".xml"
                         If File.Exists(ArchivoE) Then File.Delete(ArchivoE)
                         LvAcuse.Items.Remove(ItemSeleccionado)
                     End If
@@ -967,11 +967,11 @@ Public Class ConsultaDeCompras
         RevizarDocumentoEnviadoHacienda()
         If EstadoEnvio.Trim = "aceptado" And CompraEnviada = True Then
             MsgBox("YA ESTA ENVIADO Y  ECEPTADO EN  HACIENDA.......")
-            Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
+            Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text + ".xml"
             If Not System.IO.File.Exists(NombreDeCopiada) Then
-                My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml")
+                My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text + ".xml")
             End If
-            Dim ArchivoS As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
+            Dim ArchivoS As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text + ".xml"
             If File.Exists(ArchivoS) Then File.Delete(ArchivoS)
             Exit Sub
         End If
@@ -997,11 +997,11 @@ Public Class ConsultaDeCompras
 
                 If EstadoEnvioCompra_DGT = "aceptado" Then
                     If ItemSeleccionado IsNot Nothing Then
-                        Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
+                        Dim NombreDeCopiada As String = Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text + ".xml"
                         If Not System.IO.File.Exists(NombreDeCopiada) Then
-                            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml")
+                            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text + ".xml", Application.StartupPath & "\RespEmail\" & ItemSeleccionado.SubItems(11).Text + ".xml")
                         End If
-                        Dim ArchivoE As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text.ToString + ".xml"
+                        Dim ArchivoE As String = Application.StartupPath & "\Email\" & ItemSeleccionado.SubItems(11).Text + ".xml"
                         If File.Exists(ArchivoE) Then File.Delete(ArchivoE)
                         LvAcuse.Items.Remove(ItemSeleccionado)
                     End If
@@ -1036,7 +1036,7 @@ Public Class ConsultaDeCompras
         If LvAcuse.SelectedItems.Count = 0 Then
             Exit Sub
         Else
-            Variables.xmlCompra = LvAcuse.FocusedItem.SubItems(11).Text.ToString()
+            Variables.xmlCompra = LvAcuse.FocusedItem.SubItems(11).Text
 
             If Variables.xmlCompra = "" Then MsgBox("NO hay un documento seleccionado : ", MsgBoxStyle.Critical, ":::FacturaCR:::") : Exit Sub
             ' A list text other than the three types leaves Parametro and NombreDocumento as the
@@ -1054,7 +1054,7 @@ Public Class ConsultaDeCompras
 
             ' The PDF is built only when Email\<name>.pdf is missing, and an existing file is
             ' shown as it is.
-            If System.IO.File.Exists(Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString() & ".pdf") = False Then
+            If System.IO.File.Exists(Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text & ".pdf") = False Then
 
                 Try
                     CreaDocumentosPDF.CrearArchivoCompraPDF()
@@ -1145,10 +1145,10 @@ Public Class ConsultaDeCompras
             '-Buscar todos los archivo xml para luego cargar los mismos a la grilla
             For Each foundFile As String In Directory.GetFiles(Application.StartupPath & "\Email\", "*.xml", SearchOption.TopDirectoryOnly)
                 Dim myFile As New IO.FileInfo(foundFile)
-                ElArchivo = myFile.Name.ToString()
+                ElArchivo = myFile.Name
                 ElArchivoSextencion = System.IO.Path.GetFileNameWithoutExtension(ElArchivo)
                 xmlDoc = New XmlDocument
-                xmlDoc.Load(Application.StartupPath & "\Email\" & ElArchivo.Trim().ToString())
+                xmlDoc.Load(Application.StartupPath & "\Email\" & ElArchivo.Trim())
                 NombreDeXml = xmlDoc.DocumentElement.Name
                 If NombreDeXml = "FacturaElectronica" Then
                     NombreDeFactura = "Factura Electronica"
@@ -1163,14 +1163,14 @@ Public Class ConsultaDeCompras
 
                         With LvAcuse.Items.Add(NombreDeFactura)
 
-                            .SubItems.Add(xmlDoc.GetElementsByTagName("Clave")(0).InnerText.ToString)
+                            .SubItems.Add(xmlDoc.GetElementsByTagName("Clave")(0).InnerText)
 
-                            .SubItems.Add(xmlDoc.GetElementsByTagName("Emisor")(0).Item("Nombre").InnerText.ToString)
-                            .SubItems.Add(xmlDoc.GetElementsByTagName("Emisor")(0).Item("Identificacion").Item("Numero").InnerText.ToString)
+                            .SubItems.Add(xmlDoc.GetElementsByTagName("Emisor")(0).Item("Nombre").InnerText)
+                            .SubItems.Add(xmlDoc.GetElementsByTagName("Emisor")(0).Item("Identificacion").Item("Numero").InnerText)
 
-                            .SubItems.Add(xmlDoc.GetElementsByTagName("Receptor")(0).Item("Nombre").InnerText.ToString)
-                            .SubItems.Add(xmlDoc.GetElementsByTagName("Receptor")(0).Item("Identificacion").Item("Numero").InnerText.ToString)
-                            .SubItems.Add(xmlDoc.GetElementsByTagName("FechaEmision")(0).InnerText.ToString)
+                            .SubItems.Add(xmlDoc.GetElementsByTagName("Receptor")(0).Item("Nombre").InnerText)
+                            .SubItems.Add(xmlDoc.GetElementsByTagName("Receptor")(0).Item("Identificacion").Item("Numero").InnerText)
+                            .SubItems.Add(xmlDoc.GetElementsByTagName("FechaEmision")(0).InnerText)
                             Dim lista As XmlNodeList = xmlDoc.GetElementsByTagName("TotalImpuesto")
                             ' A document without TotalImpuesto shows "0.000". Any other missing
                             ' element throws, and the catch below ends the whole scan, leaving
@@ -1178,11 +1178,11 @@ Public Class ConsultaDeCompras
                             If lista.Count = 0 Then
                                 .SubItems.Add("0.000")
                             Else
-                                .SubItems.Add(xmlDoc.GetElementsByTagName("TotalImpuesto")(0).InnerText.ToString)
+                                .SubItems.Add(xmlDoc.GetElementsByTagName("TotalImpuesto")(0).InnerText)
                             End If
-                            .SubItems.Add(xmlDoc.GetElementsByTagName("TotalComprobante")(0).InnerText.ToString)
-                            .SubItems.Add(xmlDoc.GetElementsByTagName("Emisor")(0).Item("Identificacion").Item("Tipo").InnerText.ToString)
-                            .SubItems.Add(xmlDoc.GetElementsByTagName("Receptor")(0).Item("Identificacion").Item("Tipo").InnerText.ToString)
+                            .SubItems.Add(xmlDoc.GetElementsByTagName("TotalComprobante")(0).InnerText)
+                            .SubItems.Add(xmlDoc.GetElementsByTagName("Emisor")(0).Item("Identificacion").Item("Tipo").InnerText)
+                            .SubItems.Add(xmlDoc.GetElementsByTagName("Receptor")(0).Item("Identificacion").Item("Tipo").InnerText)
                             ' Column 11 holds the file name without extension. The buttons append
                             ' ".xml" or ".pdf" to it to find the files in Email.
                             .SubItems.Add(ElArchivoSextencion)
@@ -1208,7 +1208,7 @@ Public Class ConsultaDeCompras
     ''' </summary>
     Private Sub btnEliminar_Click(sender As Object, e As EventArgs) Handles btnEliminar.Click
         If LvAcuse.SelectedItems.Count > 0 Then
-            Dim ArchivoS As String = Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.ToString + ".xml"
+            Dim ArchivoS As String = Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text + ".xml"
             If File.Exists(ArchivoS) Then File.Delete(ArchivoS)
         End If
 
