@@ -129,8 +129,8 @@ Module CreaDocumentosPDF
 
         Try
             ' Verificar si el archivo existe
-            If Not System.IO.File.Exists(Application.StartupPath & "\Respaldos\" & Variables.xmlArchivo.Trim.ToString & "_02_Firmado.xml") Then
-                Form1.lblMsgError.Text = "El archivo no existe : " & Variables.xmlArchivo.ToString & " Seccion Crear PDF"
+            If Not System.IO.File.Exists(Application.StartupPath & "\Respaldos\" & Variables.xmlArchivo.Trim & "_02_Firmado.xml") Then
+                Form1.lblMsgError.Text = "El archivo no existe : " & Variables.xmlArchivo & " Seccion Crear PDF"
                 Return
             End If
 
@@ -1817,7 +1817,7 @@ Module CreaDocumentosPDF
         ' Crear el XmlDocument
         Dim xmlDoc As New XmlDocument()
         ' Cargar el XML en el XmlDocument
-        xmlDoc.Load(Application.StartupPath & "\Email\" & Variables.xmlCompra.Trim.ToString & ".xml")
+        xmlDoc.Load(Application.StartupPath & "\Email\" & Variables.xmlCompra.Trim & ".xml")
 
         Dim document As New PdfSharp.Pdf.PdfDocument()
         Dim page As PdfSharp.Pdf.PdfPage = document.AddPage()
@@ -1833,7 +1833,7 @@ Module CreaDocumentosPDF
         Dim formato As New PdfSharp.Drawing.XStringFormat()
 
         ' Especificar la ruta del archivo PDF
-        Dim filePath As String = Application.StartupPath & "\Email\" & Variables.xmlCompra.Trim.ToString & ".pdf"
+        Dim filePath As String = Application.StartupPath & "\Email\" & Variables.xmlCompra.Trim & ".pdf"
 
         ' Especificar el rectángulo en el que se dibujará el texto
         Dim rectangulo As New PdfSharp.Drawing.XRect(30, 40, 100, 20) '(x,y,ancho,alto)
