@@ -151,7 +151,7 @@ Public Class Configuracion
 
 
         Catch ex As MySql.Data.MySqlClient.MySqlException
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             ' Finally disconnects whether the load succeeds, fails or finds no row.
             Desconectar()

@@ -120,7 +120,7 @@ Public Class DatosAPI
             End If
 
         Catch ex As MySql.Data.MySqlClient.MySqlException
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             Desconectar()
         End Try
