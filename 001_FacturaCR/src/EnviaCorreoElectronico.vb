@@ -39,9 +39,9 @@ Module EnviaCorreoElectronico
         VariablesClases.Email.Path2 = Application.StartupPath & "\Atv"
         VariablesClases.Email.Path3 = Application.StartupPath & "\Atv"
 
-        VariablesClases.Email.Path1 = VariablesClases.Email.Path1 & "\" & VariablesClases.Email.xmlFirmadoEnviar.Trim.ToString & ".xml"
-        VariablesClases.Email.Path2 = VariablesClases.Email.Path2 & "\" & VariablesClases.Email.xmlRespuestaEnviar.Trim.ToString & ".xml"
-        VariablesClases.Email.Path3 = VariablesClases.Email.Path3 & "\" & VariablesClases.Email.pdfarchivoEnviar.Trim.ToString & ".pdf"
+        VariablesClases.Email.Path1 = VariablesClases.Email.Path1 & "\" & VariablesClases.Email.xmlFirmadoEnviar.Trim & ".xml"
+        VariablesClases.Email.Path2 = VariablesClases.Email.Path2 & "\" & VariablesClases.Email.xmlRespuestaEnviar.Trim & ".xml"
+        VariablesClases.Email.Path3 = VariablesClases.Email.Path3 & "\" & VariablesClases.Email.pdfarchivoEnviar.Trim & ".pdf"
 
         ' Only the response file is checked. The signed XML and the PDF are opened by the
         ' Attachment constructors, which run before the Try.
