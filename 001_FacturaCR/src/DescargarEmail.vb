@@ -17,8 +17,8 @@ Public Class DescargarEmail
     Private Sub DescargarEmail_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim nmenuitem As Integer
         Dim isremoved As Integer
-        nmenuitem = GetSystemMenu(CInt(Me.Handle), CInt(0))
-        isremoved = RemoveMenu(nmenuitem, CInt(1), &H400)
+        nmenuitem = GetSystemMenu(CInt(Me.Handle), 0)
+        isremoved = RemoveMenu(nmenuitem, 1, &H400)
         txtUsuario.Text = VariablesClases.Hac.CorreoElectronicoRecepcion.Trim
         txtContracena.Text = VariablesClases.Hac.ClaveCorreo.Trim
     End Sub
@@ -64,7 +64,7 @@ Public Class DescargarEmail
             gvMail.DataSource = datomensaje
         Catch ex As Exception
             LblErrorMS.Visible = True
-            LblErrorMS.Text = "Error 0 al conectar con Pop3Client acceso a Abiertos " & ex.Message.ToString
+            LblErrorMS.Text = "Error 0 al conectar con Pop3Client acceso a Abiertos " & ex.Message
             If pop3Client IsNot Nothing Then pop3Client.Dispose()
             Exit Sub
         End Try
