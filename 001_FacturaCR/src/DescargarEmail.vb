@@ -16,9 +16,8 @@ Public Class DescargarEmail
 
     Private Sub DescargarEmail_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim nmenuitem As Integer
-        Dim isremoved As Integer
         nmenuitem = GetSystemMenu(CInt(Me.Handle), 0)
-        isremoved = RemoveMenu(nmenuitem, 1, &H400)
+        RemoveMenu(nmenuitem, 1, &H400)
         txtUsuario.Text = VariablesClases.Hac.CorreoElectronicoRecepcion.Trim
         txtContracena.Text = VariablesClases.Hac.ClaveCorreo.Trim
     End Sub
