@@ -1070,10 +1070,9 @@ Public Class ConsultaDeCompras
 
                     ' Starting a .pdf path opens it in the viewer associated with that extension.
                     Dim pdfView As New ProcessStartInfo() '--Agregamos esta intruccion para poder visualizar el pdf
-                    Dim pdfTemp As New Process()
                     pdfView.FileName = Application.StartupPath & "\Email\" & LvAcuse.FocusedItem.SubItems(11).Text.Trim() & ".pdf"
                     Try
-                        pdfTemp = Process.Start(pdfView)
+                        Process.Start(pdfView)
 
                     Catch myerror As Exception
                         MessageBox.Show(myerror.Message, ":::Se presento un problema al momento de ver el archivo::::", MessageBoxButtons.OK, MessageBoxIcon.Information)
