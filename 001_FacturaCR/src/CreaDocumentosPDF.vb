@@ -125,7 +125,6 @@ Module CreaDocumentosPDF
         ' Cleared first so that a run failing before the key is read does not keep the key from an
         ' earlier call.
         textoQR = ""
-        Dim formatoCentrado As New XStringFormat()
 
         Try
             ' Verificar si el archivo existe
@@ -2054,18 +2053,11 @@ Module CreaDocumentosPDF
             Dim xmlNumeroLinea As XmlNodeList = element.GetElementsByTagName("NumeroLinea")
             Dim xmlCodigo As XmlNodeList = element.GetElementsByTagName("Codigo")
             Dim xmlCantidad As XmlNodeList = element.GetElementsByTagName("Cantidad")
-            Dim xmlUnidadMedida As XmlNodeList = element.GetElementsByTagName("UnidadMedida")
             Dim xmlDetalle As XmlNodeList = element.GetElementsByTagName("Detalle")
             Dim xmlPrecioUnitario As XmlNodeList = element.GetElementsByTagName("PrecioUnitario")
-            Dim xmlMontoTotal As XmlNodeList = element.GetElementsByTagName("MontoTotal")
             Dim xmlMontoDescuento As XmlNodeList = element.GetElementsByTagName("MontoDescuento")
-            Dim xmlNaturalezaDescuento As XmlNodeList = element.GetElementsByTagName("NaturalezaDescuento")
             Dim xmlSubTotal As XmlNodeList = element.GetElementsByTagName("SubTotal")
-            Dim xmlCodigoIva As XmlNodeList = element.GetElementsByTagName("Codigo")
             Dim xmlTarifa As XmlNodeList = element.GetElementsByTagName("Tarifa")
-            Dim xmlMontoIVA As XmlNodeList = element.GetElementsByTagName("Monto")
-            Dim xmlImpuestoNeto As XmlNodeList = element.GetElementsByTagName("ImpuestoNeto")
-            Dim xmlMontoTotalLinea As XmlNodeList = element.GetElementsByTagName("MontoTotalLinea")
 
             formato.Alignment = PdfSharp.Drawing.XStringAlignment.Near '(Left)
             gfx.DrawString(xmlNumeroLinea(0).InnerText, font, PdfSharp.Drawing.XBrushes.Black, 10, linea, formato)
