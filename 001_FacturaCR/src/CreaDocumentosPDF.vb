@@ -1859,10 +1859,6 @@ Module CreaDocumentosPDF
         textFormatter = New PdfSharp.Drawing.Layout.XTextFormatter(gfx)
         textFormatter.Alignment = PdfSharp.Drawing.Layout.XParagraphAlignment.Justify
 
-        ' CED
-        textFormatter = New PdfSharp.Drawing.Layout.XTextFormatter(gfx)
-        textFormatter.Alignment = PdfSharp.Drawing.Layout.XParagraphAlignment.Justify
-
         'NOMBRE
         rectangulo = New PdfSharp.Drawing.XRect(10, 60, 200, 20) '(x,y,ancho,alto)
         textFormatter.DrawString("NOMBRE  : ", font, PdfSharp.Drawing.XBrushes.Black, rectangulo)
