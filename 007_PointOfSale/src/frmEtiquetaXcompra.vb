@@ -41,7 +41,7 @@ Public Class frmEtiquetaXcompra
         Dim pd As New System.Drawing.Printing.PrintDocument()
         _ImpresoraDefecto = pd.PrinterSettings.PrinterName
         For Each _Impresora In System.Drawing.Printing.PrinterSettings.InstalledPrinters
-            Me.comImpresora.Items.Add(_Impresora.ToString())
+            Me.comImpresora.Items.Add(_Impresora)
         Next
         comImpresora.Text = _ImpresoraDefecto
     End Sub

@@ -18,7 +18,7 @@ Public Class frmListaImpresoras
         Dim pd As New PrintDocument
         Dim psdName = pd.PrinterSettings.PrinterName
         For Each Prn In Drawing.Printing.PrinterSettings.InstalledPrinters
-            comImpresora.Items.Add(Prn.ToString)
+            comImpresora.Items.Add(Prn)
         Next
         ' This must come after filling the list. Selecting the default by text raises
         ' SelectedIndexChanged, so PasaCodigo starts as the default printer. A name not in the

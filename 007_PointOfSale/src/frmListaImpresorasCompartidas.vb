@@ -26,7 +26,7 @@ Public Class frmListaImpresorasCompartidas
         Dim pd As New PrintDocument
         Dim psdName = pd.PrinterSettings.PrinterName
         For Each Prn In Drawing.Printing.PrinterSettings.InstalledPrinters
-            cmbImpresoras.Items.Add(Prn.ToString)
+            cmbImpresoras.Items.Add(Prn)
         Next
         ' This must come after filling the list, since a name not in the list selects nothing.
         cmbImpresoras.Text = psdName

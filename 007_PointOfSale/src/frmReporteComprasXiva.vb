@@ -36,7 +36,7 @@ Public Class frmReporteComprasXiva
         Dim strDefPrinterName As String = printdoc.PrinterSettings.PrinterName
         Dim i As String
         For Each i In System.Drawing.Printing.PrinterSettings.InstalledPrinters
-            cmbImpresora.Items.Add(i.ToString())
+            cmbImpresora.Items.Add(i)
         Next
         ' With DropDownList style, setting Text selects only an item already in the list, so the
         ' printers must be loaded first.

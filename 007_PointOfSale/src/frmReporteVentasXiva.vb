@@ -63,7 +63,7 @@ Public Class frmReporteVentasXiva
         Dim doc As System.Drawing.Printing.PrintDocument = New System.Drawing.Printing.PrintDocument()
         defaultPrinter = doc.PrinterSettings.PrinterName
         For Each varPrinters In PrinterSettings.InstalledPrinters
-            cmbImpresora.Items.Add(varPrinters.ToString)
+            cmbImpresora.Items.Add(varPrinters)
         Next
         ' In a DropDownList combo this selects an entry only when the name matches an installed
         ' printer. Otherwise nothing is selected.
