@@ -288,7 +288,7 @@ Partial Public Class frmFactura
             ' a second JSON line to the same file.
             Dim sw As New System.IO.StreamWriter(path, True)
             '' Escribe el texto
-            sw.WriteLine(Data.ToString)
+            sw.WriteLine(Data)
             sw.Close()
         Catch ex As Exception
             MsgBox("Error al escribir el Archivo..!", vbCritical, "Error")

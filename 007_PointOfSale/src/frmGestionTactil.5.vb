@@ -227,7 +227,7 @@ Partial Public Class frmGestionTactil
             ' With append set to True, saving the same document and total again adds another JSON
             ' line to the same file instead of replacing it.
             Dim r As StreamWriter = New StreamWriter(FilePath, True)
-            r.WriteLine(strJson.ToString())
+            r.WriteLine(strJson)
             r.Close()
 
         Catch exA As Exception

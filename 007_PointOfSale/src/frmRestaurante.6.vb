@@ -273,7 +273,7 @@ Partial Public Class frmRestaurante
             ' Append mode: exporting the same document twice adds a second JSON line to the same
             ' file.
             Dim writer As New StreamWriter(fname, True)
-            writer.WriteLine(objetoJSON.ToString())
+            writer.WriteLine(objetoJSON)
             writer.Close()
 
         Catch ex As Exception
