@@ -304,7 +304,7 @@ Public Class frmImprimirDocumentoCompra
                 VariablesClases.Factura.TotalLinea = dgvDatos.Rows.Item(printLine).Cells("TotalLinea").Value.ToString()
 
 
-                e.Graphics.DrawString(VariablesClases.Factura.IdProducto.ToString(), printFont, Brushes.Black, 0, Z)
+                e.Graphics.DrawString(VariablesClases.Factura.IdProducto, printFont, Brushes.Black, 0, Z)
 
                 ' Truncating to 38 characters keeps the detail text left of the CANT column, which
                 ' starts at x = 430.

@@ -652,7 +652,7 @@ Public Class frmImprimirDocumentoVenta
                 Factura.MontoDescuento = dgvDatos.Rows(printLine).Cells("MontoDescuento").Value.ToString
                 Factura.TotalLinea = dgvDatos.Rows(printLine).Cells("TotalLinea").Value.ToString
 
-                e.Graphics.DrawString(Factura.IdProducto.ToString, drawFont, System.Drawing.Brushes.Black, 0, Z)
+                e.Graphics.DrawString(Factura.IdProducto, drawFont, System.Drawing.Brushes.Black, 0, Z)
                 e.Graphics.DrawString(Mid(Factura.Detalle, 1, 38), drawFont, System.Drawing.Brushes.Black, 100, Z)
                 ' Each value is right-aligned so that it ends just left of the next column's
                 ' header. For example, PRECIO values end at 545 and the DESC% header starts at

@@ -112,7 +112,7 @@ Partial Public Class frmRestaurante
             Dim frm = New frmEditarLineaVenta
             frm.txtCodigo.Text = dgvDatos.Item(0, fila).Value.ToString
             Dim CodDetalle As String = (dgvDatos.Item(1, fila).Value.ToString)
-            frm.txtDetalle.Text = CodDetalle.ToString
+            frm.txtDetalle.Text = CodDetalle
 
             ' Cells 2 to 7 are read in the fixed grid order: quantity, price, discount, tax,
             ' discount amount, line total.

@@ -423,7 +423,7 @@ Partial Public Class frmRestaurante
             formatoItems.Alignment = StringAlignment.Near
             ' Only the first 18 characters of the name are printed so it stays clear of the amount
             ' column. Shorter names print whole.
-            e.Graphics.DrawString(Mid(producto.ToString(), 1, 18), fuenteNormal, Brushes.Black, printableArea.Left + 40, posY, formatoItems)
+            e.Graphics.DrawString(Mid(producto, 1, 18), fuenteNormal, Brushes.Black, printableArea.Left + 40, posY, formatoItems)
 
             ' Dibuja el importe con formato alineado a la derecha
             formatoItems.Alignment = StringAlignment.Far

@@ -249,12 +249,12 @@ Public Class frmRevizarCabys
                     ' cmdActualizar. 0 is the product code, 1 the invoice CABYS, 3 the stored
                     ' CABYS and 4 the supplier code.
                     Dim newRow As DataRow = dataTableXML.NewRow()
-                    newRow("Codigo Sistema") = CodigoSistema.ToString
+                    newRow("Codigo Sistema") = CodigoSistema
                     ' Despite the variable names, "Cabys Proveedor" gets the invoice code and
                     ' "Cabys Sistema" gets Productos.Cabys.
                     newRow("Cabys Proveedor") = CodigoCABYS
-                    newRow("Detalle") = codigoComercial.ToString
-                    newRow("Cabys Sistema") = cCabysProveedor.ToString
+                    newRow("Detalle") = codigoComercial
+                    newRow("Cabys Sistema") = cCabysProveedor
                     newRow("Codigo Asignado") = nombreDocumento
                     dataTableXML.Rows.Add(newRow)
                 Next
@@ -391,10 +391,10 @@ Public Class frmRevizarCabys
                     End If
 
                     Dim newRow As DataRow = dataTableXML.NewRow()
-                    newRow("Codigo Sistema") = CodigoSistema.ToString
+                    newRow("Codigo Sistema") = CodigoSistema
                     newRow("Cabys Proveedor") = CodigoCABYS
-                    newRow("Detalle") = codigoComercial.ToString
-                    newRow("Cabys Sistema") = cCabysProveedor.ToString
+                    newRow("Detalle") = codigoComercial
+                    newRow("Cabys Sistema") = cCabysProveedor
                     newRow("Codigo Asignado") = nombreDocumento
                     dataTableXML.Rows.Add(newRow)
                 Next
