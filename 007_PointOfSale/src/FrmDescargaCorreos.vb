@@ -73,8 +73,8 @@ Public Class frmDescargaCorreos
             For Each foundFile As String In My.Computer.FileSystem.GetFiles(Ruta, FileIO.SearchOption.SearchAllSubDirectories)
 
                 Dim fileInfo As IO.FileInfo = New IO.FileInfo(foundFile)
-                NombreArchivo = fileInfo.Name.ToString
-                NombreExt = fileInfo.Extension.ToString
+                NombreArchivo = fileInfo.Name
+                NombreExt = fileInfo.Extension
 
 
                 ' The comparison ignores case, so .xml and .pdf extensions are kept in any case.

@@ -73,8 +73,8 @@ Public Class frmImportarClientes
         End With
 
         ' Cancelling the dialog leaves FileName empty, so nothing is loaded.
-        If Not opcarchivo.FileName.ToString = "" Then
-            Dim NombreArchivo As String = opcarchivo.FileName.ToString
+        If Not opcarchivo.FileName = "" Then
+            Dim NombreArchivo As String = opcarchivo.FileName
 
             'Definimos un dataset que albergara las tablas de datos
             Dim DtSet As New DataSet

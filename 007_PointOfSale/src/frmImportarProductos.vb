@@ -71,9 +71,9 @@ Public Class frmImportarProductos
             .Title = "Open File"
             .ShowDialog()
         End With
-        If xlsOpenFileDialog.FileName.ToString() <> "" Then
+        If xlsOpenFileDialog.FileName <> "" Then
 
-            Dim xlsStrPath As String = xlsOpenFileDialog.FileName.ToString()
+            Dim xlsStrPath As String = xlsOpenFileDialog.FileName
             Dim objTable As DataTable
             Dim ds As New DataSet
             ' If the box is cancelled it returns an empty string, so the query fails and the catch

@@ -83,7 +83,7 @@ Public Class frmListaXmlCompra
                 ' A file that fails to load, or that lacks Clave, NumeroConsecutivo or
                 ' Emisor/Nombre, throws here and is skipped without a message.
                 Try
-                    xDoc.Load(rutaArchivo & objFso.Name.ToString)
+                    xDoc.Load(rutaArchivo & objFso.Name)
 
                     Select Case xDoc.DocumentElement.Name
                         Case "FacturaElectronica"
@@ -94,7 +94,7 @@ Public Class frmListaXmlCompra
                             item = dt.NewRow
                             item.Item("Clave") = Clave
                             item.Item("Proveedor") = Proveedor
-                            item.Item("Archivo") = objFso.Name.ToString
+                            item.Item("Archivo") = objFso.Name
                             item.Item("Fecha") = objFso.LastWriteTime
                             dt.Rows.Add(item)
                     End Select
@@ -136,7 +136,7 @@ Public Class frmListaXmlCompra
                 Dim xDoc As System.Xml.XmlDocument = New System.Xml.XmlDocument()
 
                 Try
-                    xDoc.Load(rutaArchivo & objFso.Name.ToString)
+                    xDoc.Load(rutaArchivo & objFso.Name)
 
                     Select Case xDoc.DocumentElement.Name
                         Case "FacturaElectronica"
@@ -150,7 +150,7 @@ Public Class frmListaXmlCompra
                                 item = dt.NewRow
                                 item.Item("Clave") = Clave
                                 item.Item("Proveedor") = Proveedor
-                                item.Item("Archivo") = objFso.Name.ToString
+                                item.Item("Archivo") = objFso.Name
                                 item.Item("Fecha") = objFso.LastWriteTime
                                 dt.Rows.Add(item)
                             End If
