@@ -288,7 +288,7 @@ Public Class frmRegistroClientes
 
 
         ' Obtén el tipo y el número de cédula
-        Dim tipoCedula As String = cmbIdentificacion.Text.ToString
+        Dim tipoCedula As String = cmbIdentificacion.Text
         Dim cedula As String = txtCedula.Text
 
         ' Valida el tipo y el número de cédula
@@ -375,7 +375,7 @@ Public Class frmRegistroClientes
             Exit Sub
         End If
         ' Obtén el tipo y el número de cédula
-        Dim tipoCedula As String = cmbIdentificacion.Text.ToString
+        Dim tipoCedula As String = cmbIdentificacion.Text
         Dim cedula As String = txtCedula.Text
 
         ' Valida el tipo y el número de cédula

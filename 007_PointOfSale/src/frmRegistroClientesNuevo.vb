@@ -202,7 +202,7 @@ Public Class frmRegistroClientesNuevo
             Exit Sub
         End If
 
-        Dim tipoCedula As String = cmbIdentificacion.Text.ToString()
+        Dim tipoCedula As String = cmbIdentificacion.Text
         Dim cedula As String = txtCedula.Text
 
         If ValidarCedula(tipoCedula, cedula) Then
@@ -247,7 +247,7 @@ Public Class frmRegistroClientesNuevo
             Exit Sub
         End If
 
-        Dim tipoCedula As String = cmbIdentificacion.Text.ToString()
+        Dim tipoCedula As String = cmbIdentificacion.Text
         Dim cedula As String = txtCedula.Text
 
         If ValidarCedula(tipoCedula, cedula) Then
