@@ -16,7 +16,7 @@ Public Class frmConfiguracionBD
         Dim retval = RemoveMenu(hMenu, &HF060, 0)
         LeerArchivo()
         Funciones.GettingIpaddress()
-        txtNombreEquipo.Text = HostName.ToString
+        txtNombreEquipo.Text = HostName
         lblDireccionIP.Text = "Direccion IP: "
         txtIp.Text = HostIP.ToString
     End Sub
@@ -108,7 +108,7 @@ Public Class frmConfiguracionBD
                                     "Uid=", txtUsuario.Text, ";",
                                     "Pwd=", txtPassware.Text, ";",
                                     "Port=", txtPuerto.Text, ";")
-        txtCadenaConexion.Text = strConexion.ToString
+        txtCadenaConexion.Text = strConexion
     End Sub
 
     Private Sub ExtraerValores()
