@@ -98,7 +98,7 @@ Partial Public Class frmGestionTactil
             ConexionDB.Desconectar()
         Catch ex As Exception
             ConexionDB.Desconectar()
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         End Try
 
         ConexionDB.Desconectar()

@@ -56,7 +56,7 @@ Partial Public Class frmRestaurante
 
             Desconectar()
 
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
 
         End Try
         Desconectar()
