@@ -151,11 +151,11 @@ Public Class frmListaComprasCredito
             e.Graphics.DrawString("========================================", _Font, Brushes.Black, x, y)
             y += 15
             e.Graphics.DrawString("TOTAL SALDO", _Font, Brushes.Black, x, y)
-            e.Graphics.DrawString(Format(CDbl(TotalSaldo), "###,##0.00"), _Font, Brushes.Black, x2, y, sf)
+            e.Graphics.DrawString(Format(TotalSaldo, "###,##0.00"), _Font, Brushes.Black, x2, y, sf)
 
             y += 15
             e.Graphics.DrawString("TOTAL PAGADO", _Font, Brushes.Black, x, y)
-            e.Graphics.DrawString(Format(CDbl(TotalPagado), "###,##0.00"), _Font, Brushes.Black, x2, y, sf)
+            e.Graphics.DrawString(Format(TotalPagado, "###,##0.00"), _Font, Brushes.Black, x2, y, sf)
 
             ' The whole ticket is drawn on one page; rows advance 15 units each, starting at y =
             ' 350.

@@ -128,7 +128,7 @@ Public Class frmPagoFacturasVenta
                 ' Column 5 shows the outstanding balance, Total minus the summed abonos. For
                 ' example, a total of 100.00 with abonos of 30 and 20 shows "50.00".
                 TotalF = TotalF - TotalAbono
-                Factura.SubItems.Add(CStr(Microsoft.VisualBasic.Format(CDbl(TotalF), "#,###,##0.00")))
+                Factura.SubItems.Add(Microsoft.VisualBasic.Format(TotalF, "#,###,##0.00"))
             Loop
             ConexionDB.Desconectar()
         Catch ex As MySqlException
@@ -371,11 +371,11 @@ Public Class frmPagoFacturasVenta
             End If
         Next
 
-        lblPago.Text = CDbl(TotalPagado) + CDbl(TotalPagado)
+        lblPago.Text = TotalPagado + TotalPagado
         ' The labels use three decimals while the list uses two. For example, ticked 50.00 and
         ' 25.50 with 10.00 unticked give "75.500" and "10.000".
-        lblPago.Text = Format(CDbl(TotalPagado), "#,###,##0.000")
-        lblSaldo.Text = Format(CDbl(TotalSaldo), "#,###,##0.000")
+        lblPago.Text = Format(TotalPagado, "#,###,##0.000")
+        lblSaldo.Text = Format(TotalSaldo, "#,###,##0.000")
     End Sub
 
     Private Sub cmdSalir_Click(sender As Object, e As EventArgs) Handles cmdSalir.Click
