@@ -83,7 +83,7 @@ Public Class frmListaClientes
     End Sub
 
     Private Sub txtFiltro_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtFiltro.KeyPress
-        If (e.KeyChar = CType(ChrW(13), Char)) Then
+        If (e.KeyChar = ChrW(13)) Then
             e.Handled = True
             If dvgDatos.RowCount > 0 Then
                 dvgDatos.Focus()

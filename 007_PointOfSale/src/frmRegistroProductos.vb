@@ -94,7 +94,7 @@ Public Class frmRegistroProductos
         If PicFoto.Image IsNot Nothing Then PicFoto.Image.Dispose()
         If File.Exists(FolderDestino & txtFoto.Text) Then
             Dim bmp = Image.FromFile(FolderDestino & txtFoto.Text)
-            PicFoto.Image = CType(bmp, Image)
+            PicFoto.Image = bmp
         Else
             PicFoto.Image = Nothing
         End If
@@ -499,7 +499,7 @@ Public Class frmRegistroProductos
                     If PicFoto.Image IsNot Nothing Then PicFoto.Image.Dispose()
                     If File.Exists(FolderDestino & txtFoto.Text) Then
                         Dim bmp = Image.FromFile(FolderDestino & txtFoto.Text)
-                        PicFoto.Image = CType(bmp, Image)
+                        PicFoto.Image = bmp
                     Else
                         PicFoto.Image = Nothing
                     End If

@@ -44,7 +44,7 @@ Partial Public Class frmRestaurante
             SumarPendientes()
             'Agregar el monto de la factura al saldo pendiente
             'Acumular el monto de la factura
-            Variables.SaldoPendiente += Convert.ToDouble(txtTotal)
+            Variables.SaldoPendiente += txtTotal
             ' Everything above has already changed Variables.SaldoPendiente before this test. A
             ' later exit from this method does not restore it.
             If Variables.SaldoPendiente >= Cliente.CreditoMaximo Then
@@ -52,7 +52,7 @@ Partial Public Class frmRestaurante
                 Exit Sub
             End If
         End If
-        Variables.MontoFactura = Convert.ToDouble(txtTotal)
+        Variables.MontoFactura = txtTotal
         ' A credit note ("3") cannot reference a document whose reference code is "03", which the
         ' message names a credit note. Both reference labels are cleared so the user has to pick a
         ' reference again.
