@@ -11,7 +11,6 @@ Public Class frmImportarClientes
         Dim hwnd As Integer
         Dim lResMenu As Integer
         Dim hMenu As Integer
-        Const MF_BYPOSITION = &H400
         hwnd = Me.Handle
         ' Passing 0 returns the window's own copy of the system menu for editing. 0 (MF_BYCOMMAND)
         ' makes &HF060 the command id of Close (SC_CLOSE) rather than a position.

@@ -101,8 +101,7 @@ Public Class frmPagoFacturasCompra
         Dim comando As MySqlCommand
         Dim registro As MySqlDataReader
         Dim lista2_sub As ListViewItem
-        Dim TMPAbono, TMPDebito As Double
-        Dim strFecha As String
+        Dim TMPAbono As Double
         Dim TmpTotal As Double
         TMPAbono = 0
         TmpTotal = 0
@@ -201,8 +200,6 @@ Public Class frmPagoFacturasCompra
     Private Sub prinTicket_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles prinTicket.PrintPage
         Try
 
-            Dim DescTmp, PrecioTmp As String
-            Dim TotalTmp, TmpNum As Double
             Dim PosX, PosY, PosPrecioX, PosDescX As Integer
             Dim formatTipe As New StringFormat
             formatTipe.Alignment = StringAlignment.Far

@@ -13,8 +13,6 @@ Public Class frmRegistroActividadEmisor
         Dim hMenu As Integer
         Dim nCount As Integer
 
-        Dim MF_BYPOSITION As Integer = &H400&
-
         hMenu = GetSystemMenu(Me.Handle, 0)
         ' GetSystemMenu with bRevert 0 returns the window menu for changing, and 0 (MF_BYCOMMAND)
         ' makes &HF060 the command id of Close (SC_CLOSE), not a position.

@@ -24,7 +24,7 @@ Partial Public Class frmRestaurante
             ' The QR image is regenerated before drawing because it is taken from picQRCode.Image
             ' at the bottom of this page.
             GerarQRCode()
-            Dim Cantidad, Precio, Monto, Subtotal, Descuento, Exento, Gravado, IVA, Total As Double
+            Dim Cantidad, Monto, Subtotal, Descuento, Exento, Gravado, IVA, Total As Double
             Dim DetallePro As String
             ' A total that fails to parse stays at 0 and prints as 0.00.
             Double.TryParse(txtSubTotal, Subtotal)
@@ -34,7 +34,6 @@ Partial Public Class frmRestaurante
             Double.TryParse(txtImpuesto, IVA)
             Double.TryParse(txtTotal, Total)
             Dim Impuesto As Double
-            Dim ClienteConsumido As String
             Dim Consumido As String
             Dim NombreImp As String = ""
             Dim iCodTipoDoc As String = cmbDocumento.SelectedValue
@@ -165,7 +164,7 @@ Partial Public Class frmRestaurante
         ' item rows. Any other Medida value draws nothing.
         If Ticket.Medida = "58MM" Then
             GerarQRCode()
-            Dim Cantidad, Precio, Monto, Subtotal, Descuento, Exento, Gravado, IVA, Total As Double
+            Dim Cantidad, Monto, Subtotal, Descuento, Exento, Gravado, IVA, Total As Double
             Dim DetallePro As String
             Double.TryParse(txtSubTotal, Subtotal)
             Double.TryParse(txtDescuento, Descuento)
@@ -174,7 +173,6 @@ Partial Public Class frmRestaurante
             Double.TryParse(txtImpuesto, IVA)
             Double.TryParse(txtTotal, Total)
             Dim Impuesto As Double
-            Dim ClienteConsumido As String
             Dim Consumido As String
             Dim NombreImp As String = ""
             Dim iCodTipoDoc As String = cmbDocumento.SelectedValue
