@@ -207,7 +207,6 @@ Public Class frmReporteInventarioUtilidad
             Z = 275
             p = 100
             X = 300
-            Dim PosFinLinea As Integer = 43
             Dim PosLineaActual As Integer = 345
 
             ' When the next 15-unit line would pass the bottom margin, the page is ended and

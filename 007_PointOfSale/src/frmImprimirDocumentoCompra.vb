@@ -279,7 +279,6 @@ Public Class frmImprimirDocumentoCompra
             p = 100
             X = 300
 
-            Dim xValor As Integer = 43
             Dim yValor As Integer = 345
 
             ' The full-page layout reads its rows from dgvDatos, not from dt. The grid column

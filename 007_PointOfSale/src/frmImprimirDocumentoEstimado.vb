@@ -693,7 +693,6 @@ Public Class frmImprimirDocumentoEstimado
             ' the full heading.
             Y = 50 : Z = 350 : p = 100 : X = 300
 
-            Dim xCodigo As Integer = 43     ' Inicio de la posición X para la columna Código
             Dim currentY As Integer = 345   ' Inicialmente la primera posición de Y para el detalle
 
             ' printLine and Contador live on the form, so each PrintPage call resumes at the first

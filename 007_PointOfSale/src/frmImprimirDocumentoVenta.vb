@@ -626,7 +626,6 @@ Public Class frmImprimirDocumentoVenta
             ' loaded dt on every page.
             dgvDatos.DataSource = dt
 
-            Dim PosY As Integer = 43
             Dim WrY As Integer = 345
 
             ' printLine indexes the hidden grid, so each page resumes at the first row the

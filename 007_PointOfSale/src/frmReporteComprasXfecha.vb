@@ -197,7 +197,6 @@ Public Class frmReporteComprasXfecha
             Z = 275
             p = 100
             X = 300
-            Dim Y1 As Integer = 43
             ' Z1 always stays 70 above Z, so the page-bottom check triggers about 70 units before
             ' the row position Z itself reaches the bottom margin.
             Dim Z1 As Integer = 160 + 185

@@ -282,7 +282,6 @@ Public Class frmReporteComprasXiva
             Variables.Z = 275
             Variables.p = 100
             Variables.X = 300
-            Dim ContadorX As Integer = 43
             ' YL stays exactly 70 above Variables.Z. A new page is requested once Z + 85 would
             ' pass MarginBounds.Bottom. For example, with a bottom of 1000, rows stop after the
             ' one drawn at Z = 905.

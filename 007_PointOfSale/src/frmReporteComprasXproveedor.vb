@@ -205,7 +205,6 @@ Public Class frmReporteComprasXproveedor
             p = 100
             X = 300
 
-            Dim yBase As Integer = 43
             Dim yf As Integer = 345
             ' yf stays 70 units ahead of Z. With a bottom margin of 1000, yf runs 345, 360, … 975,
             ' which gives 43 rows per page before HasMorePages asks for another page.

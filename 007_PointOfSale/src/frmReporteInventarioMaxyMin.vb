@@ -233,7 +233,6 @@ Public Class frmReporteInventarioMaxyMin
             p = 100
             X = 300
 
-            Dim limit As Integer = 43
             Dim limitID As Integer = 345
             ' printLine and Contador are form fields, so each PrintPage call resumes at the first
             ' row not yet printed. The heading above is drawn on every page.

@@ -194,7 +194,6 @@ Public Class frmReporteInventarioPedido
             p = 100
             X = 300
 
-            Dim YY As Integer = 43
             Dim BASE As Integer = 345
             ' printLine keeps its value between PrintPage calls, so each new page resumes at the
             ' first row that did not fit. For example, with MarginBounds.Bottom at 1000, rows

@@ -190,7 +190,6 @@ Public Class frmReporteInventarioValor
             Variables.Z = 275
             Variables.p = 100
             Variables.X = 300
-            Dim y As Integer = 43
             Dim altCursor As Integer = 345
             While (printLine < dgvDatos.Rows.Count)
 

@@ -148,8 +148,6 @@ Public Class frmReporteInventarioXcategoria
             Variables.X = 300
 
 
-            Dim conteo As Integer = 43
-
             Dim Linea As Integer = 345
             ' printLine is a form field, so it survives between PrintPage calls and each new page
             ' resumes at the first row not yet printed.

@@ -173,7 +173,6 @@ Public Class frmReporteInventarioXproveedor
             Z = 275
             p = 100
             X = 300
-            Dim H As Integer = 43
             Dim x1 As Integer = 345
             ' printLine lives on the form, so each PrintPage call resumes at the first row the
             ' previous page did not print. Every page redraws the header and restarts rows at Z =

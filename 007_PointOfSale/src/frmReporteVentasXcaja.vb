@@ -173,7 +173,6 @@ Public Class frmReporteVentasXcaja
             Z = 275
             p = 100
             X = 300
-            Dim ContX As Integer = 43
             Dim sumY As Integer = 345
 
             ' sumY starts at 345 and moves 15 per row. A page stops once the next row would pass

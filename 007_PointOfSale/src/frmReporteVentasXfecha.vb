@@ -164,7 +164,6 @@ Public Class frmReporteVentasXfecha
             Variables.Z = 275 'VARIABLE QUE SIRVE PARA EL ULTIMO PUNTO
             Variables.p = 100
             Variables.X = 300
-            Dim r As Integer = 43
             Dim len As Integer = 345
             ' len tracks the row position 70 units below Z. If MarginBounds.Bottom is 1000, rows
             ' print while len is at most 985, so 43 rows fit on a page.

@@ -577,7 +577,6 @@ Public Class frmReporteVentasXiva
             Variables.X = 300
 
 
-            Dim LimiteLineas As Integer = 43
             Dim Pie As Integer = 345
 
             ' PrintPage runs once per page and carries on from printLine, which keeps its value
