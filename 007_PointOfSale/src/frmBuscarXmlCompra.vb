@@ -130,8 +130,6 @@ Public Class frmBuscarXmlCompra
         Dim Sql As String
         Dim numeroCabys As String
         Dim codigoProveedor As String
-        Dim codigoPeroveedor As String
-        Dim detalleTexto As String
         Dim codigoAqui As String
 
 
@@ -142,8 +140,6 @@ Public Class frmBuscarXmlCompra
             Sql = ""
             numeroCabys = ""
             codigoProveedor = ""
-            codigoPeroveedor = ""
-            detalleTexto = ""
             codigoAqui = ""
 
             ' Crear DataTable
@@ -331,8 +327,6 @@ Public Class frmBuscarXmlCompra
         Dim Sql As String
         Dim numeroCabys As String
         Dim codigoProveedor As String
-        Dim codigoPeroveedor As String
-        Dim detalleTexto As String
         Dim codigoAqui As String
 
         Try
@@ -341,8 +335,6 @@ Public Class frmBuscarXmlCompra
             Sql = ""
             numeroCabys = ""
             codigoProveedor = ""
-            codigoPeroveedor = ""
-            detalleTexto = ""
             codigoAqui = ""
 
             ' Crear DataTable

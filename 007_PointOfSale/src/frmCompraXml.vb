@@ -125,7 +125,6 @@ Public Class frmCompraXml
 
     Private Sub CargarXML_4_3()
 
-        Dim detalleProducto As String = ""
         Dim identificacion As String
         Dim detalleDb As String = ""
         Dim codigoDb As String = ""

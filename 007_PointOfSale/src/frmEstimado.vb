@@ -494,7 +494,6 @@ Public Class frmEstimado
     Private Sub SumarTotales()
 
         Try
-            Dim descuento As Double = 0
             Dim totalOperacion As Double = 0
             Dim Total As Double = 0
             Dim monto As Double = 0

@@ -403,7 +403,6 @@ Public Class frmListaXmlCompra
         rutaArchivo = Variables.FolderSalida & "Email\"
 
         Dim SQL As String = ""
-        Dim CodProducto As String = ""
         Dim CodProveedor As String = ""
         Dim Detalle As String = ""
         Dim IdProveedor As String = ""

@@ -22,8 +22,6 @@ Public Class frmReporteInventarioValor
     End Sub
     Public Sub CargarDatos()
 
-        Dim detalleOrden As String = "Pendiente"
-
         ConexionDB.Conectar()
 
         ' Tarifa is a percentage. For Existencia 10, Costo 2.50 and Tarifa 13: Total = 25.00, Iva

@@ -36,7 +36,6 @@ Public Class frmReporteVentasXcaja
         ' from 00:00:00 to 23:59:59 on that day.
         Dim Inicio As String = datInicio.Value.ToString("yyyy-MM-dd 00:00:00")
         Dim Fin As String = datFinal.Value.ToString("yyyy-MM-dd 23:59:59")
-        Dim filtro As String = ""
 
         Try
             Conectar()

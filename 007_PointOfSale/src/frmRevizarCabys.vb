@@ -468,8 +468,6 @@ Public Class frmRevizarCabys
     End Sub
 
     Private Sub ColorearLinea()
-        Dim Dato As String = ""
-
         For j = 0 To dvgLista.RowCount - 1
             ' Only the text colour is set here. dvgLista_CellFormatting adds the red background.
             If dvgLista.Rows(j).Cells(1).Value <> dvgLista.Rows(j).Cells(3).Value Then

@@ -134,8 +134,6 @@ Public Class frmVerXmlCompra
     Private Sub CargarXML_4_3()
 
         Dim Codigo As String = ""
-        Dim codigop As String = ""
-        Dim CabysXml As String = ""
         Dim codigoXmlProveedor As String = ""
         Dim codigoInternoP As String = ""
         Dim codigoInterno As String = ""
@@ -288,8 +286,6 @@ Public Class frmVerXmlCompra
 
     Private Sub CargarXML_4_4()
         Dim Codigo As String = ""
-        Dim codigop As String = ""
-        Dim CabysXml As String = ""
         Dim codigoXmlProveedor As String = ""
         Dim codigoInternoP As String = ""
         Dim codigoInterno As String = ""
