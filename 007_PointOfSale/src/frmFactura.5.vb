@@ -97,7 +97,6 @@ Partial Public Class frmFactura
             End If
             Dim da As New MySqlClient.MySqlDataAdapter(query, ConexionDB.Conexion)
             Dim dt As New DataTable
-            Dim ds As New DataSet
 
             ' The INNER JOIN drops any detail line whose IdProducto no longer exists in Productos,
             ' so the grid can show fewer lines than were saved.

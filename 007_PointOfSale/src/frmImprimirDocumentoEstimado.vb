@@ -609,8 +609,6 @@ Public Class frmImprimirDocumentoEstimado
         VariablesClases.Factura = New clsFactura()
         Try
             Dim AlineaciontextoDerecha As New StringFormat With {.Alignment = StringAlignment.Far}
-            Dim AlineaciontextoCentro As New StringFormat With {.Alignment = StringAlignment.Center}
-            Dim AlineaciontextoIzquierda As New StringFormat With {.Alignment = StringAlignment.Near}
 
             ' Cabecera empresa
             Dim imFontEncabezado As System.Drawing.Font = New System.Drawing.Font("Arial", 15, System.Drawing.FontStyle.Bold)

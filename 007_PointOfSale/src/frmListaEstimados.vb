@@ -39,7 +39,6 @@ Public Class frmListaEstimados
             sqlDat.SelectCommand.Parameters.AddWithValue("@hasta", cruterioHasta)
             Dim dt As New DataTable
             sqlDat.Fill(dt)
-            Dim ds As New DataSet
             dvgDatos.DataSource = dt
             ConexionDB.Desconectar()
             ' AllowUserToAddRows is False, so RowCount has no blank new row and equals the fetched

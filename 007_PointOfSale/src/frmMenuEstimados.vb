@@ -37,7 +37,6 @@ Public Class frmMenuEstimados
             Dim da As New MySqlDataAdapter(cmd)
             Dim dt As New DataTable
             da.Fill(dt)
-            Dim ds As New DataSet
             ' The grid binds straight to this table, so the Id in column 0 is the estimate Id that
             ' print and email pass on.
             Me.dvgDatos.DataSource = dt

@@ -153,7 +153,6 @@ Public Class frmReporteComprasXiva
         Dim dtrLector As MySql.Data.MySqlClient.MySqlDataReader
         Try
             dtrLector = cmd.ExecuteReader
-            Dim itmX As New ListViewItem
             Do While dtrLector.Read = True
                 TotalDescuentos += dtrLector("MontoDescuento")
                 ' CodigoTarifa "01" to "08" feeds lblIva01 to lblIva08, which sit next to the rate

@@ -178,7 +178,6 @@ Public Class frmReporteVentasXiva
 
         Try
             sqlDataReader = cmd.ExecuteReader()
-            Dim itemX As New ListViewItem
             While sqlDataReader.Read
                 TotalDescuentos += sqlDataReader("MontoDescuento")
 
@@ -256,7 +255,6 @@ Public Class frmReporteVentasXiva
 
         Try
             sqlDataReader = cmd.ExecuteReader()
-            Dim itemX As New ListViewItem
             While sqlDataReader.Read
 
                 TotalDescuentos += sqlDataReader("MontoDescuento")

@@ -437,7 +437,6 @@ Public Class frmRevizarCabys
 
                         ' Si por algún motivo la consulta update genera un error "Error de sintaxis..." usar esta conexión que no se caiga
                         Dim dt As New DataTable
-                        Dim ds As New DataSet
                         Call Conectar()
                         ' The UPDATE is run through the adapter's SelectCommand, so da.Fill
                         ' executes it. It returns no rows, so dt stays empty.
