@@ -48,8 +48,6 @@ Public Class frmAbrirCajon
         MyPrintFontSmall = New System.Drawing.Font("Arial", 8, FontStyle.Bold)
 
         ' Impresion Encabezado
-        Dim Margen As Single
-        Margen = e.MarginBounds.Left
 
         ' Text is drawn at fixed offsets from the page origin, not from the margins.
         e.Graphics.DrawString("EVBEVO", MyPrintFont, Brushes.Black, 0, 100)

@@ -1044,8 +1044,6 @@ Public Class frmCompraXml
     ''' rather than offset by the margins. Each Print call produces one page.
     ''' </summary>
     Private Sub print_PrintPage(sender As Object, e As Drawing.Printing.PrintPageEventArgs) Handles print.PrintPage
-        ' define the starting point 
-        Dim x As Single = e.MarginBounds.Left
         Using a As New System.Drawing.Font("Arial", 14, FontStyle.Bold), b As New System.Drawing.Font("Arial", 28, FontStyle.Bold)
             ' start printing
 

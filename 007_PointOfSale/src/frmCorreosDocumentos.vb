@@ -129,7 +129,6 @@ Public Class frmCorreosDocumentos
         Dim y As Double = 40
         Dim posX As Double = 40
         Dim lineHeight As Double = 15
-        Dim pageHeight As Double = page.Height.Point - 100 ' Espacio para pie de página
 
         ' EMPRESA
         y = DibujarEncabezadoEmpresaYCliente(gfx, fontTitulo, fontNormal, posX, y)

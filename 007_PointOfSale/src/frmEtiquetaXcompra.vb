@@ -170,7 +170,6 @@ Public Class frmEtiquetaXcompra
     End Sub
 
     Private Sub print_PrintPage(sender As System.Object, e As System.Drawing.Printing.PrintPageEventArgs)
-        Dim xPos As Single = e.MarginBounds.Left
         Dim Font1 As New Font("Arial", 14, FontStyle.Bold)
         Dim Font2 As New Font("Arial", 28, FontStyle.Bold)
 

@@ -64,7 +64,6 @@ Public Class frmEtiquetaXproducto
         Dim margenSuperior As String = txtMargenSuperior.Text
         Dim ancho As String = txtAncho.Text
         Dim letra As String = cmbLetra.Text
-        Dim AlturaCodBarRas As String = txtAlturaCodBar.Text
         Dim Localizacion As String = cmbLocalizacion.Text
         Dim fuente As New Font("Arial", CSng(letra))
 
@@ -152,7 +151,6 @@ Public Class frmEtiquetaXproducto
     End Sub
     Sub CrearBarcode()
 
-        Dim AlturaCodBarRas As String = txtAlturaCodBar.Text
         If txtCodigo.Text = String.Empty Then
             MessageBox.Show("Informe o código de barras...")
             Exit Sub

@@ -97,8 +97,6 @@ Public Class frmImportarClientes
                 ' With HDR=Yes the first row becomes the column names that GuardarDatosClientes
                 ' looks up.
                 Adaptador.Fill(DtSet, "MyData")
-                'Definimos una tabla
-                Dim Tablas As DataTable = DtSet.Tables("MyData")
                 'Asignamos al datagrid como origen de datos el dataset
                 tabla.DataSource = DtSet
                 tabla.DataMember = "MyData"

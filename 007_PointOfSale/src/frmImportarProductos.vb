@@ -74,7 +74,6 @@ Public Class frmImportarProductos
         If xlsOpenFileDialog.FileName <> "" Then
 
             Dim xlsStrPath As String = xlsOpenFileDialog.FileName
-            Dim objTable As DataTable
             Dim ds As New DataSet
             ' If the box is cancelled it returns an empty string, so the query fails and the catch
             ' shows its message.
@@ -90,7 +89,6 @@ Public Class frmImportarProductos
                 CnStr.Open()
 
                 objDataAdapter.Fill(ds, "MyData")
-                objTable = ds.Tables("MyData")
 
                 tabla.DataSource = ds
                 tabla.DataMember = "MyData"

@@ -141,7 +141,6 @@ Public Class frmImprimirDocumentoEstimado
         Dim Y As Double = 40
         Dim X As Double = 40
         Dim lineHeight As Double = 15
-        Dim yFirma As Double = pagina.Height.Point - 100
 
         ' --- Encabezado empresa y cliente ---
         Y = DibujarEncabezadoEmpresaYCliente(gfx, fuenteTitulo, fuenteNormal, X, Y)

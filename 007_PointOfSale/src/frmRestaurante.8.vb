@@ -29,11 +29,9 @@ Partial Public Class frmRestaurante
             Dim fuente As Font = New Font("Arial", 10)
             Dim margenIzquierdo As Single = 10 ' Margen desde el borde izquierdo
             Dim margenSuperior As Single = 10
-            Dim contenidoHeight As Single = e.MarginBounds.Top
             ' Each line moves down by the font height plus 4 units, so every drawn line, even an
             ' empty one, takes the same height.
             Dim lineHeight As Single = fuente.GetHeight(e.Graphics) + 4 ' Altura de línea ajustada
-            Dim contenidoAncho As Single = e.MarginBounds.Width
 
             ' Imprimir encabezado
             e.Graphics.DrawString("==========================================", fuente, Brushes.Black, margenIzquierdo, margenSuperior)
@@ -102,7 +100,6 @@ Partial Public Class frmRestaurante
             Dim margenIzquierdo As Single = 10 ' Margen desde el borde izquierdo
             Dim margenSuperior As Single = 10
             Dim lineHeight As Single = fuente.GetHeight(e.Graphics) + 4 ' Altura de línea ajustada
-            Dim contenidoAncho As Single = 440
 
             ' Imprimir encabezado
             e.Graphics.DrawString("==========================================", fuente, Brushes.Black, margenIzquierdo, margenSuperior)

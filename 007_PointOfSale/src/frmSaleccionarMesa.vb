@@ -384,7 +384,6 @@ Public Class frmSaleccionarMesa
 
     ' Evento que se activa al hacer clic en una mesa
     Private Sub Mesa_Click(sender As Object, e As EventArgs)
-        Dim btnMesa As Button = CType(sender, Button)
         ' Tag holds Mesa.Numero as text. The assignment converts it to Integer, and a non-numeric
         ' value throws here, outside the Try.
         Dim IdMesaSel As Integer = DirectCast(sender, Button).Tag
