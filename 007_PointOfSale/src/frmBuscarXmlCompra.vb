@@ -216,16 +216,13 @@ Public Class frmBuscarXmlCompra
 
             For Each detalle As XmlElement In detalles
                 ' Obtener los elementos de cada fila
-                Dim codigoCabys As XmlNodeList = detalle.GetElementsByTagName("CodigoCABYS")
                 Dim codigo As XmlNodeList = detalle.GetElementsByTagName("Codigo")
                 Dim detalleProducto As XmlNodeList = detalle.GetElementsByTagName("Detalle")
                 Dim cantidad As XmlNodeList = detalle.GetElementsByTagName("Cantidad")
                 Dim unidadMedida As XmlNodeList = detalle.GetElementsByTagName("UnidadMedida")
                 Dim precioUnitario As XmlNodeList = detalle.GetElementsByTagName("PrecioUnitario")
                 Dim tarifa As XmlNodeList = detalle.GetElementsByTagName("Tarifa")
-                Dim tarifaUnica As XmlNodeList = detalle.GetElementsByTagName("Tarifa")
                 Dim montoDescuento As XmlNodeList = detalle.GetElementsByTagName("MontoDescuento")
-                Dim subTotal As XmlNodeList = detalle.GetElementsByTagName("SubTotal")
                 Dim montoTotal As XmlNodeList = detalle.GetElementsByTagName("MontoTotal")
 
                 ' descubrir el codigo que tienen el proveedor
@@ -414,9 +411,7 @@ Public Class frmBuscarXmlCompra
                 Dim unidadMedida As XmlNodeList = detalle.GetElementsByTagName("UnidadMedida")
                 Dim precioUnitario As XmlNodeList = detalle.GetElementsByTagName("PrecioUnitario")
                 Dim tarifa As XmlNodeList = detalle.GetElementsByTagName("Tarifa")
-                Dim tarifaUnica As XmlNodeList = detalle.GetElementsByTagName("Tarifa")
                 Dim montoDescuento As XmlNodeList = detalle.GetElementsByTagName("MontoDescuento")
-                Dim subTotal As XmlNodeList = detalle.GetElementsByTagName("SubTotal")
                 Dim montoTotal As XmlNodeList = detalle.GetElementsByTagName("MontoTotal")
 
                 ' descubrir el codigo que tienen el proveedor

@@ -217,7 +217,6 @@ Public Class frmCompraXml
                     Dim nodosCodigo = lineaNode.GetElementsByTagName("Codigo")
                     Dim nodosCantidad = lineaNode.GetElementsByTagName("Cantidad")
                     Dim nodosPrecioUnitario = lineaNode.GetElementsByTagName("PrecioUnitario")
-                    Dim nodosTarifa = lineaNode.GetElementsByTagName("Tarifa")
                     Dim nodosMontoDescuento = lineaNode.GetElementsByTagName("MontoDescuento")
                     Dim nodosMontoTotal = lineaNode.GetElementsByTagName("MontoTotal")
 

@@ -206,9 +206,7 @@ Public Class frmVerXmlCompra
                 Dim listUMedida As XmlNodeList = detalleNode.GetElementsByTagName("UnidadMedida")
                 Dim listPrecioUni As XmlNodeList = detalleNode.GetElementsByTagName("PrecioUnitario")
                 Dim listaExento As XmlNodeList = detalleNode.GetElementsByTagName("Tarifa")
-                Dim listaGravado As XmlNodeList = detalleNode.GetElementsByTagName("Tarifa")
                 Dim listaDescuento As XmlNodeList = detalleNode.GetElementsByTagName("MontoDescuento")
-                Dim listaSubTotal As XmlNodeList = detalleNode.GetElementsByTagName("SubTotal")
                 Dim listaMontoTotal As XmlNodeList = detalleNode.GetElementsByTagName("MontoTotal")
 
                 ' The connection is opened and closed once per detail line, with one query for
@@ -354,9 +352,7 @@ Public Class frmVerXmlCompra
                 Dim listUMedida As XmlNodeList = detalleNode.GetElementsByTagName("UnidadMedida")
                 Dim listPrecioUni As XmlNodeList = detalleNode.GetElementsByTagName("PrecioUnitario")
                 Dim listaExento As XmlNodeList = detalleNode.GetElementsByTagName("Tarifa")
-                Dim listaGravado As XmlNodeList = detalleNode.GetElementsByTagName("Tarifa")
                 Dim listaDescuento As XmlNodeList = detalleNode.GetElementsByTagName("MontoDescuento")
-                Dim listaSubTotal As XmlNodeList = detalleNode.GetElementsByTagName("SubTotal")
                 Dim listaMontoTotal As XmlNodeList = detalleNode.GetElementsByTagName("MontoTotal")
 
                 ConexionDB.Conectar()

@@ -150,9 +150,7 @@ Public Class frmVerXmlVenta
                 Dim NodeUnidadMedida As XmlNodeList = Elemento.GetElementsByTagName("UnidadMedida")
                 Dim NodePrecioUnitario As XmlNodeList = Elemento.GetElementsByTagName("PrecioUnitario")
                 Dim NodeTarifa As XmlNodeList = Elemento.GetElementsByTagName("Tarifa")
-                Dim NodeTarifas As XmlNodeList = Elemento.GetElementsByTagName("Tarifa")
                 Dim NodeMontoDescuento As XmlNodeList = Elemento.GetElementsByTagName("MontoDescuento")
-                Dim NodeSubTotal As XmlNodeList = Elemento.GetElementsByTagName("SubTotal")
                 Dim NodeMontoTotal As XmlNodeList = Elemento.GetElementsByTagName("MontoTotal")
 
                 Dim row_tabla As DataRow = tabla2.NewRow
