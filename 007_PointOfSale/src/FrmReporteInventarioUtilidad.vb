@@ -159,8 +159,8 @@ Public Class frmReporteInventarioUtilidad
             Dim sffactura As New StringFormat()
             sffactura.Alignment = StringAlignment.Center
 
-            Dim scute As New StringFormat()
-            scute.Alignment = StringAlignment.Near
+            Dim sfIzquierda As New StringFormat()
+            sfIzquierda.Alignment = StringAlignment.Near
 
             Dim FontHead As New Font("Arial", 15, FontStyle.Bold)
             FontHead.Dispose()
@@ -269,7 +269,7 @@ Public Class frmReporteInventarioUtilidad
             FontHead.Dispose()
             sf.Dispose()
             sffactura.Dispose()
-            scute.Dispose()
+            sfIzquierda.Dispose()
         Catch ex As Exception
             MessageBox.Show("ERROR: " & ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
