@@ -140,7 +140,7 @@ Public Class frmRevizarCabys
             Exit Sub
         End If
 
-        Dim misns As XmlNodeList
+        Dim nodosEmisor As XmlNodeList
         Dim dataTableXML As New DataTable
         dataTableXML.Columns.Add("Codigo Sistema")
         dataTableXML.Columns.Add("Cabys Proveedor")
@@ -154,9 +154,9 @@ Public Class frmRevizarCabys
             xmlDoc.Load(rutaArchivo)
 
             ' Obtener el nodo Emisor
-            misns = xmlDoc.GetElementsByTagName("Emisor")
-            If misns.Count > 0 Then
-                Dim emisorNode As XmlNode = misns(0)
+            nodosEmisor = xmlDoc.GetElementsByTagName("Emisor")
+            If nodosEmisor.Count > 0 Then
+                Dim emisorNode As XmlNode = nodosEmisor(0)
                 ' Obtener Nombre
                 If emisorNode("Nombre") IsNot Nothing Then
                     lblNombreProveedor.Text = emisorNode("Nombre").InnerText.Trim
@@ -293,7 +293,7 @@ Public Class frmRevizarCabys
             Exit Sub
         End If
 
-        Dim misns As XmlNodeList
+        Dim nodosEmisor As XmlNodeList
         Dim dataTableXML As New DataTable
         dataTableXML.Columns.Add("Codigo Sistema")
         dataTableXML.Columns.Add("Cabys Proveedor")
@@ -307,9 +307,9 @@ Public Class frmRevizarCabys
             xmlDoc.Load(rutaArchivo)
 
             ' Obtener el nodo Emisor
-            misns = xmlDoc.GetElementsByTagName("Emisor")
-            If misns.Count > 0 Then
-                Dim emisorNode As XmlNode = misns(0)
+            nodosEmisor = xmlDoc.GetElementsByTagName("Emisor")
+            If nodosEmisor.Count > 0 Then
+                Dim emisorNode As XmlNode = nodosEmisor(0)
                 ' Obtener Nombre
                 If emisorNode("Nombre") IsNot Nothing Then
                     lblNombreProveedor.Text = emisorNode("Nombre").InnerText.Trim
