@@ -246,7 +246,7 @@ Partial Public Class frmGestionTactil
 
     Public Sub AgregarLineaDetalle()
         Dim LineaDetalle As New clsFactura
-        Dim Factorio As Boolean
+        Dim EsCompleta As Boolean
 
         ' The price comes from the client's price tier. Any other tier text leaves
         ' LineaDetalle.Precio at its default.
@@ -283,10 +283,10 @@ Partial Public Class frmGestionTactil
 
         ' A quantity counts as whole only if its text has no ".". For example, 2.5 gives "2.5" and
         ' is treated as a fraction, while 3 gives "3".
-        Factorio = Not LineaDetalle.Cantidad.ToString(System.Globalization.CultureInfo.InvariantCulture).Contains(".")
+        EsCompleta = Not LineaDetalle.Cantidad.ToString(System.Globalization.CultureInfo.InvariantCulture).Contains(".")
 
         Try
-            If Factorio = False Then
+            If EsCompleta = False Then
                 ' Fractions are refused only for products measured in "Unid". Any other unit may
                 ' be sold in part.
                 If VariablesClases.Producto.UnidadMedida = "Unid" Then
