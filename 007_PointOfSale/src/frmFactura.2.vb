@@ -151,35 +151,35 @@ Partial Public Class frmFactura
             End If
         End If
 
-        Dim Factout As New clsFactura
+        Dim LineaDetalle As New clsFactura
         ' The line price comes from the client's price tier, not from the Pvp shown in txtPrecio.
-        ' An unmatched tier leaves Factout.Precio unassigned.
+        ' An unmatched tier leaves LineaDetalle.Precio unassigned.
         Select Case Cliente.Precio
             Case "Precio 1"
-                Factout.Precio = Producto.Precio1
+                LineaDetalle.Precio = Producto.Precio1
             Case "Precio 2"
-                Factout.Precio = Producto.Precio2
+                LineaDetalle.Precio = Producto.Precio2
             Case "Precio 3"
-                Factout.Precio = Producto.Precio3
+                LineaDetalle.Precio = Producto.Precio3
         End Select
-        Factout.Cantidad = CantidadProducto
-        Factout.Detalle = Producto.Detalle
-        Factout.IdProducto = Producto.Codigo
-        Factout.Impuesto = Producto.Tarifa
-        Factout.Descuento = 0
-        Factout.MontoDescuento = 0
+        LineaDetalle.Cantidad = CantidadProducto
+        LineaDetalle.Detalle = Producto.Detalle
+        LineaDetalle.IdProducto = Producto.Codigo
+        LineaDetalle.Impuesto = Producto.Tarifa
+        LineaDetalle.Descuento = 0
+        LineaDetalle.MontoDescuento = 0
         'valida que esta Producto este ACTIVO
         If Producto.Estado = 0 Then
             MessageBox.Show("Producto no está Activo...!!!", "Atención", MessageBoxButtons.OK)
             Exit Sub
         End If
         ' Valida que si el producto permite venderlo sin existencia
-        If Producto.Factsinexistencia = 0 AndAlso Factout.Cantidad > Producto.Existencia Then
+        If Producto.Factsinexistencia = 0 AndAlso LineaDetalle.Cantidad > Producto.Existencia Then
             MessageBox.Show("Producto no puede vender sin existencias...!!!", "Atención", MessageBoxButtons.OK)
             Exit Sub
         End If
         ' A quantity is whole when it has no fractional part: 2 is whole, 2.5 is not.
-        EsCompleta = (Factout.Cantidad = Math.Floor(Factout.Cantidad))
+        EsCompleta = (LineaDetalle.Cantidad = Math.Floor(LineaDetalle.Cantidad))
         Try
             If Not EsCompleta Then ' en caso de que No sea Completa
                 ' Only "Unid" blocks fractions; every other unit accepts them.
@@ -191,9 +191,9 @@ Partial Public Class frmFactura
             ' Price times quantity, before discount and tax: 3 × 2.50 = 7.50. The cell order below
             ' must match FormatoGrilla and the Cells(0) to Cells(7) reads in
             ' GuardarDetallesFactura.
-            Factout.SubTotal = (Factout.Precio * Factout.Cantidad)
-            dgvDatos.Rows.Add(Factout.IdProducto, Factout.Detalle, Factout.Cantidad, Factout.Precio,
-                              Factout.Descuento, Factout.Impuesto, Factout.MontoDescuento, Factout.SubTotal)
+            LineaDetalle.SubTotal = (LineaDetalle.Precio * LineaDetalle.Cantidad)
+            dgvDatos.Rows.Add(LineaDetalle.IdProducto, LineaDetalle.Detalle, LineaDetalle.Cantidad, LineaDetalle.Precio,
+                              LineaDetalle.Descuento, LineaDetalle.Impuesto, LineaDetalle.MontoDescuento, LineaDetalle.SubTotal)
         Catch ex As FormatException
             MessageBox.Show("Error de cantidad...!!!", "Atención", MessageBoxButtons.OK)
         End Try
