@@ -594,7 +594,7 @@ Public Class frmRegistroClientes
         If Exoneracion = True Then
 
             ' FECHA Y HORA
-            Dim dmYIndex As Integer
+            Dim indice As Integer
             ' Both pickers get the same stored value; dtpFecha shows its date part and dtpHora its
             ' time part. A value that does not convert leaves both pickers and cmbTarifa
             ' unchanged, because the tarifa line sits inside the same Try.
@@ -612,14 +612,14 @@ Public Class frmRegistroClientes
             ' CODIGO LEY, para esto es necesario que el codigo cargado sea un numero y quitando cero si tiene
 
             If TipoDocumentoEX = "99" Then
-                dmYIndex = 1 + 11 'Es 12
+                indice = 1 + 11 'Es 12
             Else
                 ' Elimina los ceros al principio si los hay, sin alterar el codigo guardado
-                If Integer.TryParse(TipoDocumentoEX.TrimStart("0"c), dmYIndex) Then
+                If Integer.TryParse(TipoDocumentoEX.TrimStart("0"c), indice) Then
 
                 Else
                     ' La cadena no es convertible a un número entero
-                    dmYIndex = -1 ' Valor predeterminado
+                    indice = -1 ' Valor predeterminado
                 End If
 
             End If
@@ -627,36 +627,36 @@ Public Class frmRegistroClientes
             ' "99" becomes 12 and selects index 11, the last of the twelve rows loaded by
             ' CargarExoneracion. Setting SelectedIndex runs cmbExoneracion_SelectedIndexChanged,
             ' which writes the same code back into TipoDocumentoEX and lblLey.
-            dmYIndex = dmYIndex - 1
+            indice = indice - 1
 
             ' A code that does not parse, or that points past the loaded rows, clears the
             ' selection. The handler then blanks lblLey but leaves TipoDocumentoEX holding the
             ' stored code.
-            If dmYIndex >= 0 AndAlso dmYIndex < cmbExoneracion.Items.Count Then
-                cmbExoneracion.SelectedIndex = dmYIndex
+            If indice >= 0 AndAlso indice < cmbExoneracion.Items.Count Then
+                cmbExoneracion.SelectedIndex = indice
             Else
                 ' Manejar el caso en que el valor no es válido
                 cmbExoneracion.SelectedIndex = -1
             End If
 
             If CodigoInstitucion = "99" Then
-                dmYIndex = 1 + 12 'Es 13
+                indice = 1 + 12 'Es 13
             Else
                 ' Elimina los ceros al principio si los hay, sin alterar el codigo guardado
-                If Integer.TryParse(CodigoInstitucion.TrimStart("0"c), dmYIndex) Then
+                If Integer.TryParse(CodigoInstitucion.TrimStart("0"c), indice) Then
 
                 Else
                     ' La cadena no es convertible a un número entero
-                    dmYIndex = -1 ' Valor predeterminado
+                    indice = -1 ' Valor predeterminado
                 End If
             End If
 
             ' Institutions use the same mapping. "05" selects index 4, and "99" becomes 13 and
             ' selects index 12, the last of the thirteen rows loaded by CargarInstitucion.
-            dmYIndex = dmYIndex - 1
+            indice = indice - 1
 
-            If dmYIndex >= 0 AndAlso dmYIndex < cmbInstitucion.Items.Count Then
-                cmbInstitucion.SelectedIndex = dmYIndex
+            If indice >= 0 AndAlso indice < cmbInstitucion.Items.Count Then
+                cmbInstitucion.SelectedIndex = indice
             Else
                 ' Manejar el caso en que el valor no es válido
                 cmbInstitucion.SelectedIndex = -1
