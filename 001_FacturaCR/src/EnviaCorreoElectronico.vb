@@ -12,7 +12,7 @@ Module EnviaCorreoElectronico
     ''' <summary>
     ''' Sends the signed XML, the Hacienda response and the PDF chosen by
     ''' RevisarDocumentoSinEmailAlCliente, then records the outcome in EnvioCorreo. The value is 3
-    ''' when the mail is sent and 2 when sending fails or the response file is missing.
+    ''' when the mail is sent and 2 when sending fails or one of the three files is missing.
     ''' </summary>
     Public Sub EnviarCorreoCliente()
         ' Any code other than "1", "2" or "3" leaves NombreDocumento unchanged.
@@ -43,9 +43,9 @@ Module EnviaCorreoElectronico
         VariablesClases.Email.Path2 = VariablesClases.Email.Path2 & "\" & VariablesClases.Email.xmlRespuestaEnviar.Trim & ".xml"
         VariablesClases.Email.Path3 = VariablesClases.Email.Path3 & "\" & VariablesClases.Email.pdfarchivoEnviar.Trim & ".pdf"
 
-        ' Only the response file is checked. The signed XML and the PDF are opened by the
-        ' Attachment constructors, which run before the Try.
-        If File.Exists(VariablesClases.Email.Path2) Then
+        ' All three files are checked here, because the Attachment constructors open them before
+        ' the Try.
+        If File.Exists(VariablesClases.Email.Path2) AndAlso File.Exists(VariablesClases.Email.Path1) AndAlso File.Exists(VariablesClases.Email.Path3) Then
 
             VariablesClases.Email.CorreoEnviado = 3
 

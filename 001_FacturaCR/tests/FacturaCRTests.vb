@@ -171,6 +171,24 @@ Public Class FacturaCRTests
     End Sub
 
     <Fact>
+    Public Sub EnviarCorreoCliente_ConRespuestaSinPdf_NoEnviaYMarcaDos()
+        SinDocumentos()
+        Dim clave = "50615122600310112345600100001010000009998100000000"
+        Ejecutar("INSERT INTO facturaelectronica (ConsecutivoInterno, TipoDocumento, ConsecutivoHacienda, ClaveHacienda, EnviadoHacienda, EstadoEnvio, RespuestaHacienda, EnvioCorreo) VALUES (9998, 1, @p0, @p1, @p2, @p3, @p3, 1)",
+                 "00100001010000009998", clave, "Correcto", "Aceptado")
+        File.WriteAllText(Path.Combine(Carpeta("Atv"), clave & "_respuesta.xml"), "<MensajeHacienda><Mensaje>1</Mensaje></MensajeHacienda>")
+        File.WriteAllText(Path.Combine(Carpeta("Atv"), clave & ".xml"), "<FacturaElectronica><Receptor><CorreoElectronico>cliente@correo.cr</CorreoElectronico></Receptor></FacturaElectronica>")
+        File.Delete(Path.Combine(Carpeta("Atv"), clave & ".pdf"))
+        Dim antes = Directory.GetFiles(CarpetaEnviados()).Length
+
+        RevisarDocumentoSinEmailAlCliente()
+        EnviarCorreoCliente()
+
+        Assert.Equal(2, CInt(Valor("SELECT EnvioCorreo FROM facturaelectronica")))
+        Assert.Equal(antes, Directory.GetFiles(CarpetaEnviados()).Length)
+    End Sub
+
+    <Fact>
     Public Sub RevisarDocumentoSinEnviarHacienda_SaltaLosYaEnviados()
         SinDocumentos()
         Dim enviado = NuevoDocumento(1)
