@@ -283,10 +283,11 @@ Module RevisorConsecutividad
             FechaDeFactura = FechaGlobal.ToString("yyyy-MM-dd HH:mm:ss")
 
             ' Insertar detalles
-            ConexionDB.Conectar()
             ' Details, the electronic record, the stock and the balance are each written on their
-            ' own connection, with no shared transaction. If a later step fails, the earlier
-            ' inserts stay. On the next run the document has detail rows, so it is skipped.
+            ' own connection, inside one transaction. If a later step fails, the earlier inserts
+            ' are rolled back, so the next run finds the document still missing.
+            Using Transaccion As New Transactions.TransactionScope()
+            ConexionDB.Conectar()
             For Each detalleRegistro In factura.DetalleServicio
                 Dim cmdDetalle As New MySqlCommand($"
                 INSERT INTO {TablaDetalle} 
@@ -397,6 +398,8 @@ Module RevisorConsecutividad
                     Desconectar()
                 End If
             End If
+            Transaccion.Complete()
+            End Using
 
         Catch ex As Exception
             WriteLine("Error al procesar el documento faltante: " & ex.Message)
