@@ -320,6 +320,9 @@ Public Class frmPagoFacturasCompra
         Abono.TotalPagado = TotalPagado
         Dim cmd As MySqlCommand
         Try
+            ' The abono rows, the status changes and the payment row are kept together: a failure
+            ' part way rolls back what was written before it.
+            Using Transaccion As New Transactions.TransactionScope()
             For i As Integer = 0 To ListView1.Items.Count - 1
                 If ListView1.Items(i).Checked Then
                     Abono.IdFactura = ListView1.Items(i).SubItems(0).Text
@@ -362,6 +365,8 @@ Public Class frmPagoFacturasCompra
             cmd.Parameters.AddWithValue("@Total", Abono.TotalPagado)
             cmd.ExecuteNonQuery()
             ConexionDB.Desconectar()
+            Transaccion.Complete()
+            End Using
             MessageBox.Show("Proceso realizado con exito : ")
         Catch ex As MySqlException
             MessageBox.Show("Error de Conexión a la Base de Datos: " + ex.Message)

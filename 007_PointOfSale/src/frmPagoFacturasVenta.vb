@@ -155,6 +155,9 @@ Public Class frmPagoFacturasVenta
         Abono.MedioPago = Me.cmbPago.Text
         Abono.TotalPagado = TotalPagado
         Try
+            ' The abono rows, the status changes and the payment row are kept together: a failure
+            ' part way rolls back what was written before it.
+            Using Transaccion As New Transactions.TransactionScope()
             Dim I As Integer
             For I = 0 To Me.ListView1.Items.Count - 1
 
@@ -209,6 +212,8 @@ Public Class frmPagoFacturasVenta
             Add.Parameters.AddWithValue("@Total", Abono.TotalPagado)
             Add.ExecuteNonQuery()
             ConexionDB.Desconectar()
+            Transaccion.Complete()
+            End Using
             MessageBox.Show("Proceso realizado con exito : ")
 
         Catch exsql As MySqlException
