@@ -345,6 +345,9 @@ Partial Public Class frmFactura
 
         ' Parte 2: Guardar los detalles de la factura y factura electrónica
         Try
+            ' The rows below are written in one transaction: an exception that reaches the Catch
+            ' rolls back those already written.
+            Using Transaccion As New Transactions.TransactionScope()
             ' Guardar factura principal
             GuardarFacturaPrincipal()
 
@@ -372,10 +375,11 @@ Partial Public Class frmFactura
 
             'Guarda Registro en KARDEX
             If String.IsNullOrEmpty(RespuestaH) Then GuardarKardex()
+            Transaccion.Complete()
+            End Using
 
         Catch ex As Exception
-            ' Steps already completed are not undone; this method opens no transaction, so earlier
-            ' inserts remain after a failure.
+            ' Leaving the Using without Complete rolls back the steps already done.
             MsgBox(PartError & "  " & ex.Message)
         Finally
             ' Runs on success and failure; the helper methods also connect and disconnect on their

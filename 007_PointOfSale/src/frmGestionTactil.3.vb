@@ -466,6 +466,9 @@ Partial Public Class frmGestionTactil
         SetTablaYDetalles(VariablesClases.Factura.TipoDocumento)
 
         Try
+            ' The rows below are written in one transaction: an exception that reaches the Catch
+            ' rolls back those already written.
+            Using Transaccion As New Transactions.TransactionScope()
             ' After this call, Consecutivo holds the id of the new header row. The header is saved
             ' before its details for that reason.
             GuardarFacturaPrincipal()
@@ -496,6 +499,8 @@ Partial Public Class frmGestionTactil
             If String.IsNullOrEmpty(Variables.RespuestaH) Then
                 GuardarKardex()
             End If
+            Transaccion.Complete()
+            End Using
 
 
         Catch ex As Exception

@@ -385,7 +385,8 @@ Partial Public Class frmRestaurante
 
             ' GuardarFacturaPrincipal must run first, because it sets Factura.Consecutivo, which
             ' the detail rows and FacturaElectronica use. An exception stops the sequence at that
-            ' step, and rows already inserted are not rolled back by this method.
+            ' step, and the transaction rolls back the rows already inserted.
+            Using Transaccion As New Transactions.TransactionScope()
             GuardarFacturaPrincipal()
             CrearJson()
             Funciones.VerificarConsecutivo()
@@ -411,6 +412,8 @@ Partial Public Class frmRestaurante
             If String.IsNullOrEmpty(Variables.RespuestaH) Then
                 GuardarKardex()
             End If
+            Transaccion.Complete()
+            End Using
 
             ' This sets Estado 0 on both the order (temp) and the table, then redraws the table
             ' buttons.
