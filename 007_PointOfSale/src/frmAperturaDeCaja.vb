@@ -164,12 +164,14 @@ Public Class frmAperturaDeCaja
         ' Verificar que los totales sean numéricos
         If Not IsNumeric(txtTotal.Text) Then
             MessageBox.Show("Monto no es numérico...!!!", "Atención", MessageBoxButtons.OK)
+            btnSumar.Enabled = True
             Exit Sub
         End If
 
         ' Validación: Verificar que la caja seleccionada sea la correcta
         If cmbCaja.SelectedValue <> Terminal.Id Then
             MessageBox.Show("Caja no corresponde...!!!", "Atención", MessageBoxButtons.OK)
+            btnSumar.Enabled = True
             Exit Sub
         End If
 
@@ -253,8 +255,10 @@ Public Class frmAperturaDeCaja
 
         Catch ex As MySqlException
             MessageBox.Show("Error al guardar los datos: " & ex.Message, "Atención", MessageBoxButtons.OK)
+            btnSumar.Enabled = True
         Catch ex As Exception
             MessageBox.Show("Error inesperado: " & ex.Message, "Atención", MessageBoxButtons.OK)
+            btnSumar.Enabled = True
         End Try
 
     End Sub

@@ -393,11 +393,12 @@ Public Class frmCierreDeCaja
     ''' </summary>
     Private Sub btnGuardar_Click(sender As Object, e As EventArgs) Handles btnGuardar.Click
         btnSumar.Enabled = False
-        ' Both buttons stay disabled after this handler returns, whatever the outcome.
+        ' Both buttons stay disabled after a save. A failure turns Sumar back on.
         btnGuardar.Enabled = False
         BuscarUltimoCierreAbierto()
         If VariablesClases.Arqueo.EstadoCaja <> "ABIERTA" Then
             MessageBox.Show("No se encontró una caja abierta para esta terminal.")
+            btnSumar.Enabled = True
             Exit Sub
         End If
 
@@ -406,6 +407,7 @@ Public Class frmCierreDeCaja
         BuscarTiquetesCobradas()
         BuscarNotaCreditoCobradas()
         If ErrorEnDocumentos Then
+            btnSumar.Enabled = True
             Exit Sub
         End If
         Dim estadoCierre As String = "CERRADA"
@@ -459,11 +461,13 @@ Public Class frmCierreDeCaja
                 MessageBox.Show("Datos incluidos con éxito")
             Catch ex As Exception
                 MessageBox.Show("Error al guardar los datos: " & ex.Message)
+                btnSumar.Enabled = True
             Finally
                 ConexionDB.Desconectar()
             End Try
         Else
             MessageBox.Show("Existen campos básicos en blanco o el monto es inválido.")
+            btnSumar.Enabled = True
         End If
     End Sub
 

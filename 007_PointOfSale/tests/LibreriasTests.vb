@@ -210,6 +210,21 @@ Public Class LibreriasTests
     End Sub
 
     <Fact>
+    Public Sub AperturaDeCaja_GuardarConOtraCaja_AvisaYDejaSumarDeNuevo()
+        Ejecutar("INSERT INTO terminales (Nombre) SELECT 'CAJA 1' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM terminales)")
+        VariablesClases.Terminal = New clsTerminales With {.Id = 0}
+        Using d As New Dialogs
+            Dim f = Abrir(Of frmAperturaDeCaja)()
+            LlenarCaja({f.TextBox1, f.TextBox2, f.TextBox3, f.TextBox4, f.TextBox5, f.TextBox6, f.TextBox7,
+                        f.TextBox8, f.TextBox9, f.TextBox10, f.TextBox11, f.TextBox12, f.TextBox13}, f.txtTotal)
+            f.btnSumar.PerformClick()
+            f.btnGuardar.PerformClick()
+            Assert.Contains("Caja no corresponde...!!!", d.Textos)
+            Assert.True(f.btnSumar.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CierreDeCaja_Imprimir_SacaLaBoletaDeCierre()
         Ejecutar("INSERT INTO terminales (Nombre) SELECT 'CAJA 1' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM terminales)")
         VariablesClases.Terminal = New clsTerminales With {.ImpPtoVenta = Impresora}
