@@ -143,6 +143,7 @@ Public Class frmCierreDeCaja
     Private Sub BuscarFacturasCobradas()
         TotalFacturasContado = 0
         TotalFacturaCredito = 0
+        TotalFacturaEfectivo = 0
         TotalFacturaTarjeta = 0
         TotalFacturaCheque = 0
         TotalFacturaTransferencia = 0
@@ -286,6 +287,7 @@ Public Class frmCierreDeCaja
     Private Sub BuscarTiquetesCobradas()
         TotalTiqueteContado = 0
         TotalTiqueteCredito = 0
+        TotalTiqueteEfectivo = 0
         TotalTiqueteTarjeta = 0
         TotalTiqueteCheque = 0
         TotalTiqueteTransferencia = 0
@@ -415,9 +417,9 @@ Public Class frmCierreDeCaja
         ' own.
         FechaCierre = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss")
         HoraCierre = DateTime.Now.ToShortTimeString
-        ' EfectivoVenta is built from the Contado totals, the same sum as VentaContado, not from
-        ' the Efectivo payment-method totals.
-        EfectivoVenta = Val(TotalFacturasContado) + Val(TotalTiqueteContado)
+        ' EfectivoVenta is built from the Efectivo payment-method totals, not from the Contado
+        ' totals.
+        EfectivoVenta = Val(TotalFacturaEfectivo) + Val(TotalTiqueteEfectivo)
         VentaTarjeta = Val(TotalFacturaTarjeta) + Val(TotalTiqueteTarjeta)
         VentaContado = Val(TotalFacturasContado) + Val(TotalTiqueteContado)
         VentaCredito = Val(TotalFacturaCredito) + Val(TotalTiqueteCredito)

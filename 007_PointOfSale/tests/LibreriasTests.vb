@@ -241,6 +241,32 @@ Public Class LibreriasTests
     End Sub
 
     <Fact>
+    Public Sub CierreDeCaja_Guardar_EfectivoVentaSoloSumaLoCobradoEnEfectivo()
+        Dim idCaja = CInt(Escalar("INSERT INTO terminales (Nombre) VALUES (@p0); SELECT LAST_INSERT_ID()", Marca))
+        Ejecutar("INSERT INTO arqueocajas (EstadoCaja, IdCaja, IdCajero, FechaInicio) VALUES ('ABIERTA', @p0, 1, @p1)", idCaja, Date.Now.AddHours(-1))
+        Ejecutar("INSERT INTO factura (IdCliente, IdCaja, Fecha, MedioPago, Condicion, Total) VALUES (1, @p0, @p1, 'Efectivo', 'Contado', 100)", idCaja, Date.Now.AddMinutes(-1))
+        Ejecutar("INSERT INTO tiquete (IdCliente, IdCaja, Fecha, MedioPago, Condicion, Total) VALUES (1, @p0, @p1, 'Tarjeta', 'Contado', 250)", idCaja, Date.Now.AddMinutes(-1))
+        VariablesClases.Terminal = New clsTerminales With {.Id = idCaja}
+        Using d As New Dialogs
+            Dim f = Abrir(Of frmCierreDeCaja)()
+            LlenarCaja({f.TextBox1, f.TextBox2, f.TextBox3, f.TextBox4, f.TextBox5, f.TextBox6, f.TextBox7,
+                        f.TextBox8, f.TextBox9, f.TextBox10, f.TextBox11, f.TextBox12, f.TextBox13}, f.txtTotal)
+            f.TextBox1.Text = "-100.00"
+            f.btnSumar.PerformClick()
+            f.btnGuardar.PerformClick()
+            f.TextBox1.Text = "1.00"
+            f.btnSumar.PerformClick()
+            f.btnGuardar.PerformClick()
+            Assert.Contains("Datos incluidos con éxito", d.Textos)
+        End Using
+        Assert.Equal(100.0, CDbl(Escalar("SELECT EfectivoVenta FROM arqueocajas WHERE IdCaja = @p0", idCaja)))
+        Ejecutar("DELETE FROM factura WHERE IdCaja = @p0", idCaja)
+        Ejecutar("DELETE FROM tiquete WHERE IdCaja = @p0", idCaja)
+        Ejecutar("DELETE FROM arqueocajas WHERE IdCaja = @p0", idCaja)
+        Ejecutar("DELETE FROM terminales WHERE Id = @p0", idCaja)
+    End Sub
+
+    <Fact>
     Public Sub ExportarProductos_EscribeEncabezadosYFilas()
         Ejecutar("INSERT INTO productos (Codigo, Detalle, Pvp) VALUES (@p0, 'FRIJOL, ROJO', 2500)", Marca)
         Using d As New Dialogs
