@@ -226,10 +226,8 @@ Public Class frmVerXmlCompra
                 Dim myreader As MySqlDataReader = mycommand.ExecuteReader
 
                 If myreader.Read Then
-                    ' The column read is the one matched in WHERE, so this equals
-                    ' codigoXmlProveedor when a mapping exists for this supplier and is empty
-                    ' otherwise.
-                    codigoInterno = myreader("CodigoProveedor").ToString
+                    ' CodigoAlmacen is the internal product code mapped to this supplier's code.
+                    codigoInterno = myreader("CodigoAlmacen").ToString
                 Else
                     ' Cleared on a miss so a previous line's match never carries into this row.
                     codigoInterno = ""
