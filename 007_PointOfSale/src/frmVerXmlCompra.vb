@@ -368,7 +368,7 @@ Public Class frmVerXmlCompra
                 Dim myreader As MySqlDataReader = mycommand.ExecuteReader
 
                 If myreader.Read Then
-                    codigoInterno = myreader("CodigoProveedor").ToString
+                    codigoInterno = myreader("CodigoAlmacen").ToString
                 Else
                     codigoInterno = ""
                 End If

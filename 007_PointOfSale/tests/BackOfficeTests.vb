@@ -611,6 +611,39 @@ Public Class BackOfficeTests
     End Sub
 
     <Fact>
+    Public Sub VerXmlCompra_CodigoConEquivalencia_MuestraElCodigoDelAlmacen()
+        Preparar("1")
+        Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial, Cedula) VALUES ('OFICINA PROVEEDOR VER', 'CEDULAVERXML')")
+        Ejecutar("INSERT INTO codigoproveedor (IdProveedor, CodigoProveedor, CodigoAlmacen) VALUES (@p0, 'PV', 'OFICINA-V')", idProv)
+        Dim xml = Path.Combine(Application.StartupPath, "Email", "oficinaver.xml")
+        Directory.CreateDirectory(Path.GetDirectoryName(xml))
+        For Each cabys In {"<Codigo>1</Codigo>", "<CodigoCABYS>1</CodigoCABYS>"} ' versiones 4.3 y 4.4
+            File.WriteAllText(xml, "<FacturaElectronica xmlns=""https://cdn.comprobanteselectronicos.go.cr/xml-schemas/v" & If(cabys.Contains("CABYS"), "4.4", "4.3") & "/facturaElectronica"">" &
+                "<Clave>CLAVEVERXML</Clave><NumeroConsecutivo>1</NumeroConsecutivo><Emisor><Nombre>OFICINA</Nombre><Identificacion><Tipo>02</Tipo><Numero>CEDULAVERXML</Numero></Identificacion></Emisor>" &
+                "<DetalleServicio><LineaDetalle>" & cabys & "<CodigoComercial><Tipo>01</Tipo><Codigo>PV</Codigo></CodigoComercial><Cantidad>1</Cantidad><UnidadMedida>Unid</UnidadMedida>" &
+                "<Detalle>OFICINA</Detalle><PrecioUnitario>100</PrecioUnitario><MontoTotal>100</MontoTotal></LineaDetalle></DetalleServicio><ResumenFactura><TotalVenta>100</TotalVenta>" &
+                "<TotalGravado>100</TotalGravado><TotalImpuesto>0</TotalImpuesto><TotalComprobante>100</TotalComprobante></ResumenFactura></FacturaElectronica>")
+            Using d As New Dialogs
+                Dim l = Mostrar(CType(Forms.frmListaXmlCompra, frmListaXmlCompra))
+                l.rdbVerTodos.Checked = True
+                l.cmdBuscarFacturas.PerformClick()
+                While Not l.cmdBuscarFacturas.Enabled
+                    Application.DoEvents()
+                End While
+                Elegir(l.dvgLista, "CLAVEVERXML")
+                CType(l.Controls.Find("cmdVerXml", True)(0), Button).PerformClick()
+                Dim f As frmVerXmlCompra = Forms.frmVerXmlCompra
+                Assert.Empty(d.Textos)
+                Assert.Equal("OFICINA-V", f.dvgLista.Item(9, 0).Value)
+                f.Close()
+            End Using
+        Next
+        File.Delete(xml)
+        Ejecutar("DELETE FROM codigoproveedor WHERE IdProveedor = @p0", idProv)
+        Ejecutar("DELETE FROM proveedores WHERE Id = @p0", idProv)
+    End Sub
+
+    <Fact>
     Public Sub ReporteFacturaElectronica_DocumentoSinRespuesta_SeLista()
         Preparar("1")
         Dim id = Insertar("INSERT INTO factura (IdCliente, Fecha, Condicion, Total) VALUES (1, NOW(), 'Contado', 1130)")
