@@ -108,7 +108,7 @@ Public Class frmEditarLineaCompraXml
         dblPrecioVenta3 = Val(dblCostoDescontado) + ((Val(dblCostoDescontado) * dblUtilidad3) / 100)
 
         dblImporte = Val(dblCantidad * dblPrecioCosto)
-        dblTotalDescuentoLinea = (Val(dblImporte) * Val(dblDescuento)) / 100
+        dblTotalDescuentoLinea = Val(dblDescuento)
 
         txtPrecioCosto.Text = Format(dblPrecioCosto, "#,###,##0.000")
         txtPrecio1.Text = Format(dblPrecioVenta1, "#,###,##0.000")
@@ -124,7 +124,7 @@ Public Class frmEditarLineaCompraXml
     ''' <summary>
     ''' Recalculates every derived value from the quantity, cost, discount and margin controls.
     ''' Example: quantity 10, discount 5, cost 20 and margin 30 give a per-unit discounted cost of
-    ''' 19.5, a price of 25.35, an amount of 200 and a discount total of 10.
+    ''' 19.5, a price of 25.35, an amount of 200 and a discount total of 5.
     ''' </summary>
     Private Sub EditarLinea()
 
@@ -174,8 +174,8 @@ Public Class frmEditarLineaCompraXml
 
         ' Cálculo de importe y total descuento
         dblImporte = dblCantidad * dblPrecioCosto
-        ' Here the same discount value is applied as a percentage of the amount, not per unit.
-        dblTotalDescuentoLinea = (dblImporte * dblDescuento) / 100
+        ' The discount is the line's total amount, the same value spread per unit above.
+        dblTotalDescuentoLinea = dblDescuento
 
         ' Actualización de los controles de texto
         txtPrecioCosto.Text = Format(dblPrecioCosto, "#,###,##0.000")
