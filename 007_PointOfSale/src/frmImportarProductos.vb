@@ -92,6 +92,7 @@ Public Class frmImportarProductos
 
                 tabla.DataSource = ds
                 tabla.DataMember = "MyData"
+                MsgBox("Se ha cargado la importacion correctamente", MsgBoxStyle.Information, "Importado con exito")
             Catch ex As Exception
                 MsgBox("Inserte un nombre valido de la Hoja que desea importar", MsgBoxStyle.Information, "Informacion")
             Finally
@@ -99,7 +100,6 @@ Public Class frmImportarProductos
             End Try
 
         End If
-        MsgBox("Se ha cargado la importacion correctamente", MsgBoxStyle.Information, "Importado con exito")
     End Sub
 
     ''' <summary>

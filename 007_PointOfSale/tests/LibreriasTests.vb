@@ -360,4 +360,20 @@ Public Class LibreriasTests
         Assert.Equal(1130.0, CDbl(Escalar("SELECT Pvp FROM productos WHERE Codigo = @p0", Marca)))
         Ejecutar("DELETE FROM productos WHERE Codigo = @p0", Marca)
     End Sub
+
+    <Fact>
+    Public Sub ImportarProductos_CargarExcelCancelado_NoDiceQueSeCargo()
+        Using d As New Dialogs, cancelar As New Timer With {.Interval = 50}
+            Dim f = Abrir(Of frmImportarProductos)()
+            ' Cierra el dialogo de archivo con Cancelar antes de que se elija uno.
+            AddHandler cancelar.Tick, Sub()
+                                          For Each dialogo In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "DialogForm").ToList()
+                                              dialogo.DialogResult = DialogResult.Cancel
+                                          Next
+                                      End Sub
+            cancelar.Start()
+            f.cmdCargarExel.PerformClick()
+            Assert.DoesNotContain("Se ha cargado la importacion correctamente", d.Textos)
+        End Using
+    End Sub
 End Class
