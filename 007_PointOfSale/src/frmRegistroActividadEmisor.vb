@@ -129,7 +129,7 @@ Public Class frmRegistroActividadEmisor
             txtNombre.Text = (Convert.ToString(dvgDatos.CurrentRow.Cells(2).Value))
         End If
     End Sub
-    Private Sub txtNombre_TextChanged(sender As Object, e As EventArgs) Handles txtNombre.TextChanged
+    Private Sub txtBuscar_TextChanged(sender As Object, e As EventArgs) Handles txtBuscar.TextChanged
         Call ConexionDB.Conectar()
         ' Backslashes are doubled before quotes so the text stays inside the quoted MySQL literal;
         ' the trailing % makes it a prefix match.

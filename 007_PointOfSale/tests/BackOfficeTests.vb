@@ -64,6 +64,26 @@ Public Class BackOfficeTests
     End Sub
 
     <Fact>
+    Public Sub RegistroActividadEmisor_Buscar_ListaSoloLasQueEmpiezanAsi()
+        Preparar("1")
+        Dim marca = "OFICINA ACTIVIDAD " & Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
+        Using d As New Dialogs
+            Dim f = Mostrar(CType(Forms.frmRegistroActividadEmisor, frmRegistroActividadEmisor))
+            For Each nombre In {marca & " UNO", marca & " DOS"}
+                f.btnNuevo.PerformClick()
+                f.txtCodigo.Text = "OFICINA"
+                f.txtNombre.Text = nombre
+                f.btnGuardar.PerformClick()
+            Next
+            f.txtBuscar.Text = marca & " U"
+            Assert.Equal(1, f.dvgDatos.RowCount)
+            Assert.Equal(marca & " UNO", f.dvgDatos.Item(2, 0).Value)
+            Assert.Empty(d.Textos)
+        End Using
+        Ejecutar("DELETE FROM actividadesemisor WHERE Descripcion LIKE @p0", marca & "%")
+    End Sub
+
+    <Fact>
     Public Sub AjusteInventario_ProductoDeLaLista_AjustaExistencia_YSeVeEnElKardex()
         Preparar("1")
         Producto("OFICINA-AJ", "OFICINA AJUSTE", 10, 500)
