@@ -125,8 +125,8 @@ Public Class frmEtiquetaXcompra
         If txtAlturaCodBar.Text = String.Empty Then
             altura = 50
         Else
-            ' Text that is not a whole number makes Convert.ToInt32 throw.
-            altura = Convert.ToInt32(txtAlturaCodBar.Text)
+            ' Text that is not a whole number falls back to the same height as an empty box.
+            If Not Integer.TryParse(txtAlturaCodBar.Text, altura) Then altura = 50
         End If
 
         Dim barcode As BarcodeDraw = BarcodeDrawFactory.Code128WithChecksum

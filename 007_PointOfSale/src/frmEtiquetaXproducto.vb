@@ -160,7 +160,7 @@ Public Class frmEtiquetaXproducto
         If txtAlturaCodBar.Text = String.Empty Then
             AlturaBarras = 50
         Else
-            AlturaBarras = Convert.ToInt32(txtAlturaCodBar.Text)
+            If Not Integer.TryParse(txtAlturaCodBar.Text, AlturaBarras) Then AlturaBarras = 50
         End If
 
         Dim barDraw = BarcodeDrawFactory.Code128WithChecksum

@@ -161,6 +161,23 @@ Public Class LibreriasTests
     End Sub
 
     <Fact>
+    Public Sub EtiquetaXproducto_AlturaNoNumerica_DibujaElCodigoConAlturaDe50()
+        Ejecutar("INSERT INTO productos (Codigo, Detalle, Pvp) VALUES (@p0, 'ARROZ 1KG', 1500)", Marca)
+        File.WriteAllLines(Path.Combine(Carpeta, "valores.txt"), {"40", "10", "10", "250", "100", "5", "8", "1"})
+        Using d As New Dialogs
+            Dim f = Abrir(Of frmEtiquetaXproducto)()
+            f.txtAlturaCodBar.Text = "abc"
+            f.txtCantidad.Text = "0"
+            f.txtCodigo.Text = Marca
+            Enter(f.txtCodigo)
+            Assert.Equal(50, f.picCodBar.Image.Height)
+            Assert.Equal(Marca, Leer(f.picCodBar.Image))
+            Assert.Empty(d.Textos)
+        End Using
+        Ejecutar("DELETE FROM productos WHERE Codigo = @p0", Marca)
+    End Sub
+
+    <Fact>
     Public Sub Factura_PrintTiquete_ImprimeElQrDeLaClave()
         Dim clave = "50614122600310112345600100001040000000123199999999"
         Variables.Clave = clave
