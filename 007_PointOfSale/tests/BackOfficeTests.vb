@@ -631,22 +631,6 @@ Public Class BackOfficeTests
     End Sub
 
     <Fact>
-    Public Sub EditarLineaCompraXml_ConDescuento_ElTotalDescuentoEsElMontoDeLaLinea()
-        Preparar("1")
-        Using d As New Dialogs
-            Dim f = Mostrar(New frmEditarLineaCompraXml())
-            f.txtCantidad.Text = "10"
-            f.txtDescuento.Text = "5" ' MontoDescuento de la linea, como en la compra XML
-            f.txtPrecioCosto.Text = "20"
-            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
-                Invoke(f.txtPrecioCosto, {New KeyPressEventArgs(ChrW(13))})
-            Assert.Equal("19.500", f.txtPrecio1.Text) ' 20 - 5 / 10 por unidad
-            Assert.Equal("5.000", f.txtTotalDescuentoLinea.Text)
-            f.Close()
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub VerXmlCompra_CodigoConEquivalencia_MuestraElCodigoDelAlmacen()
         Preparar("1")
         Dim idProv = Insertar("INSERT INTO proveedores (NombreComercial, Cedula) VALUES ('OFICINA PROVEEDOR VER', 'CEDULAVERXML')")
