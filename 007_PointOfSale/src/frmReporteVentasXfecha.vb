@@ -59,8 +59,9 @@ Public Class frmReporteVentasXfecha
             ' columns.
             Call FormatoGrilla()
         Catch ex As Exception
-            ' Query errors are swallowed; the grid keeps whatever it showed before.
+            ' Query errors are shown; the grid keeps whatever it showed before.
             Desconectar()
+            MessageBox.Show("ERROR: " + ex.Message, "Administrador", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' Runs on both paths, so after a failed search the total reflects the grid's previous
         ' rows.

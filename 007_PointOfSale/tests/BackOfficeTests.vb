@@ -721,6 +721,24 @@ Public Class BackOfficeTests
     End Sub
 
     <Fact>
+    Public Sub ReporteVentasXfecha_ConsultaFallida_MuestraElError()
+        Preparar("1")
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesVentas).btnVentasXfecha.PerformClick()
+            Dim r As frmReporteVentasXfecha = Forms.frmReporteVentasXfecha
+            ' En una lambda: Mono inicia ConexionDB al compilar el metodo que lo nombra, antes de Preparar.
+            Dim fijar As Action(Of String) = Sub(c) ConexionDB.CadenaConexion = c
+            Try
+                fijar(Pos.Cadena.Replace("Database=" & Pos.BaseDatos, "Database=pos_inexistente"))
+                r.cmdBuscar.PerformClick()
+            Finally
+                fijar(Pos.Cadena)
+            End Try
+            Assert.Contains(d.Textos, Function(t) t.StartsWith("ERROR: "))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ReporteComprasXiva_CompraDeMadrugada_SumaSuImpuesto()
         Preparar("1")
         Producto("OFICINA-IVA", "OFICINA COMPRA IVA", 0, 1000)
