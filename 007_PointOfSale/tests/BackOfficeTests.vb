@@ -721,6 +721,32 @@ Public Class BackOfficeTests
     End Sub
 
     <Fact>
+    Public Sub ReporteVentasXfecha_ImprimirDesdeLaVistaPrevia_ImprimeLasVentas()
+        Preparar("1")
+        Dim idCliente = Insertar("INSERT INTO clientes (NombreComercial) VALUES ('OFICINA CLIENTE IMPRESO')")
+        Dim dia As New Date(2014, 6, 7)
+        Ejecutar("INSERT INTO tiquete (IdCliente, Fecha, MedioPago, Condicion, Total) VALUES (@p0, @p1, 'Efectivo', 'Contado', 300)", idCliente, dia.AddHours(10))
+        Dim antes = LibreriasTests.PdfsAntes()
+        Using d As New Dialogs
+            Mostrar(Forms.frmMenuReportesVentas).btnVentasXfecha.PerformClick()
+            Dim r As frmReporteVentasXfecha = Forms.frmReporteVentasXfecha
+            r.datInicio.Value = dia
+            r.datFinal.Value = dia
+            r.cmdBuscar.PerformClick()
+            ' La vista previa dibuja las paginas; su boton de imprimir manda el mismo documento a la impresora.
+            r.PrintReporte.PrintController = New Drawing.Printing.PreviewPrintController
+            r.PrintReporte.Print()
+            r.PrintReporte.PrintController = New Drawing.Printing.StandardPrintController
+            r.PrintReporte.PrinterSettings.PrinterName = "PDF"
+            r.PrintReporte.Print()
+            Assert.Empty(d.Textos)
+        End Using
+        Assert.NotNull(LibreriasTests.TextoImpreso(antes, "OFICINA CLIENTE IMPRESO"))
+        Ejecutar("DELETE FROM tiquete WHERE IdCliente = @p0", idCliente)
+        Ejecutar("DELETE FROM clientes WHERE Id = @p0", idCliente)
+    End Sub
+
+    <Fact>
     Public Sub ReporteVentasXfecha_ConsultaFallida_MuestraElError()
         Preparar("1")
         Using d As New Dialogs
