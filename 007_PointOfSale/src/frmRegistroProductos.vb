@@ -856,12 +856,12 @@ Public Class frmRegistroProductos
                     Using comandoVerificar As New MySqlCommand(sqlVerificar, Conexion)
                         Dim valorFaltanteConCeros As String
                         ' The D format sets the minimum total digits, not the count of zeros. With
-                        ' an input of 4, cadena is "D4" and 3 becomes "0003". Padding applies only
-                        ' up to 9999, so with "D8" 9999 gives "00009999" but 10000 gives "10000".
+                        ' an input of 4, cadena is "D4" and 3 becomes "0003". It never truncates, so
+                        ' with "D4" 10000 stays "10000" and with "D8" it gives "00010000".
                         If cedFaltante <= 9999 Then
                             valorFaltanteConCeros = cedFaltante.ToString(cadena)
                         Else
-                            valorFaltanteConCeros = cedFaltante.ToString()
+                            valorFaltanteConCeros = cedFaltante.ToString(cadena)
                         End If
                         comandoVerificar.Parameters.AddWithValue("@codigo", valorFaltanteConCeros)
                         Dim resultado As Integer = Convert.ToInt32(comandoVerificar.ExecuteScalar())
@@ -888,7 +888,7 @@ Public Class frmRegistroProductos
                     If ultimoNumero <= 9999 Then
                         sequenceContinue = ultimoNumero.ToString(cadena)
                     Else
-                        sequenceContinue = ultimoNumero.ToString()
+                        sequenceContinue = ultimoNumero.ToString(cadena)
                     End If
                 Else
                     ' With no numeric codes the suggestion is always "0000", whatever width was

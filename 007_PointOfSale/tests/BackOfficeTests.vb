@@ -287,6 +287,29 @@ Public Class BackOfficeTests
     End Sub
 
     <Fact>
+    Public Sub RegistroProductos_SecuenciaDeOchoDigitos_ReportaElHuecoConCeros()
+        Preparar("1")
+        ' Las demas pruebas no usan codigos numericos, asi que la secuencia es solo la de estos tres.
+        For Each codigo In {"00009999", "00010000", "00010002"}
+            Producto(codigo, "OFICINA SECUENCIA", 1, 1)
+        Next
+        Using d As New Dialogs, reloj As New Timer With {.Interval = 50}
+            ' El InputBox de Mono es un Form simple con su caja de texto y el boton OK.
+            AddHandler reloj.Tick, Sub()
+                                       Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType() Is GetType(Form) AndAlso x.Visible)
+                                       If f Is Nothing Then Return
+                                       reloj.Stop()
+                                       f.Controls.OfType(Of TextBox).Single().Text = "8"
+                                       f.AcceptButton.PerformClick()
+                                   End Sub
+            reloj.Start()
+            Mostrar(CType(Forms.frmRegistroProductos, frmRegistroProductos)).btnVerificarSecuencia.PerformClick()
+            Assert.Contains("Se encontró un código faltante en la secuencia: 00010001", d.Textos)
+        End Using
+        Ejecutar("DELETE FROM productos WHERE Detalle = 'OFICINA SECUENCIA'")
+    End Sub
+
+    <Fact>
     Public Sub ReporteVentasXcliente_DesdeListaClientes_ListaSoloSusFacturas()
         Preparar("1")
         Dim idCli = Insertar("INSERT INTO clientes (NombreComercial) VALUES ('OFICINA CLIENTE REPORTE')")
