@@ -154,13 +154,14 @@ Public Class FacturaCRTests
         Return Path.Combine(If(Environment.GetEnvironmentVariable("MAIL_ROOT"), "/var/mail-standin"), "sent")
     End Function
 
-    <Fact>
-    Public Sub EnviarCorreoCliente_SinRespuestaDeHacienda_NoEnviaYMarcaDos()
+    ' Un documento aceptado con correo pendiente: archivos(clave) deja sus archivos en Atv, a los que les falta alguno.
+    Private Sub NoEnviaYMarcaDos(consecutivo As Integer, archivos As Action(Of String))
         SinDocumentos()
-        Dim clave = "50615122600310112345600100001010000009999100000000"
-        Ejecutar("INSERT INTO facturaelectronica (ConsecutivoInterno, TipoDocumento, ConsecutivoHacienda, ClaveHacienda, EnviadoHacienda, EstadoEnvio, RespuestaHacienda, EnvioCorreo) VALUES (9999, 1, @p0, @p1, @p2, @p3, @p3, 1)",
-                 "00100001010000009999", clave, "Correcto", "Aceptado")
-        File.Delete(Path.Combine(Carpeta("Atv"), clave & "_respuesta.xml"))
+        Dim numero = "0010000101" & consecutivo.ToString("D10")
+        Dim clave = "506151226003101123456" & numero & "100000000"
+        Ejecutar("INSERT INTO facturaelectronica (ConsecutivoInterno, TipoDocumento, ConsecutivoHacienda, ClaveHacienda, EnviadoHacienda, EstadoEnvio, RespuestaHacienda, EnvioCorreo) VALUES (@p4, 1, @p0, @p1, @p2, @p3, @p3, 1)",
+                 numero, clave, "Correcto", "Aceptado", consecutivo)
+        archivos(clave)
         Dim antes = Directory.GetFiles(CarpetaEnviados()).Length
 
         RevisarDocumentoSinEmailAlCliente()
@@ -171,21 +172,17 @@ Public Class FacturaCRTests
     End Sub
 
     <Fact>
+    Public Sub EnviarCorreoCliente_SinRespuestaDeHacienda_NoEnviaYMarcaDos()
+        NoEnviaYMarcaDos(9999, Sub(clave) File.Delete(Path.Combine(Carpeta("Atv"), clave & "_respuesta.xml")))
+    End Sub
+
+    <Fact>
     Public Sub EnviarCorreoCliente_ConRespuestaSinPdf_NoEnviaYMarcaDos()
-        SinDocumentos()
-        Dim clave = "50615122600310112345600100001010000009998100000000"
-        Ejecutar("INSERT INTO facturaelectronica (ConsecutivoInterno, TipoDocumento, ConsecutivoHacienda, ClaveHacienda, EnviadoHacienda, EstadoEnvio, RespuestaHacienda, EnvioCorreo) VALUES (9998, 1, @p0, @p1, @p2, @p3, @p3, 1)",
-                 "00100001010000009998", clave, "Correcto", "Aceptado")
-        File.WriteAllText(Path.Combine(Carpeta("Atv"), clave & "_respuesta.xml"), "<MensajeHacienda><Mensaje>1</Mensaje></MensajeHacienda>")
-        File.WriteAllText(Path.Combine(Carpeta("Atv"), clave & ".xml"), "<FacturaElectronica><Receptor><CorreoElectronico>cliente@correo.cr</CorreoElectronico></Receptor></FacturaElectronica>")
-        File.Delete(Path.Combine(Carpeta("Atv"), clave & ".pdf"))
-        Dim antes = Directory.GetFiles(CarpetaEnviados()).Length
-
-        RevisarDocumentoSinEmailAlCliente()
-        EnviarCorreoCliente()
-
-        Assert.Equal(2, CInt(Valor("SELECT EnvioCorreo FROM facturaelectronica")))
-        Assert.Equal(antes, Directory.GetFiles(CarpetaEnviados()).Length)
+        NoEnviaYMarcaDos(9998, Sub(clave)
+                                   File.WriteAllText(Path.Combine(Carpeta("Atv"), clave & "_respuesta.xml"), "<MensajeHacienda><Mensaje>1</Mensaje></MensajeHacienda>")
+                                   File.WriteAllText(Path.Combine(Carpeta("Atv"), clave & ".xml"), "<FacturaElectronica><Receptor><CorreoElectronico>cliente@correo.cr</CorreoElectronico></Receptor></FacturaElectronica>")
+                                   File.Delete(Path.Combine(Carpeta("Atv"), clave & ".pdf"))
+                               End Sub)
     End Sub
 
     <Fact>
