@@ -37,6 +37,15 @@ Public Class BackOfficeTests
         Ejecutar("DELETE FROM kardex WHERE IdProducto = @p0", codigo)
     End Sub
 
+    ' La vista previa dibuja las paginas; su boton de imprimir manda el mismo documento a la impresora.
+    Private Shared Sub ImprimirTrasLaVistaPrevia(documento As Drawing.Printing.PrintDocument)
+        documento.PrintController = New Drawing.Printing.PreviewPrintController
+        documento.Print()
+        documento.PrintController = New Drawing.Printing.StandardPrintController
+        documento.PrinterSettings.PrinterName = "PDF"
+        documento.Print()
+    End Sub
+
     Private Shared Function Insertar(sql As String, ParamArray valores() As Object) As Integer
         Ejecutar(sql, valores)
         Return CInt(Escalar("SELECT MAX(Id) FROM " & sql.Split(" "c)(2).Split("("c)(0)))
@@ -756,12 +765,7 @@ Public Class BackOfficeTests
             r.datInicio.Value = dia
             r.datFinal.Value = dia
             r.cmdBuscar.PerformClick()
-            ' La vista previa dibuja las paginas; su boton de imprimir manda el mismo documento a la impresora.
-            r.PrintReporte.PrintController = New Drawing.Printing.PreviewPrintController
-            r.PrintReporte.Print()
-            r.PrintReporte.PrintController = New Drawing.Printing.StandardPrintController
-            r.PrintReporte.PrinterSettings.PrinterName = "PDF"
-            r.PrintReporte.Print()
+            ImprimirTrasLaVistaPrevia(r.PrintReporte)
             Assert.Empty(d.Textos)
         End Using
         Assert.NotNull(LibreriasTests.TextoImpreso(antes, "OFICINA CLIENTE IMPRESO"))
@@ -821,12 +825,7 @@ Public Class BackOfficeTests
         Using d As New Dialogs
             Mostrar(Forms.frmMenuReportesInventario).btnValorInventario.PerformClick()
             Dim r As frmReporteInventarioValor = Forms.frmReporteInventarioValor
-            ' La vista previa dibuja las paginas; su boton de imprimir manda el mismo documento a la impresora.
-            r.PrintReporte.PrintController = New Drawing.Printing.PreviewPrintController
-            r.PrintReporte.Print()
-            r.PrintReporte.PrintController = New Drawing.Printing.StandardPrintController
-            r.PrintReporte.PrinterSettings.PrinterName = "PDF"
-            r.PrintReporte.Print()
+            ImprimirTrasLaVistaPrevia(r.PrintReporte)
             Assert.Empty(d.Textos)
         End Using
         Assert.NotNull(LibreriasTests.TextoImpreso(antes, "OFICINA VALOR IMPRESO"))
