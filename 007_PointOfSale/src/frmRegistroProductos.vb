@@ -854,15 +854,10 @@ Public Class frmRegistroProductos
                     Dim cedFaltante As Integer = listaCodigo(i - 1) + 1
                     Dim sqlVerificar As String = "SELECT COUNT(*) FROM productos WHERE codigo = @codigo"
                     Using comandoVerificar As New MySqlCommand(sqlVerificar, Conexion)
-                        Dim valorFaltanteConCeros As String
                         ' The D format sets the minimum total digits, not the count of zeros. With
                         ' an input of 4, cadena is "D4" and 3 becomes "0003". It never truncates, so
                         ' with "D4" 10000 stays "10000" and with "D8" it gives "00010000".
-                        If cedFaltante <= 9999 Then
-                            valorFaltanteConCeros = cedFaltante.ToString(cadena)
-                        Else
-                            valorFaltanteConCeros = cedFaltante.ToString(cadena)
-                        End If
+                        Dim valorFaltanteConCeros As String = cedFaltante.ToString(cadena)
                         comandoVerificar.Parameters.AddWithValue("@codigo", valorFaltanteConCeros)
                         Dim resultado As Integer = Convert.ToInt32(comandoVerificar.ExecuteScalar())
                         If resultado = 0 Then
@@ -885,11 +880,7 @@ Public Class frmRegistroProductos
                     ' Max is used rather than the last entry, so this suggestion does not depend
                     ' on the read order. Example: codes 1 to 57 with "D4" suggest "0058".
                     Dim ultimoNumero As Integer = listaCodigo.Max() + 1
-                    If ultimoNumero <= 9999 Then
-                        sequenceContinue = ultimoNumero.ToString(cadena)
-                    Else
-                        sequenceContinue = ultimoNumero.ToString(cadena)
-                    End If
+                    sequenceContinue = ultimoNumero.ToString(cadena)
                 Else
                     ' With no numeric codes the suggestion is always "0000", whatever width was
                     ' entered. With exactly one code the loop above does nothing, and the
